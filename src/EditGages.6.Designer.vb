@@ -1,0 +1,2 @@
+Partial Class EditGages
+End Class

@@ -1,0 +1,191 @@
+Imports System.Threading.Thread
+Imports System.IO.Ports
+Imports System.Array
+Partial Public Class frmSearch
+    Inherits System.Windows.Forms.Form
+
+    Dim MobilePanID As String
+    Dim SetupParameters As Send_Paramaters_To_Mobile_Device
+    Dim Button_Push_Remove_W_from_List As Boolean
+    Dim Button_Push_Associte_W_Gage As Boolean
+    ''' <summary>
+    ''' Guides the user through removal and sends the commands for the base type. All sleeps and
+    ''' serial writes run on the UI thread, so the form is blocked while they run.
+    ''' </summary>
+    Private Sub btnRemoveAssociation_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Try
+
+
+            If Button_Push_Remove_W_from_List = False Then
+                MessageBox.Show("The Wireless Gauge is currently associated with the current base station. " +
+                                "Please follow the steps below to De-associate the selected EVDARIA Wireless Gauge:" + vbCrLf + vbCrLf +
+                                "1. Make sure The Wireless Gauge is turned on." + vbCrLf +
+                                "2. Send the parameter signal to the Wireless Base by pushing down on the button." + vbCrLf +
+                                "3. Wait for the top information portion of the screen to change ." + vbCrLf +
+                                "4. Press the Remove Association button in the software to confirm the De-Association of the selected Wireless Gage.",
+                                "De-association Steps", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                Button_Push_Remove_W_from_List = True
+
+            End If
+            ' The progress bar counts down by 10 after each step. There are ten updates in the
+            ' MC-USB branch (100, 90 ... 10), so value ends at 0.
+            value = 100
+            If MobilePanID = "3249" Then
+                _900MhZGage = True
+                Remove_900Mhz_Radio_Association()
+                Exit Sub
+
+
+            ElseIf Wireless_MC_USB_Base_Serial.StartsWith("MC-USB") = True Or Wireless_MC_USB_Base_Serial.StartsWith("MC-MIB") Then
+                progressbar.Value = 100
+                _GaugeRemoved = True
+                SerialPortCOMControl_MC_USB()
+
+                ' Clears stale bytes so old replies or queued output do not mix with this command
+                ' sequence.
+                serialCOMDiscover.DiscardInBuffer()
+                serialCOMDiscover.DiscardOutBuffer()
+                SetupParameters.Build_Configuration_Message_Structure_MC_USB()
+                ' Lets the progress bar repaint between blocking steps. Other UI events, including
+                ' clicks, can also run here.
+                Application.DoEvents()
+                progressbar.Value = value
+                value = value - 10
+
+                SetupParameters.MC_USB_Convert_To_Byte()
+                ' The sleeps in this branch total 3600 ms (400 + 400 + 2000 + 400 + 400).
+                Sleep(400)
+                Application.DoEvents()
+                progressbar.Value = value
+                value = value - 10
+                serialCOMDiscover.Write(Send_PAN_ID_Change)
+                Application.DoEvents()
+                progressbar.Value = value
+                value = value - 10
+
+                serialCOMDiscover.Write(Send_PAN_ID_Original_HEX, 0, 2)
+                Application.DoEvents()
+                progressbar.Value = value
+                value = value - 10
+                serialCOMDiscover.Write(Send_Verbose_Message)
+                serialCOMDiscover.Write("<#C" + lblBaseRFChannel.Text)
+                Sleep(400)
+                serialCOMDiscover.Write(MC_USB_33333)
+
+                Application.DoEvents()
+                progressbar.Value = value
+                value = value - 10
+
+                ' Writes exactly 86 bytes. If HexValues holds fewer, Write throws and the Catch
+                ' block runs.
+                serialCOMDiscover.Write(HexValues.ToArray, 0, 86)
+
+                Application.DoEvents()
+                progressbar.Value = value
+                value = value - 10
+                Sleep(2000)
+
+
+                Sleep(400)
+                serialCOMDiscover.Write(Send_Enter_Setup_Mode)
+                Application.DoEvents()
+
+                progressbar.Value = value
+                value = value - 10
+
+                serialCOMDiscover.Write(Send_PAN_ID_Change)
+                Application.DoEvents()
+                progressbar.Value = value
+                value = value - 10
+                ' Gauges with a DB label get the indicator record twice, ending first with
+                ' FinishID1 and then with FinishID2.
+                If EVDARIA_Wireless_Label.StartsWith("DB") Then
+                    serialCOMDiscover.Write(MC_EVDARIA_Wireless_Indicator_StartID)
+                    serialCOMDiscover.Write(MC_EVDARIA_Wireless_Indicator_Module_ID)
+                    serialCOMDiscover.Write(MC_EVDARIA_Wireless_Indicator_FinishID1, 0, 3)
+
+                    serialCOMDiscover.Write(MC_EVDARIA_Wireless_Indicator_StartID)
+                    serialCOMDiscover.Write(MC_EVDARIA_Wireless_Indicator_Module_ID)
+                    serialCOMDiscover.Write(MC_EVDARIA_Wireless_Indicator_FinishID2, 0, 3)
+                End If
+                serialCOMDiscover.Write(Send_PAN_ID_Original_HEX, 0, 2)
+                Application.DoEvents()
+                progressbar.Value = value
+                value = value - 10
+
+                Sleep(400)
+                serialCOMDiscover.Write(Send_Return_Normal_Mode)
+                Application.DoEvents()
+                progressbar.Value = value
+                value = value - 10
+
+                serialCOMDiscover.Write(Send_Enter_Setup_Mode)
+                serialCOMDiscover.Write("<#C14")
+                Button_Push_Remove_W_from_List = False
+                WirelessSignal.Text = "The selected EVDARIA Wireless Gauge has been removed from the Wireless Base association ."
+                ConnectionStatus.BackColor = Color.LightGreen
+                progressbar.Value = 0
+                Remove_Gage()
+                lblAssociationStatus.Text = ""
+                progressbar.Value = 0
+                value = 0
+            Else
+
+                _GaugeRemoved = True
+                serialCOMDiscover.DiscardInBuffer()
+                serialCOMDiscover.DiscardOutBuffer()
+                SetupParameters.Build_Configuration_Data_structure()
+                SetupParameters.convert_To_Byte()
+                Sleep(400)
+                serialCOMDiscover.Write(Send_PAN_ID_Change)
+                serialCOMDiscover.Write(Send_PAN_ID_Original_HEX, 0, 2)
+                Sleep(400)
+                serialCOMDiscover.Write(Send_Pass_Thru)
+                serialCOMDiscover.Write(HexValues.ToArray, 0, 80)
+                Sleep(400)
+                serialCOMDiscover.Write(Remove_Pass_Thru, 0, 5)
+                Sleep(400)
+
+                serialCOMDiscover.Write(Send_Enter_Setup_Mode)
+                serialCOMDiscover.Write(Send_Verbose_Message)
+                Sleep(300)
+                serialCOMDiscover.Write(Send_PAN_ID_Change)
+                serialCOMDiscover.Write(Send_PAN_ID_Original_HEX, 0, 2)
+                serialCOMDiscover.Write(MC_EVDARIA_Wireless_Indicator_StartID)
+                serialCOMDiscover.Write(MM_ModelNumber)
+                serialCOMDiscover.Write(MC_EVDARIA_Wireless_Indicator_FinishID1, 0, 3)
+                serialCOMDiscover.Write(MC_EVDARIA_Wireless_Indicator_StartID)
+                serialCOMDiscover.Write(MM_ModelNumber)
+                serialCOMDiscover.Write(MC_EVDARIA_Wireless_Indicator_FinishID2, 0, 3)
+
+                Button_Push_Associte_W_Gage = False
+
+                serialCOMDiscover.Write(Send_Return_Normal_Mode)
+
+                serialCOMDiscover.Write(Send_Enter_Setup_Mode)
+
+                Remove_Gage()
+                lblAssociationStatus.Text = ""
+
+
+            End If
+
+
+            Button_Push_Remove_W_from_List = False
+        Catch ex As Exception
+
+
+            ' Runs for an exception in either branch. It leaves pass-through and returns the base
+            ' to setup mode.
+            serialCOMDiscover.Write(Remove_Pass_Thru, 0, 5)
+            Sleep(400)
+
+            serialCOMDiscover.Write(Send_Enter_Setup_Mode)
+
+
+
+        End Try
+
+    End Sub
+
+End Class
