@@ -44,7 +44,7 @@ Partial Public Class EditGages
     ''' window is not shown again. Because any exception is ignored, a failed write also skips the
     ''' search-window refresh that follows it.
     ''' </summary>
-    Private Sub EditGages_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs)
+    Private Sub EditGages_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         Try
             If GWHIZ_Wireless_Gages Then
                 ' The timer is stopped before the exit command so that no further ticks run while
@@ -88,7 +88,7 @@ Partial Public Class EditGages
         End Try
     End Sub
 
-    Private Sub Form1_Load(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Form1_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' This pause blocks the UI thread before the gauge type is checked.
         System.Threading.Thread.Sleep(2000)
         Try

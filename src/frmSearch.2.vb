@@ -56,7 +56,7 @@ Partial Public Class frmSearch
         Process.Start("http://www.gaugemaker.example/")
     End Sub
 
-    Private Sub frmSearch_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs)
+    Private Sub frmSearch_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
 
         Try
             ' This restore sequence runs only when the flag is set: restore the original channel,
@@ -75,10 +75,10 @@ Partial Public Class frmSearch
 
     End Sub
 
-    Private Sub frmSearch_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub frmSearch_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 
         ' Write failures here are not caught.
-        If _Gauge_Associated = True Then
+        If Gauge_Associated = True Then
 
             Dim sw As StreamWriter
             Dim intCounter As Integer
@@ -110,7 +110,7 @@ Partial Public Class frmSearch
 
     End Sub
 
-    Private Sub frmSearch_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub frmSearch_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         Try
 
@@ -145,6 +145,61 @@ Partial Public Class frmSearch
 
         End Try
 
+    End Sub
+
+    ''' <summary>
+    ''' Fills the port and baud rate lists, then finds the base on the discovered ports as the F2
+    ''' scan does.
+    ''' </summary>
+    Private Sub FindBaseInformation()
+        CommunicationProtocol()
+        If IsNothing(serialCOMDiscover) Then serialCOMDiscover = New SerialPort
+        btnFindButton_Click(Nothing, Nothing)
+    End Sub
+
+    ''' <summary>
+    ''' The Find Base button, the F2 retry and the channel window: scans the ports for the base (F2).
+    ''' </summary>
+    Friend Sub btnFindButton_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnFindButton2.Click
+        frmSearch_KeyDown(Me, New KeyEventArgs(Keys.F2))
+    End Sub
+
+    ''' <summary>
+    ''' A port chosen by hand while none is open is opened, and the base of either kind is detected on it.
+    ''' </summary>
+    Private Sub cboCOMPort_SelectedValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboCOMPort.SelectedValueChanged
+        If Not IsNothing(serialCOMDiscover) AndAlso serialCOMDiscover.IsOpen Then Exit Sub
+        intloop = ActiveCOM.IndexOf(cboCOMPort.Text)
+        SerialPortCOMControl()
+        If FindBasePressed = False Then
+            serialCOMDiscover.Close()
+            SerialPortCOMControl_MC_USB()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Asks the current gauge for its parameters; UpdateGrid reads the reply.
+    ''' </summary>
+    Public Sub ReadOutWirelessInformation()
+        serialCOMDiscover.Write("<@:L" & GageID & "06<INFO>")
+        INFOCommandSent = True
+    End Sub
+
+    Private Sub btnGageInfo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGageInfo.Click
+        UpdateGrid()
+    End Sub
+
+    Private Sub btnClearGrid_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClearGrid.Click
+        For Row As Integer = 0 To GridSpread.ActiveSheet.Rows.Count - 1
+            For Column As Integer = 0 To GridSpread.ActiveSheet.ColumnCount - 1
+                GridSpread.ActiveSheet.SetValue(Row, Column, Nothing)
+            Next
+        Next
+        intcurrentrow = 0
+    End Sub
+
+    Private Sub mnuWUManual_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuWUManual.Click
+        Process.Start(Path.Combine(Application.StartupPath, "UserManual.html"))
     End Sub
 
     Private Sub CommunicationProtocol()

@@ -351,7 +351,7 @@ Partial Public Class frmSearch
         End Try
 
     End Sub
-    Private Sub frmSearch_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub frmSearch_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
 
         ' The diagnostics form opens only after a base has been found. The two-second sleep runs
         ' on the UI thread and freezes the form before it shows.
@@ -628,15 +628,15 @@ Partial Public Class frmSearch
                 'simulate Gauge Button press on Mobile Module 
                 'send actual Mobile Module PAN ID 
 
-                serialCOMDiscover.Write(MC_LMI_Wireless_Indicator_StartID)
+                serialCOMDiscover.Write(MC_EVDARIA_Wireless_Indicator_StartID)
                 ' Each indicator message is the start ID, the module ID, then a three-byte finish.
                 ' It is sent twice, once with each finish code.
-                serialCOMDiscover.Write(MC_LMI_Wireless_Indicator_Module_ID)
-                serialCOMDiscover.Write(MC_LMI_Wireless_Indicator_FinishID1, 0, 3)
+                serialCOMDiscover.Write(MC_EVDARIA_Wireless_Indicator_Module_ID)
+                serialCOMDiscover.Write(MC_EVDARIA_Wireless_Indicator_FinishID1, 0, 3)
 
-                serialCOMDiscover.Write(MC_LMI_Wireless_Indicator_StartID)
-                serialCOMDiscover.Write(MC_LMI_Wireless_Indicator_Module_ID)
-                serialCOMDiscover.Write(MC_LMI_Wireless_Indicator_FinishID2, 0, 3)
+                serialCOMDiscover.Write(MC_EVDARIA_Wireless_Indicator_StartID)
+                serialCOMDiscover.Write(MC_EVDARIA_Wireless_Indicator_Module_ID)
+                serialCOMDiscover.Write(MC_EVDARIA_Wireless_Indicator_FinishID2, 0, 3)
                 'Sleep to ensure that the reading is done correctly before you change RF channel back
                 'Return RF Channel back to base operations
                 Thread.Sleep(400)
@@ -717,14 +717,14 @@ Partial Public Class frmSearch
                 serialCOMDiscover.Write(Send_PAN_ID_Change)
                 serialCOMDiscover.Write(Send_PAN_ID_Original_HEX, 0, 2)
                 Thread.Sleep(400)
-                serialCOMDiscover.Write(MC_LMI_Wireless_Indicator_StartID)
+                serialCOMDiscover.Write(MC_EVDARIA_Wireless_Indicator_StartID)
                 ' The legacy path sends MM_ModelNumber, read from field 13 of the module reply, as
                 ' the module ID.
                 serialCOMDiscover.Write(MM_ModelNumber)
-                serialCOMDiscover.Write(MC_LMI_Wireless_Indicator_FinishID1, 0, 3)
-                serialCOMDiscover.Write(MC_LMI_Wireless_Indicator_StartID)
+                serialCOMDiscover.Write(MC_EVDARIA_Wireless_Indicator_FinishID1, 0, 3)
+                serialCOMDiscover.Write(MC_EVDARIA_Wireless_Indicator_StartID)
                 serialCOMDiscover.Write(MM_ModelNumber)
-                serialCOMDiscover.Write(MC_LMI_Wireless_Indicator_FinishID2, 0, 3)
+                serialCOMDiscover.Write(MC_EVDARIA_Wireless_Indicator_FinishID2, 0, 3)
 
                 'Step 9 change the Mobile Module back into normal mode
                 serialCOMDiscover.Write(Send_Return_Normal_Mode)

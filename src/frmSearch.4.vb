@@ -5,7 +5,7 @@ Partial Public Class frmSearch
     Inherits System.Windows.Forms.Form
 
     Dim MobilePanID As String
-    Dim SetupParameters As Send_Paramaters_To_Mobile_Device
+    Dim SetupParameters As New Send_Paramaters_To_Mobile_Device
     Dim Button_Push_Remove_W_from_List As Boolean
     Dim Button_Push_Associte_W_Gage As Boolean
     ''' <summary>
@@ -186,6 +186,59 @@ Partial Public Class frmSearch
 
         End Try
 
+    End Sub
+
+    ''' <summary>
+    ''' Associates a 900 MHz gauge: the radio header list and the configuration list from
+    ''' Build_900Mhz_Radio_struture go out in pass-through mode, as the legacy path sends its block.
+    ''' </summary>
+    Private Sub Config_900MHz_Radio()
+        Gauge_Associated = True
+        serialCOMDiscover.DiscardInBuffer()
+        serialCOMDiscover.DiscardOutBuffer()
+        SetupParameters.Build_900Mhz_Radio_struture()
+        SetupParameters.convert_To_Byte_900mhz()
+        Sleep(400)
+        serialCOMDiscover.Write(Send_Pass_Thru)
+        serialCOMDiscover.Write(HexValues_900mHz.ToArray, 0, HexValues_900mHz.Count)
+        serialCOMDiscover.Write(HexValues.ToArray, 0, HexValues.Count)
+        Sleep(400)
+        serialCOMDiscover.Write(Remove_Pass_Thru, 0, 5)
+        Sleep(400)
+        serialCOMDiscover.Write(Send_Enter_Setup_Mode)
+    End Sub
+
+    ''' <summary>
+    ''' Sends the 900 MHz radio the removal configuration, then takes the gauge off the grid.
+    ''' </summary>
+    Private Sub Remove_900Mhz_Radio_Association()
+        _GaugeRemoved = True
+        Config_900MHz_Radio()
+        Remove_Gage()
+    End Sub
+
+    ''' <summary>
+    ''' After a removal: the gauge's row shows it unassociated, and the next build is an association again.
+    ''' </summary>
+    Private Sub Remove_Gage()
+        For Row As Integer = 0 To GridSpread.ActiveSheet.Rows.Count - 1
+            If GridSpread.ActiveSheet.GetText(Row, 1) = MM_ModelNumber Or GridSpread.ActiveSheet.GetText(Row, 2) = GageID Then
+                GridSpread.ActiveSheet.SetValue(Row, 3, "NO")
+                GridSpread.ActiveSheet.Cells(Row, 3).ForeColor = Color.Red
+            End If
+        Next
+        _GaugeRemoved = False
+        Gauge_Associated = False
+        _GaugeAssociated = False
+    End Sub
+
+    ''' <summary>
+    ''' After the MobileCollect USB association the gauge is asked for its parameters again and its row is filled from the reply.
+    ''' </summary>
+    Private Sub Update_Grid_After_Association()
+        ReadOutWirelessInformation()
+        Sleep(500)
+        UpdateGrid()
     End Sub
 
 End Class

@@ -36,10 +36,10 @@ Partial Public Class frmSearch
         If strDataCOM1 = String.Empty Then Exit Sub
         ' Empty entries are dropped, so blank lines in the reply do not count toward the lengths
         ' tested below.
-        tempArray = strDataCOM1.Split(vbNewLine, StringSplitOptions.RemoveEmptyEntries)
+        tempArray = strDataCOM1.Split(vbNewLine.ToCharArray, StringSplitOptions.RemoveEmptyEntries)
         ' Both arrays come from the same read; tempArray fields are rewritten in place further
         ' down while wirelessArray keeps the received text.
-        wirelessArray = strDataCOM1.Split(vbNewLine, StringSplitOptions.RemoveEmptyEntries)
+        wirelessArray = strDataCOM1.Split(vbNewLine.ToCharArray, StringSplitOptions.RemoveEmptyEntries)
         If tempArray.Length = 2 Or tempArray.Length = 3 Then
             'Display to user that the RF Channel was changed correctly
             Call Changed_Channel_Received()
@@ -654,8 +654,8 @@ Partial Public Class frmSearch
                 ' this second read, which replaces both arrays.
                 Thread.Sleep(500)
                 strDataCOM1 = serialCOMDiscover.ReadExisting()
-                tempArray = strDataCOM1.Split(vbNewLine, StringSplitOptions.RemoveEmptyEntries)
-                wirelessArray = strDataCOM1.Split(vbNewLine, StringSplitOptions.RemoveEmptyEntries)
+                tempArray = strDataCOM1.Split(vbNewLine.ToCharArray, StringSplitOptions.RemoveEmptyEntries)
+                wirelessArray = strDataCOM1.Split(vbNewLine.ToCharArray, StringSplitOptions.RemoveEmptyEntries)
 
                 If tempArray.Length = 0 Then
                     Me.WirelessSignal.Text = ""
@@ -848,6 +848,24 @@ Partial Public Class frmSearch
             ' reply.
             progressbar.Value = 0
         End If
+    End Sub
+    ''' <summary>
+    ''' A short reply after a channel command: the base took the channel.
+    ''' </summary>
+    Private Sub Changed_Channel_Received()
+        WirelessSignal.Text = "The Wireless Base RF Channel was changed correctly."
+        ConnectionStatus.BackColor = Color.LightGreen
+    End Sub
+
+    ''' <summary>
+    ''' Matches the channels: the base moves to the gauge's channel and the gauge is asked for its
+    ''' parameters there; ReAlignWirelessRF holds the association messages back meanwhile.
+    ''' </summary>
+    Private Sub ReAlignWirelessChannels()
+        ReAlignWirelessRF = True
+        serialCOMDiscover.Write("<#C" & MobileRFChannel)
+        Thread.Sleep(400)
+        ReadOutWirelessInformation()
     End Sub
 #End Region
 End Class
