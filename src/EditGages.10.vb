@@ -708,6 +708,63 @@ Partial Public Class EditGages
 
     End Function
 
+    Private Sub mnuExportGWHIZFile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuExportGWHIZFile.Click
+        OpenFileDialog1.CheckFileExists = False
+        If OpenFileDialog1.ShowDialog() = DialogResult.OK Then ExportGWHIZFile(OpenFileDialog1.FileName)
+    End Sub
+
+    Private Sub mnuImportGWHIZFile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuImportGWHIZFile.Click
+        OpenFileDialog1.CheckFileExists = True
+        If OpenFileDialog1.ShowDialog() = DialogResult.OK Then ImportGWHIZFile(OpenFileDialog1.FileName)
+    End Sub
+
+    ''' <summary>
+    ''' Writes each row of the model table that names a model to the file, as RequestedDataCollection XML.
+    ''' </summary>
+    Friend Sub ExportGWHIZFile(ByVal FileName As String)
+        Dim Models As New RequestedDataCollection
+        With GridSpread.ActiveSheet
+            For Row As Integer = 0 To .Rows.Count - 1
+                If .GetText(Row, 1) <> String.Empty Then
+                    Models.Add(.GetText(Row, 0), .GetText(Row, 1), CBool(.GetValue(Row, 2)), .GetText(Row, 3), CBool(.GetValue(Row, 4)), _
+                               Val(.GetValue(Row, 5)), Val(.GetValue(Row, 6)), Val(.GetValue(Row, 7)), Val(.GetValue(Row, 8)), .GetText(Row, 9), .GetText(Row, 10))
+                End If
+            Next
+        End With
+        Dim writer As New System.Xml.XmlTextWriter(FileName, System.Text.Encoding.UTF8)
+        writer.Formatting = System.Xml.Formatting.Indented
+        writer.WriteStartDocument()
+        writer.WriteStartElement("PartfileData")
+        Models.WriteXML(writer)
+        writer.WriteEndElement()
+        writer.WriteEndDocument()
+        writer.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Replaces the model table with the records of a file that ExportGWHIZFile wrote.
+    ''' </summary>
+    Friend Sub ImportGWHIZFile(ByVal FileName As String)
+        Dim Models As New RequestedDataCollection
+        Dim reader As New System.Xml.XmlTextReader(FileName)
+        Models.ReadXML(reader)
+        reader.Close()
+        With GridSpread.ActiveSheet
+            For Row As Integer = 0 To .Rows.Count - 1
+                For Column As Integer = 0 To .ColumnCount - 1
+                    .SetValue(Row, Column, Nothing)
+                Next
+            Next
+            For Row As Integer = 0 To Models.Count - 1
+                Dim Model As Data = Models(Row)
+                Dim Values() As Object = {Model.Description, Model.Models, Model.Active, Model.Velocity, Model.Slider, Model.LSL, Model.USL, Model.Mass, Model.CofMass, Model.KillPoints, Model.TmConst}
+                For Column As Integer = 0 To Values.Length - 1
+                    .SetValue(Row, Column, Values(Column))
+                Next
+            Next
+        End With
+    End Sub
+
     Private Sub btnDownloadCurve_Click(sender As Object, e As EventArgs) Handles btnDownloadCurve.Click
         Dim dlgchartdata1 = New dlgChartData()
         dlgchartdata1.Show()

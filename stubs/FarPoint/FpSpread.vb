@@ -27,24 +27,9 @@ Namespace FarPoint.Win.Spread
             _owner.SheetChanged(item)
         End Sub
 
-        Protected Overrides Sub SetItem(index As Integer, item As SheetView)
-            Me(index).Owner = Nothing
-            MyBase.SetItem(index, item)
-            item.Owner = _owner
-            _owner.SheetChanged(item)
-        End Sub
-
         Protected Overrides Sub RemoveItem(index As Integer)
             Me(index).Owner = Nothing
             MyBase.RemoveItem(index)
-            _owner.SheetChanged(Nothing)
-        End Sub
-
-        Protected Overrides Sub ClearItems()
-            For Each s In Me
-                s.Owner = Nothing
-            Next
-            MyBase.ClearItems()
             _owner.SheetChanged(Nothing)
         End Sub
     End Class
@@ -53,7 +38,7 @@ Namespace FarPoint.Win.Spread
     ''' A grid control showing its first sheet. Click a cell to make it active (Shift+click or drag
     ''' extends the selection's lead row/column); double-click raises CellDoubleClick. A click on an
     ''' unlocked check box cell toggles it. Other unlocked cells are edited by typing, F2, or a second
-    ''' single click on the active cell; Enter or leaving the editor commits, Escape cancels.
+    ''' single click on the active cell of the focused grid; Enter or leaving the editor commits, Escape cancels.
     ''' </summary>
     Public Class FpSpread
         Inherits Control
@@ -70,21 +55,18 @@ Namespace FarPoint.Win.Spread
         Private _dragging As Boolean
         Private _editor As Control
 
-        Public Event CellDoubleClick As CellClickEventHandler
+        Public Event CellDoubleClick As EventHandler(Of CellClickEventArgs)
 
         Public Sub New()
             SetStyle(ControlStyles.AllPaintingInWmPaint Or ControlStyles.UserPaint Or ControlStyles.OptimizedDoubleBuffer Or
                      ControlStyles.ResizeRedraw Or ControlStyles.Selectable, True)
             TabStop = True
             Sheets = New SheetViewCollection(Me)
-            _vScroll.Dock = DockStyle.Right
-            _hScroll.Dock = DockStyle.Bottom
-            _vScroll.Visible = False
-            _hScroll.Visible = False
+            _vScroll.Dock = DockStyle.Right : _vScroll.Visible = False
+            _hScroll.Dock = DockStyle.Bottom : _hScroll.Visible = False
             AddHandler _vScroll.ValueChanged, Sub() ScrollTo(_vScroll.Value, _leftCol)
             AddHandler _hScroll.ValueChanged, Sub() ScrollTo(_topRow, _hScroll.Value)
-            Controls.Add(_vScroll)
-            Controls.Add(_hScroll)
+            Controls.AddRange({_vScroll, _hScroll})
             _editTimer.Interval = Math.Max(100, SystemInformation.DoubleClickTime)
             AddHandler _editTimer.Tick, Sub()
                                             _editTimer.Stop()
@@ -127,25 +109,19 @@ Namespace FarPoint.Win.Spread
 
         ' ---------------- layout ----------------
 
-        Private ReadOnly Property RowHeight As Integer
-            Get
-                Return Font.Height + 6
-            End Get
-        End Property
+        Private Function RowHeight() As Integer
+            Return Font.Height + 6
+        End Function
 
-        Private ReadOnly Property HeaderHeight As Integer
-            Get
-                Return Font.Height + 8
-            End Get
-        End Property
+        Private Function HeaderHeight() As Integer
+            Return Font.Height + 8
+        End Function
 
         ''' <summary>The part of the control not covered by scroll bars.</summary>
-        Private ReadOnly Property GridArea As Rectangle
-            Get
-                Return New Rectangle(0, 0, ClientSize.Width - If(_vScroll.Visible, _vScroll.Width, 0),
-                                     ClientSize.Height - If(_hScroll.Visible, _hScroll.Height, 0))
-            End Get
-        End Property
+        Private Function GridArea() As Rectangle
+            Return New Rectangle(0, 0, ClientSize.Width - If(_vScroll.Visible, _vScroll.Width, 0),
+                                 ClientSize.Height - If(_hScroll.Visible, _hScroll.Height, 0))
+        End Function
 
         Private Function ColWidth(sheet As SheetView, c As Integer) As Integer
             Return CInt(sheet.ColumnAt(c).Width)
@@ -186,22 +162,15 @@ Namespace FarPoint.Win.Spread
 
         Private Sub UpdateScrollBars()
             Dim sheet = ActiveSheet
-            If sheet Is Nothing Then
-                _vScroll.Visible = False : _hScroll.Visible = False
-                Return
-            End If
+            If sheet Is Nothing Then Return
             Dim total = RowHeaderWidth
             For c = 0 To sheet.ColumnCount - 1
                 total += ColWidth(sheet, c)
             Next
-            _hScroll.Visible = total > ClientSize.Width - If(_vScroll.Visible, _vScroll.Width, 0)
             _vScroll.Visible = sheet.RowCount > VisibleRowCount()
             _hScroll.Visible = total > GridArea.Width
-            Dim rows = VisibleRowCount()
-            _vScroll.Minimum = 0
             _vScroll.Maximum = Math.Max(0, sheet.RowCount - 1)
-            _vScroll.LargeChange = rows
-            _hScroll.Minimum = 0
+            _vScroll.LargeChange = VisibleRowCount()
             _hScroll.Maximum = Math.Max(0, sheet.ColumnCount - 1)
             _hScroll.LargeChange = 1
             ScrollTo(_topRow, _leftCol)
@@ -246,21 +215,19 @@ Namespace FarPoint.Win.Spread
             If sheet Is Nothing Then Return
             Dim area = GridArea
             g.SetClip(area)
-            Dim headerBack = SystemColors.Control
-            Dim gridPen = Pens.LightGray
             Dim rh = RowHeight, hh = HeaderHeight
             Dim lastRow = Math.Min(sheet.RowCount - 1, _topRow + VisibleRowCount())
             Dim textFlags = TextFormatFlags.SingleLine Or TextFormatFlags.NoPrefix Or TextFormatFlags.EndEllipsis
+            Dim centred = textFlags Or TextFormatFlags.HorizontalCenter Or TextFormatFlags.VerticalCenter
 
             ' corner and row header
-            g.FillRectangle(New SolidBrush(headerBack), 0, 0, RowHeaderWidth, hh)
+            g.FillRectangle(SystemBrushes.Control, 0, 0, RowHeaderWidth, hh)
             g.DrawRectangle(Pens.Gray, 0, 0, RowHeaderWidth - 1, hh - 1)
             For r = _topRow To lastRow
                 Dim rr = New Rectangle(0, hh + (r - _topRow) * rh, RowHeaderWidth, rh)
-                g.FillRectangle(New SolidBrush(If(r = sheet.ActiveRowIndex, SystemColors.ControlDark, headerBack)), rr)
+                g.FillRectangle(If(r = sheet.ActiveRowIndex, SystemBrushes.ControlDark, SystemBrushes.Control), rr)
                 g.DrawRectangle(Pens.Gray, rr.X, rr.Y, rr.Width - 1, rr.Height - 1)
-                TextRenderer.DrawText(g, (r + 1).ToString(), Font, rr, SystemColors.ControlText,
-                                      textFlags Or TextFormatFlags.HorizontalCenter Or TextFormatFlags.VerticalCenter)
+                TextRenderer.DrawText(g, (r + 1).ToString(), Font, rr, SystemColors.ControlText, centred)
             Next
 
             Dim x = RowHeaderWidth
@@ -269,16 +236,15 @@ Namespace FarPoint.Win.Spread
                 Dim column = sheet.ColumnAt(c)
                 Dim w = ColWidth(sheet, c)
                 Dim hr = New Rectangle(x, 0, w, hh)
-                g.FillRectangle(New SolidBrush(If(c = sheet.ActiveColumnIndex, SystemColors.ControlDark, headerBack)), hr)
+                g.FillRectangle(If(c = sheet.ActiveColumnIndex, SystemBrushes.ControlDark, SystemBrushes.Control), hr)
                 g.DrawRectangle(Pens.Gray, hr.X, hr.Y, hr.Width - 1, hr.Height - 1)
-                TextRenderer.DrawText(g, sheet.HeaderText(c), Font, hr, SystemColors.ControlText,
-                                      textFlags Or TextFormatFlags.HorizontalCenter Or TextFormatFlags.VerticalCenter)
+                TextRenderer.DrawText(g, sheet.HeaderText(c), Font, hr, SystemColors.ControlText, centred)
                 For r = _topRow To lastRow
                     Dim cr = New Rectangle(x, hh + (r - _topRow) * rh, w, rh)
                     Dim selected = sheet.Models.Selection.Contains(r, c) AndAlso
                                    Not (r = sheet.ActiveRowIndex AndAlso c = sheet.ActiveColumnIndex)
                     g.FillRectangle(If(selected, Brushes.LightSteelBlue, SystemBrushes.Window), cr)
-                    g.DrawRectangle(gridPen, cr.X, cr.Y, cr.Width - 1, cr.Height - 1)
+                    g.DrawRectangle(Pens.LightGray, cr.X, cr.Y, cr.Width - 1, cr.Height - 1)
                     PaintCell(g, sheet, column, r, c, Rectangle.Inflate(cr, -3, 0), textFlags)
                     If r = sheet.ActiveRowIndex AndAlso c = sheet.ActiveColumnIndex Then
                         Using p As New Pen(SystemColors.Highlight, 2)
@@ -336,6 +302,7 @@ Namespace FarPoint.Win.Spread
         Protected Overrides Sub OnMouseDown(e As MouseEventArgs)
             MyBase.OnMouseDown(e)
             _editTimer.Stop()
+            Dim hadFocus = Focused
             EndEdit(True, False)
             If Not Focused Then Focus()
             Dim sheet = ActiveSheet
@@ -348,10 +315,10 @@ Namespace FarPoint.Win.Spread
             If e.Button <> MouseButtons.Left Then Return
             If e.Clicks >= 2 Then
                 sheet.SetActiveCell(row, col, False)
-                RaiseEvent CellDoubleClick(Me, New CellClickEventArgs(row, col, e.Button, e.X, e.Y))
+                RaiseEvent CellDoubleClick(Me, New CellClickEventArgs(row, col))
                 Return
             End If
-            Dim wasActive = row = sheet.ActiveRowIndex AndAlso col = sheet.ActiveColumnIndex
+            Dim wasActive = hadFocus AndAlso row = sheet.ActiveRowIndex AndAlso col = sheet.ActiveColumnIndex
             If (ModifierKeys And Keys.Shift) = Keys.Shift Then
                 sheet.Models.Selection.LeadRow = row : sheet.Models.Selection.LeadColumn = col
                 sheet.Changed()
@@ -390,7 +357,7 @@ Namespace FarPoint.Win.Spread
 
         Protected Overrides Function IsInputKey(keyData As Keys) As Boolean
             Select Case keyData And Keys.KeyCode
-                Case Keys.Up, Keys.Down, Keys.Left, Keys.Right, Keys.Enter, Keys.PageUp, Keys.PageDown
+                Case Keys.Up, Keys.Down, Keys.Left, Keys.Right, Keys.Enter
                     Return True
             End Select
             Return MyBase.IsInputKey(keyData)
@@ -406,14 +373,9 @@ Namespace FarPoint.Win.Spread
                 Case Keys.Down, Keys.Enter : r += 1
                 Case Keys.Left : c -= 1
                 Case Keys.Right : c += 1
-                Case Keys.PageUp : r -= VisibleRowCount()
-                Case Keys.PageDown : r += VisibleRowCount()
                 Case Keys.F2 : BeginEdit(Nothing) : Return
                 Case Keys.Space
                     If TypeOf sheet.ColumnAt(c)?.CellType Is CheckBoxCellType Then ToggleCheck(sheet, r, c)
-                    Return
-                Case Keys.Delete
-                    If CanEdit(sheet, r, c) Then sheet.SetValue(r, c, Nothing)
                     Return
                 Case Else : Return
             End Select
@@ -522,15 +484,13 @@ Namespace FarPoint.Win.Spread
         End Sub
 
         ''' <summary>Editors that keep Enter and Escape for themselves instead of the form's Accept/Cancel buttons.</summary>
-        Private Class EditBox
-            Inherits TextBox
+        Private Class EditBox : Inherits TextBox
             Protected Overrides Function IsInputKey(keyData As Keys) As Boolean
                 Return keyData = Keys.Enter OrElse keyData = Keys.Escape OrElse MyBase.IsInputKey(keyData)
             End Function
         End Class
 
-        Private Class EditCombo
-            Inherits ComboBox
+        Private Class EditCombo : Inherits ComboBox
             Protected Overrides Function IsInputKey(keyData As Keys) As Boolean
                 Return keyData = Keys.Enter OrElse keyData = Keys.Escape OrElse MyBase.IsInputKey(keyData)
             End Function

@@ -28,9 +28,6 @@ Namespace FarPoint.Win.Spread
         Private ReadOnly _columnList As New List(Of Column)
         Private _rowCount As Integer
         Private _initDepth As Integer
-        Private _activeRow As Integer
-        Private _activeColumn As Integer
-        Private _referenceStyle As ReferenceStyle
 
         ''' <summary>The control showing this sheet, set when the sheet is added to its Sheets.</summary>
         Friend Owner As FpSpread
@@ -61,13 +58,6 @@ Namespace FarPoint.Win.Spread
         End Property
 
         Public Property ReferenceStyle As ReferenceStyle
-            Get
-                Return _referenceStyle
-            End Get
-            Set(value As ReferenceStyle)
-                _referenceStyle = value : Changed()
-            End Set
-        End Property
 
         Public Property RowCount As Integer
             Get
@@ -96,22 +86,8 @@ Namespace FarPoint.Win.Spread
         End Property
 
         Public Property ActiveRowIndex As Integer
-            Get
-                Return _activeRow
-            End Get
-            Set(value As Integer)
-                _activeRow = value : Changed()
-            End Set
-        End Property
 
         Public Property ActiveColumnIndex As Integer
-            Get
-                Return _activeColumn
-            End Get
-            Set(value As Integer)
-                _activeColumn = value : Changed()
-            End Set
-        End Property
 
         ''' <summary>Empties the sheet and puts counts, columns, headers, active cell and selection back to defaults.</summary>
         Public Sub Reset()
@@ -121,7 +97,7 @@ Namespace FarPoint.Win.Spread
             _columnList.Clear()
             _rowCount = DefaultRowCount
             ColumnCount = DefaultColumnCount
-            _referenceStyle = ReferenceStyle.A1
+            ReferenceStyle = ReferenceStyle.A1
             SheetName = "Sheet1"
             RowHeader.Columns.Default.Resizable = True
             SetActiveCell(0, 0, False)
@@ -228,7 +204,7 @@ Namespace FarPoint.Win.Spread
         Friend Function HeaderText(column As Integer) As String
             Dim v = GetHeaderValue(0, column)
             If v IsNot Nothing Then Return ValueToText(v)
-            If _referenceStyle = ReferenceStyle.R1C1 Then Return (column + 1).ToString()
+            If ReferenceStyle = ReferenceStyle.R1C1 Then Return (column + 1).ToString()
             Dim s = "", n = column + 1
             While n > 0
                 s = ChrW(AscW("A"c) + (n - 1) Mod 26) & s
@@ -239,7 +215,7 @@ Namespace FarPoint.Win.Spread
 
         ''' <summary>Makes a cell active; extend=True keeps the anchor and moves only the lead.</summary>
         Friend Sub SetActiveCell(row As Integer, column As Integer, extend As Boolean)
-            _activeRow = row : _activeColumn = column
+            ActiveRowIndex = row : ActiveColumnIndex = column
             If Not extend Then
                 Models.Selection.AnchorRow = row : Models.Selection.AnchorColumn = column
             End If
@@ -304,7 +280,7 @@ Namespace FarPoint.Win.Spread
         End Property
     End Class
 
-    ''' <summary>sheet.Cells(row, column) or sheet.Cells.Get(row, column).</summary>
+    ''' <summary>sheet.Cells(row, column).</summary>
     Public Class Cells
         Private ReadOnly _sheet As SheetView
         Friend Sub New(sheet As SheetView)
@@ -316,10 +292,6 @@ Namespace FarPoint.Win.Spread
                 Return New Cell(_sheet, row, column)
             End Get
         End Property
-
-        Public Function [Get](row As Integer, column As Integer) As Cell
-            Return New Cell(_sheet, row, column)
-        End Function
     End Class
 
     ''' <summary>The sheet's rows; Count is RowCount.</summary>
@@ -360,23 +332,12 @@ Namespace FarPoint.Win.Spread
             If index >= _sheet.ColumnCount Then _sheet.ColumnCount = index + 1
             Return _sheet.ColumnAt(index)
         End Function
-
-        Default Public ReadOnly Property Item(index As Integer) As Column
-            Get
-                Return [Get](index)
-            End Get
-        End Property
     End Class
 
     ''' <summary>Settings shared by every cell of one column.</summary>
     Public Class Column
         Private ReadOnly _sheet As SheetView
         Private ReadOnly _index As Integer
-        Private _width As Single = SheetView.DefaultColumnWidth
-        Private _cellType As Global.FarPoint.Win.Spread.CellType.CellTypeBase
-        Private _hAlign As CellHorizontalAlignment
-        Private _vAlign As CellVerticalAlignment
-        Private _locked As Boolean
 
         Friend Sub New(sheet As SheetView, index As Integer)
             _sheet = sheet : _index = index
@@ -392,51 +353,13 @@ Namespace FarPoint.Win.Spread
             End Set
         End Property
 
-        Public Property Width As Single
-            Get
-                Return _width
-            End Get
-            Set(value As Single)
-                _width = Math.Max(0, value) : _sheet.Changed()
-            End Set
-        End Property
-
+        ' Changes to these show at the control's next repaint (any cell change or EndInit repaints).
+        Public Property Width As Single = SheetView.DefaultColumnWidth
         Public Property HorizontalAlignment As CellHorizontalAlignment
-            Get
-                Return _hAlign
-            End Get
-            Set(value As CellHorizontalAlignment)
-                _hAlign = value : _sheet.Changed()
-            End Set
-        End Property
-
         Public Property VerticalAlignment As CellVerticalAlignment
-            Get
-                Return _vAlign
-            End Get
-            Set(value As CellVerticalAlignment)
-                _vAlign = value : _sheet.Changed()
-            End Set
-        End Property
-
         Public Property CellType As Global.FarPoint.Win.Spread.CellType.CellTypeBase
-            Get
-                Return _cellType
-            End Get
-            Set(value As Global.FarPoint.Win.Spread.CellType.CellTypeBase)
-                _cellType = value : _sheet.Changed()
-            End Set
-        End Property
-
         ''' <summary>Locks the column's cells against editing, unless a cell sets its own Locked.</summary>
         Public Property Locked As Boolean
-            Get
-                Return _locked
-            End Get
-            Set(value As Boolean)
-                _locked = value : _sheet.Changed()
-            End Set
-        End Property
     End Class
 
     ''' <summary>The header band over the columns (one row).</summary>
@@ -472,15 +395,6 @@ Namespace FarPoint.Win.Spread
             End Get
             Set(v As Object)
                 _sheet.SetHeaderValue(_row, _column, v)
-            End Set
-        End Property
-
-        Public Property Text As String
-            Get
-                Return SheetView.ValueToText(Value)
-            End Get
-            Set(v As String)
-                Value = v
             End Set
         End Property
     End Class

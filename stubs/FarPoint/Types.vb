@@ -30,18 +30,13 @@ Namespace FarPoint.Win.Spread
     Public Class CellClickEventArgs
         Inherits EventArgs
 
-        Public Sub New(row As Integer, column As Integer, button As MouseButtons, x As Integer, y As Integer)
-            Me.Row = row : Me.Column = column : Me.Button = button : Me.X = x : Me.Y = y
+        Public Sub New(row As Integer, column As Integer)
+            Me.Row = row : Me.Column = column
         End Sub
 
         Public ReadOnly Property Row As Integer
         Public ReadOnly Property Column As Integer
-        Public ReadOnly Property Button As MouseButtons
-        Public ReadOnly Property X As Integer
-        Public ReadOnly Property Y As Integer
     End Class
-
-    Public Delegate Sub CellClickEventHandler(sender As Object, e As CellClickEventArgs)
 
 End Namespace
 

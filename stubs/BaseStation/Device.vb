@@ -1,0 +1,419 @@
+' Stand-in for the wireless base station and its wireless gauges (a device), written from the
+' program's own code: this file holds the base's state, cuts the byte stream the program writes into
+' commands and byte blocks, answers the base commands and runs the operator's commands.
+' Every reply layout cites the program code that reads it.
+Imports System.Globalization
+
+''' <summary>State of the one base station.</summary>
+Public Class BaseState
+    Public Kind As String             ' usb, micro, legacy, gageway
+    Public Model As String, FwVer As String, FwDate As String, Serial As String, Description As String
+    Public Id As String = "BS0417"    ' six characters: Convert_szbaseID / Convert_MC_USB_Base_ID send six
+    Public NetId As String = "00-13-A2-00-41-5B-7C-2D"  ' 16 hex digits: Convert_UC_Des_addr_Base
+    Public Pan As String = "1A2B"     ' four hex digits: UpdateBaseUnit* read two bytes from it
+    Public HomeChannel As Integer = 15   ' the stored channel the settings reply shows ("<#B" sets it)
+    Public ActiveChannel As Integer = 15 ' the channel the radio is on now ("<#C" sets it)
+    Public Format As String = "F05"   ' global output format ("<@F05")
+    Public Setup As Boolean           ' "<RS" setup mode, "<RN" normal mode
+    Public SavedCount As Integer      ' "<W" writes the settings
+End Class
+
+Public Class Device
+    Public Const DetectionChannel As Integer = 14   ' "<#C14" 'Set it to wireless Detection Mode (frmSearch.3)
+    Public ReadOnly B As New BaseState
+    Public ReadOnly Gauges As New List(Of Gauge)
+    Private ReadOnly ReplyDelay As Integer
+    Private ReadOnly Buf As New List(Of Byte)
+    Private ReadOnly BufLock As New Object
+    Private LastRx As DateTime = DateTime.MinValue
+    Private Const IdleMs As Integer = 80
+    Private Shared ReadOnly Inv As CultureInfo = CultureInfo.InvariantCulture
+
+    Public Sub New(kind As String, delay As Integer)
+        ReplyDelay = delay
+        B.Kind = kind
+        B.FwVer = "3.21" : B.FwDate = "2018-06-14"
+        Select Case kind
+            Case "usb"
+                B.Model = "MC-USB-2400" : B.Serial = "MC-USB-00417" : B.Description = "MobileCollect USB Base"
+            Case "micro"
+                B.Model = "MC-MIB-2400" : B.Serial = "MC-MIB-00211" : B.Description = "MobileCollect USB MicroBase"
+            Case "legacy"
+                B.Model = "MC-2400" : B.Serial = "WB-00098" : B.Description = "MobileCollect USB Base legacy radio"
+            Case Else
+                B.Model = "GW-TX1" : B.Serial = "TX1-00052" : B.Description = "GageWay Wireless TX-1"
+                B.FwVer = "1.08" : B.FwDate = "2011-09-30"
+        End Select
+        MakeGauges()
+    End Sub
+
+#Region "Replies about the base"
+    ''' <summary>A settings line "Caption......value": the program keeps the text after the last ".."
+    ''' and trims it (UpdateBaseUnit, UpdateBaseUnit_Mobile_Collect, UpdateWirelessUnit).</summary>
+    Public Shared Function Fld(caption As String, value As String) As String
+        Return caption.PadRight(22, "."c) & value
+    End Function
+
+    ''' <summary>The reply to "&lt;*" (after "&lt;RS"). Lines end in CR alone: every reader splits on
+    ''' CR (frmSearch.2 UpdateBaseUnit, frmSearch.3 UpdateBaseUnit_Mobile_Collect).</summary>
+    Public Function SettingsReply() As String
+        Dim L As New List(Of String)
+        If B.Kind = "gageway" Then
+            ' UpdateBaseUnit (frmSearch.2): text must contain "GageWay Wireless" (frmSearch.3 F2 scan,
+            ' frmSearch.SerialPortCOMControl); fields 3 model, 4 version, 5 date, 6 serial, 8 mode,
+            ' 10 description, 14 base ID, 15 network ID, 16 PAN ID, 17 RF channel; at least 18 lines.
+            L.Add("GageWay Wireless Base Station")           '0
+            L.Add("------------------------------")          '1
+            L.Add("Settings Review")                         '2
+            L.Add(Fld("Model Number", B.Model))              '3
+            L.Add(Fld("Firmware Version", B.FwVer))          '4
+            L.Add(Fld("Firmware Date", B.FwDate))            '5
+            L.Add(Fld("Serial Number", B.Serial))            '6
+            L.Add(Fld("Hardware Revision", "C"))             '7
+            L.Add(Fld("Operation Mode", If(B.Setup, "Setup", "Normal")))  '8
+            L.Add(Fld("Output Format", B.Format))            '9
+            L.Add(Fld("Description", B.Description))         '10
+            L.Add(Fld("Baud Rate", "9600"))                  '11
+            L.Add(Fld("Active RF Channel", B.ActiveChannel.ToString(Inv)))  '12
+            L.Add(Fld("Associated Gauges", AssociatedCount().ToString(Inv))) '13
+            L.Add(Fld("Base ID", B.Id))                      '14
+            L.Add(Fld("Network ID", B.NetId))                '15
+            L.Add(Fld("PAN ID", B.Pan))                      '16
+            L.Add(Fld("RF Channel", B.HomeChannel.ToString(Inv)))  '17
+            L.Add(Fld("Settings Saved", B.SavedCount.ToString(Inv))) '18
+            L.Add("End of Settings")                         '19
+        Else
+            ' UpdateBaseUnit_Mobile_Collect (frmSearch.3): text must contain "MobileCollect USB Base" or
+            ' "MobileCollect USB MicroBase"; 26 lines: IDs at 20..23, 27 lines: one more line before
+            ' them, IDs at 21..24; fields 3 model, 4 version, 5 date, 6 serial (MC-USB/MC-MIB picks the
+            ' USB association path, frmSearch.3/.4), 8 mode, 10 description (StartsWith
+            ' "MobileCollect USB Base" is tested in UpdateGrid). The same indices feed
+            ' MC_USB_WirelessArray_Parse (Send_Paramaters_To_Mobile_Device), so the channel is decimal.
+            L.Add("EVDARIA Wireless Base Station")           '0
+            L.Add("------------------------------")          '1
+            L.Add("Settings Review")                         '2
+            L.Add(Fld("Model Number", B.Model))              '3
+            L.Add(Fld("Firmware Version", B.FwVer))          '4
+            L.Add(Fld("Firmware Date", B.FwDate))            '5
+            L.Add(Fld("Serial Number", B.Serial))            '6
+            L.Add(Fld("Hardware Revision", "C"))             '7
+            L.Add(Fld("Operation Mode", If(B.Setup, "Setup", "Normal")))  '8
+            L.Add(Fld("Radio", "802.15.4 2.4GHz"))           '9
+            L.Add(Fld("Description", B.Description))         '10
+            L.Add(Fld("Output Format", B.Format))            '11
+            L.Add(Fld("Verbose", "ON"))                      '12
+            L.Add(Fld("Baud Rate", "9600"))                  '13
+            L.Add(Fld("Data Bits", "8"))                     '14
+            L.Add(Fld("Parity", "None"))                     '15
+            L.Add(Fld("Stop Bits", "1"))                     '16
+            L.Add(Fld("Handshake", "None"))                  '17
+            L.Add(Fld("Settings Saved", B.SavedCount.ToString(Inv)))  '18
+            L.Add(Fld("Active RF Channel", B.ActiveChannel.ToString(Inv))) '19
+            If B.Kind = "micro" Then L.Add(Fld("Max Gauges", "16"))       '20 (27-line form only)
+            L.Add(Fld("Base ID", B.Id))                      '20 / 21
+            L.Add(Fld("Network ID", B.NetId))                '21 / 22
+            L.Add(Fld("PAN ID", B.Pan))                      '22 / 23
+            L.Add(Fld("RF Channel", B.HomeChannel.ToString(Inv)))  '23 / 24
+            L.Add(Fld("Associated Gauges", AssociatedCount().ToString(Inv))) '24 / 25
+            L.Add("End of Settings")                         '25 / 26
+        End If
+        Return String.Join(vbCr, L) & vbCr
+    End Function
+
+    Private Function AssociatedCount() As Integer
+        Return Gauges.Where(Function(g) g.BaseId = B.Id).Count()
+    End Function
+
+    ''' <summary>"&lt;#C n": the radio goes to channel n. UpdateGrid (frmSearch.5) reads a reply of 2
+    ''' or 3 lines as "the RF Channel was changed" (Changed_Channel_Received), and a 2-line prefix
+    ''' before an INFO reply is what its 22-line branch strips (UpdateWirelessUnit sends "&lt;#C"
+    ''' then INFO). So a real change answers 2 lines; the same channel again answers nothing, which
+    ''' keeps the double-click INFO read (GridSpread_CellDoubleClick, unshifted indices) clean.</summary>
+    Private Sub SetActiveChannel(ch As Integer)
+        If ch = B.ActiveChannel Then
+            Log("SET", "active channel stays " & ch & " (no reply)")
+            Return
+        End If
+        Log("SET", "active channel " & B.ActiveChannel & " -> " & ch)
+        B.ActiveChannel = ch
+        Reply("RF CHANNEL CHANGED" & vbCr & Fld("RF Channel", ch.ToString(Inv)) & vbCr, "channel ack (2 lines)")
+    End Sub
+#End Region
+
+#Region "Cutting the byte stream"
+    Public Sub Feed(data() As Byte, n As Integer)
+        SyncLock BufLock
+            For k = 0 To n - 1 : Buf.Add(data(k)) : Next
+            LastRx = DateTime.Now
+            Monitor.PulseAll(BufLock)
+        End SyncLock
+    End Sub
+
+    Private Enum TokKind
+        Skip
+        Command
+        McBlock
+        RadioBlock
+        Unknown
+    End Enum
+
+    ''' <summary>Takes tokens off the buffer and handles them. A token that may still grow (digits of
+    ''' "&lt;#C", a block whose end is unknown) waits until IdleMs pass without new bytes.</summary>
+    Public Sub ParseLoop()
+        Do
+            Dim kind As TokKind, tok() As Byte = Nothing
+            SyncLock BufLock
+                Do
+                    While Buf.Count = 0 : Monitor.Wait(BufLock) : End While
+                    Dim final = (DateTime.Now - LastRx).TotalMilliseconds >= IdleMs
+                    Dim n = Cut(final, kind)
+                    If n > 0 Then
+                        tok = Buf.GetRange(0, n).ToArray() : Buf.RemoveRange(0, n)
+                        Exit Do
+                    End If
+                    Monitor.Wait(BufLock, IdleMs \ 2)
+                Loop
+            End SyncLock
+            Try
+                Handle(kind, tok)
+            Catch ex As Exception
+                Log("ERR", "while handling " & Show(tok) & ": " & ex.ToString())
+            End Try
+        Loop
+    End Sub
+
+    Private Function At(k As Integer) As Integer
+        Return If(k < Buf.Count, CInt(Buf(k)), -1)
+    End Function
+
+    Private Function IsMcBlockAt(k As Integer) As Boolean
+        ' Build_Configuration_Message_Structure_MC_USB: "a", header, description, PAN (2), network ID
+        ' (8), four zeros, "m" at offset 17; 86 bytes written at once (frmSearch.3 / .4).
+        Return At(k) = &H61 AndAlso At(k + 17) = &H6D AndAlso k + 86 <= Buf.Count
+    End Function
+
+    Private Function IsRadioBlockAt(k As Integer) As Boolean
+        ' Build_Configuration_Data_structure: 7E 00 4B 00 6D...; Build_900Mhz_Radio_struture: 7E 00 4E 10 6D...
+        Return At(k) = &H7E AndAlso At(k + 1) = 0 AndAlso (At(k + 2) = &H4B OrElse At(k + 2) = &H4E)
+    End Function
+
+    ''' <summary>First index after start where another token plainly begins.</summary>
+    Private Function NextBoundary(start As Integer, stopAtNewline As Boolean) As Integer
+        For k = start To Buf.Count - 1
+            If Buf(k) = AscW("<"c) OrElse IsRadioBlockAt(k) OrElse IsMcBlockAt(k) Then Return k
+            If stopAtNewline AndAlso (Buf(k) = 13 OrElse Buf(k) = 10) Then Return k
+        Next
+        Return -1
+    End Function
+
+    Private Function IsDigit(k As Integer) As Boolean
+        Return At(k) >= AscW("0"c) AndAlso At(k) <= AscW("9"c)
+    End Function
+
+    ''' <summary>How many bytes at the front make one token (0: wait for more).</summary>
+    Private Function Cut(final As Boolean, ByRef kind As TokKind) As Integer
+        Dim c = At(0)
+        If c = 13 OrElse c = 10 OrElse c = 32 OrElse c = 0 Then kind = TokKind.Skip : Return 1
+        If IsMcBlockAt(0) Then kind = TokKind.McBlock : Return 86
+        If c = &H61 AndAlso Not final AndAlso Buf.Count < 86 Then Return 0
+        If IsRadioBlockAt(0) Then
+            ' Its length grows with escapes (convert_To_Byte), so it ends when the line goes quiet.
+            kind = TokKind.RadioBlock
+            If Not final Then Return 0
+            Return Buf.Count
+        End If
+        If c = AscW("<"c) Then
+            kind = TokKind.Command
+            Dim c1 = At(1)
+            If c1 < 0 Then Return If(final, 1, 0)
+            Select Case ChrW(c1)
+                Case "R"c
+                    If At(2) < 0 AndAlso Not final Then Return 0
+                    If At(2) = AscW("S"c) OrElse At(2) = AscW("N"c) Then Return 3
+                Case "W"c, "*"c
+                    Return 2
+                Case "#"c
+                    If At(2) < 0 AndAlso Not final Then Return 0
+                    If At(2) = AscW("C"c) OrElse At(2) = AscW("B"c) Then
+                        Dim k = 3
+                        While IsDigit(k) : k += 1 : End While
+                        If k >= Buf.Count AndAlso Not final Then Return 0
+                        Return k
+                    End If
+                Case "@"c
+                    If At(2) < 0 AndAlso Not final Then Return 0
+                    If At(2) = AscW("F"c) Then
+                        Dim k = 3
+                        While IsDigit(k) AndAlso k < 5 : k += 1 : End While
+                        If k < 5 AndAlso k >= Buf.Count AndAlso Not final Then Return 0
+                        Return k
+                    End If
+                    If At(2) = AscW(":"c) Then
+                        ' "<@:L" + address + length digits + "<" + body + ">" (EditGages*, frmSearch.2)
+                        Dim inner = -1, close = -1
+                        For k = 3 To Buf.Count - 1
+                            If inner < 0 AndAlso Buf(k) = AscW("<"c) Then inner = k : Continue For
+                            If inner >= 0 AndAlso Buf(k) = AscW(">"c) Then close = k : Exit For
+                        Next
+                        If close > 0 Then Return close + 1
+                        If Not final Then Return 0
+                    End If
+            End Select
+            ' Some other "<..." text: up to the next "<", block, line end, or quiet line.
+            kind = TokKind.Unknown
+            Dim e2 = NextBoundary(1, True)
+            If e2 > 0 Then Return e2
+            Return If(final, Buf.Count, 0)
+        End If
+        kind = TokKind.Unknown
+        Dim e3 = NextBoundary(1, False)
+        If e3 > 0 Then Return e3
+        Return If(final, Buf.Count, 0)
+    End Function
+#End Region
+
+#Region "Handling what was received"
+    Public Shared Function Hex(b() As Byte) As String
+        Return String.Join(" ", b.Select(Function(x) x.ToString("X2", Inv)))
+    End Function
+
+    ''' <summary>Text as received, with control bytes shown as &lt;XX&gt;.</summary>
+    Public Shared Function Show(b() As Byte) As String
+        If b Is Nothing Then Return ""
+        Dim sb As New StringBuilder
+        For Each x In b
+            If x >= 32 AndAlso x < 127 Then sb.Append(ChrW(x)) Else sb.Append("<" & x.ToString("X2", Inv) & ">")
+        Next
+        Return sb.ToString()
+    End Function
+
+    Public Shared Function Esc(s As String) As String
+        Return s.Replace(vbCr, "\r").Replace(vbLf, "\n").Replace(ChrW(6), "<ACK>")
+    End Function
+
+    Private Sub Handle(kind As TokKind, tok() As Byte)
+        Select Case kind
+            Case TokKind.Skip
+                Return
+            Case TokKind.Command
+                Dim s = Encoding.ASCII.GetString(tok)
+                Log("RX", s)
+                BaseCommand(s)
+            Case TokKind.McBlock
+                Log("RXB", tok.Length & " bytes: " & Hex(tok))
+                ApplyMcBlock(tok)
+            Case TokKind.RadioBlock
+                Log("RXB", tok.Length & " bytes: " & Hex(tok))
+                ApplyRadioBlock(tok)
+            Case TokKind.Unknown
+                Log("RXB", tok.Length & " bytes: " & Hex(tok) & "  [" & Show(tok) & "]")
+                UnknownBytes(tok)
+        End Select
+    End Sub
+
+    Private Sub BaseCommand(s As String)
+        If s = "<RS" Then
+            B.Setup = True : Log("SET", "base in setup mode (no reply)")
+        ElseIf s = "<RN" Then
+            B.Setup = False : Log("SET", "base in normal mode (no reply)")
+        ElseIf s = "<W" Then
+            B.SavedCount += 1 : Log("SET", "settings written (" & B.SavedCount & "), no reply")
+        ElseIf s = "<*" Then
+            Reply(SettingsReply(), "settings (" & If(B.Kind = "gageway", 20, If(B.Kind = "micro", 27, 26)) & " lines)")
+        ElseIf s.StartsWith("<#C", StringComparison.Ordinal) OrElse s.StartsWith("<#B", StringComparison.Ordinal) Then
+            Dim digits = s.Substring(3)
+            If digits = "" Then Log("SET", "channel command without a number: ignored") : Return
+            Dim ch = Integer.Parse(digits, Inv)
+            If s(2) = "B"c Then
+                ' " <#B" & RF_Selected (frmSearch.3 F2 scan after a channel change): the stored channel.
+                ' Silent: the scan then sends "<RS" "<*" and needs exactly the settings lines.
+                Log("SET", "stored channel " & B.HomeChannel & " -> " & ch & ", active " & B.ActiveChannel & " -> " & ch & " (no reply)")
+                B.HomeChannel = ch : B.ActiveChannel = ch
+            Else
+                SetActiveChannel(ch)
+            End If
+        ElseIf s.StartsWith("<@F", StringComparison.Ordinal) Then
+            ' btnChangeOutputFormat_Click: "<@F00", "<@F05", "<@F06". One line back: UpdateGrid's
+            ' 1-line branch ("<ACK>").
+            Dim f = "F" & s.Substring(3)
+            Log("SET", "output format " & B.Format & " -> " & f)
+            B.Format = f
+            Reply(ChrW(6) & vbCr, "ack")
+        ElseIf s.StartsWith("<@:", StringComparison.Ordinal) Then
+            GaugeCommand(s)
+        End If
+    End Sub
+
+    ''' <summary>Writes a reply after the reply delay and logs it.</summary>
+    Public Sub Reply(text As String, what As String)
+        If ReplyDelay > 0 Then Thread.Sleep(ReplyDelay)
+        PortWrite(Encoding.ASCII.GetBytes(text))
+        Log("TX", what & ": " & Esc(text))
+    End Sub
+#End Region
+
+#Region "Operator"
+    Public Sub Operate(line As String)
+        line = line.Trim()
+        If line = "" OrElse line.StartsWith("#", StringComparison.Ordinal) Then Return
+        Log("OP", line)
+        Dim w = line.Split(New Char() {" "c}, StringSplitOptions.RemoveEmptyEntries)
+        Try
+            Select Case w(0).ToLowerInvariant()
+                Case "help"
+                    Log("INFO", "press ID | report ID | reading ID | set channel N | set active N | set format F05 | " &
+                        "set pan XXXX | set id XXXXXX | set netid XX-..-XX | set mode setup|normal | " &
+                        "set ID FIELD VALUE (reading A[,B] battery channel pan baseid basenet label awake fault calibrated config timeout) | " &
+                        "gauges | show | send TEXT (\r \n \xHH) | quit")
+                Case "press", "report", "reading"
+                    Dim g = FindGauge(w(1))
+                    If g Is Nothing Then Log("ERR", "no gauge " & w(1)) : Return
+                    Press(g, w(0).ToLowerInvariant())
+                Case "set"
+                    SetCommand(w)
+                Case "gauges", "show"
+                    ShowState()
+                Case "send"
+                    Dim t = line.Substring(4).Trim().Replace("\r", vbCr).Replace("\n", vbLf)
+                    t = System.Text.RegularExpressions.Regex.Replace(t, "\\x([0-9A-Fa-f]{2})", Function(m) ChrW(Convert.ToInt32(m.Groups(1).Value, 16)).ToString())
+                    Reply(t, "operator send")
+                Case "quit", "exit"
+                    Running = False
+                Case Else
+                    Log("ERR", "unknown operator command (try help)")
+            End Select
+        Catch ex As Exception
+            Log("ERR", "operator command failed: " & ex.Message)
+        End Try
+    End Sub
+
+    Private Sub SetCommand(w() As String)
+        Dim what = w(1).ToLowerInvariant()
+        Dim v = If(w.Length > 2, String.Join(" ", w.Skip(2)), "")
+        Select Case what
+            Case "channel" : B.HomeChannel = Integer.Parse(v, Inv) : B.ActiveChannel = B.HomeChannel
+            Case "active" : B.ActiveChannel = Integer.Parse(v, Inv)
+            Case "format" : B.Format = v.ToUpperInvariant()
+            Case "pan" : B.Pan = v.ToUpperInvariant()
+            Case "id" : B.Id = v
+            Case "netid" : B.NetId = v.ToUpperInvariant()
+            Case "mode" : B.Setup = v.ToLowerInvariant().StartsWith("s", StringComparison.Ordinal)
+            Case Else
+                Dim g = FindGauge(w(1))
+                If g Is Nothing Then Log("ERR", "no base field or gauge " & w(1)) : Return
+                SetGauge(g, w(2).ToLowerInvariant(), String.Join(" ", w.Skip(3)))
+                Return
+        End Select
+        Log("SET", "base " & what & " = " & v)
+    End Sub
+
+    Public Sub ShowState()
+        Log("STAT", "base kind=" & B.Kind & " model=" & B.Model & " serial=" & B.Serial & " id=" & B.Id & " net=" & B.NetId &
+            " pan=" & B.Pan & " channel=" & B.HomeChannel & " active=" & B.ActiveChannel & " format=" & B.Format &
+            " mode=" & If(B.Setup, "setup", "normal"))
+        For Each g In Gauges
+            Log("STAT", g.Describe())
+        Next
+    End Sub
+#End Region
+End Class
