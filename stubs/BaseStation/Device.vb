@@ -18,7 +18,7 @@ Public Class BaseState
     Public SavedCount As Integer      ' "<W" writes the settings
 End Class
 
-Public Class Device
+Partial Public Class Device
     Public Const DetectionChannel As Integer = 14   ' "<#C14" 'Set it to wireless Detection Mode (frmSearch.3)
     Public ReadOnly B As New BaseState
     Public ReadOnly Gauges As New List(Of Gauge)

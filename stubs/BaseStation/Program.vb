@@ -26,7 +26,7 @@ Module Program
 
     ''' <summary>One log line: time, a tag (RX, TX, OP, SET, ...) and the text.</summary>
     Public Sub Log(tag As String, text As String)
-        Dim line = DateTime.Now.ToString("HH:mm:ss.fff", CultureInfo.InvariantCulture) & " " & tag.PadRight(4) & text
+        Dim line = DateTime.Now.ToString("HH:mm:ss.fff", CultureInfo.InvariantCulture) & " " & tag.PadRight(5) & text
         SyncLock LogLock
             If LogWriter IsNot Nothing Then LogWriter.WriteLine(line) : LogWriter.Flush()
             Console.WriteLine(line)
@@ -63,7 +63,7 @@ Module Program
         If kind = "mc" Then kind = "usb"
         If Not {"usb", "micro", "legacy", "gageway"}.Contains(kind) Then Console.Error.WriteLine("unknown kind " & kind) : Return 2
 
-        LogWriter = New StreamWriter(logPath, True, Encoding.UTF8)
+        LogWriter = New StreamWriter(logPath, True, New UTF8Encoding(False))
         Dev = New Device(kind, delay)
         Port = New FileStream(portPath, FileMode.Open, FileAccess.ReadWrite, FileShare.ReadWrite, 1)
         Log("INFO", "base station stand-in started: kind=" & kind & " port=" & portPath & " log=" & logPath &
