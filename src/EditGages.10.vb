@@ -168,12 +168,12 @@ Partial Public Class EditGages
     Private Sub cmbForce_SelectedValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbForce.SelectedValueChanged
 
         ' Any other text leaves both flags unchanged, so the last recognised unit stays in effect.
-        If cmbForce.Text = "Newtons" Then
+        If cmbForce.Text = "Newtons(m)" Then
 
             GWHIZ_ForceNewtons = True
             GWHIZForceLbf = False
 
-        ElseIf cmbForce.Text = "Lbf" Then
+        ElseIf cmbForce.Text = "Lbf(e)" Then
 
             GWHIZ_ForceNewtons = False
             GWHIZForceLbf = True
@@ -188,19 +188,19 @@ Partial Public Class EditGages
 
         ' A recognised choice sets exactly one of the three flags; any other text leaves all three
         ' as they were.
-        If cmbParameters.Text = "Velocity" Then
+        If cmbParameters.Text = "Velocity(v)" Then
 
             GWHIZ_ParametersVel = True
             GWHIZParameterForce = False
             GWHIZParametersWork = False
 
-        ElseIf cmbParameters.Text = "Force" Then
+        ElseIf cmbParameters.Text = "Force(f)" Then
 
             GWHIZ_ParametersVel = False
             GWHIZParameterForce = True
             GWHIZParametersWork = False
 
-        ElseIf cmbParameters.Text = "Work" Then
+        ElseIf cmbParameters.Text = "Work(w)" Then
 
             GWHIZ_ParametersVel = False
             GWHIZParameterForce = False
@@ -212,12 +212,12 @@ Partial Public Class EditGages
 
     Private Sub cmbVelunits_SelectedValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbVelunits.SelectedValueChanged
 
-        If cmbVelunits.Text = "m/sec" Then
+        If cmbVelunits.Text = "m/sec(m)" Then
 
             GWHIZ_VelMeters = True
             GWHIZVelFps = False
 
-        ElseIf cmbVelunits.Text = "fps" Then
+        ElseIf cmbVelunits.Text = "fps(e)" Then
 
             GWHIZ_VelMeters = False
             GWHIZVelFps = True

@@ -18,7 +18,7 @@ Partial Public Class EditGages
     Private Sub LoadGaugeInformation()
         ' Load menu based on gauge type selected
         Dim count, binaryToDecimalConversion As Integer
-        Dim loop1, loop2 As Byte
+        Dim loop1 As Byte, loop2 As Integer
         Dim cnvrtBin2Dec As String
         Try
 
@@ -56,7 +56,7 @@ Partial Public Class EditGages
                     ' Each pass tests one bit with the mask in loop2 (1, 2, 4, ...) and stores 0
                     ' or 1 at the same index. For 65 (binary 01000001), indexes 0 and 6 get 1 and
                     ' the rest get 0.
-                    While Err.Number = 0
+                    While loop2 <= 128
                         ' Determine Binary Value for the 8 bits.
                         'reset the string (for the next byte ie iByte2)
                         cnvrtBin2Dec = String.Empty
@@ -73,8 +73,8 @@ Partial Public Class EditGages
                             binaryToDecimalConversion = CInt(cnvrtBin2Dec)
                             ConfigurationByteArray(count) = binaryToDecimalConversion
                         End If
-                        ' Doubling moves the mask to the next bit. loop2 is a Byte, so it can only
-                        ' hold masks up to 128.
+                        ' Doubling moves the mask to the next bit; the loop ends after the mask 128,
+                        ' so the eight bits are read.
                         loop2 = loop2 + loop2
                         count = count + 1
                     End While
@@ -183,7 +183,7 @@ Partial Public Class EditGages
 
                     loop2 = 1
                     cnvrtBin2Dec = ""
-                    While Err.Number = 0
+                    While loop2 <= 128
                         ' Determine Binary Value for the 8 bits.
                         'reset the string (for the next byte ie iByte2)
                         cnvrtBin2Dec = String.Empty
@@ -263,7 +263,7 @@ Partial Public Class EditGages
 
                     loop2 = 1
                     cnvrtBin2Dec = ""
-                    While Err.Number = 0
+                    While loop2 <= 128
                         ' Determine Binary Value for the 8 bits.
                         'reset the string (for the next byte ie iByte2)
                         cnvrtBin2Dec = String.Empty
@@ -350,7 +350,7 @@ Partial Public Class EditGages
 
                     loop2 = 1
                     cnvrtBin2Dec = ""
-                    While Err.Number = 0
+                    While loop2 <= 128
                         ' Determine Binary Value for the 8 bits.
                         'reset the string (for the next byte ie iByte2)
                         cnvrtBin2Dec = String.Empty
@@ -462,7 +462,7 @@ Partial Public Class EditGages
                     loop1 = CByte(Module1.wirelessArray(6))
                     loop2 = 1
                     cnvrtBin2Dec = ""
-                    While Err.Number = 0
+                    While loop2 <= 128
                         ' Determine Binary Value for the 8 bits.
                         'reset the string (for the next byte ie iByte2)
                         cnvrtBin2Dec = String.Empty

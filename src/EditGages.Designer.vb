@@ -1893,6 +1893,7 @@ Partial Class EditGages
         TipAppearance1.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         TipAppearance1.ForeColor = System.Drawing.SystemColors.InfoText
         Me.GridSpread.TextTipAppearance = TipAppearance1
+        Me.GridSpread.ContextMenuStrip = Me.ContextMenuStrip1
         '
         'gridGages
         '

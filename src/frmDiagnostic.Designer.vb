@@ -27,7 +27,6 @@ Partial Class frmDiagnostic
         Me.btnSend.Location = New System.Drawing.Point(397, 321)
         Me.btnSend.Size = New System.Drawing.Size(75, 25)
         Me.btnSend.Text = "Send"
-        Me.tmrRead.Enabled = True
         Me.tmrRead.Interval = 500
         Me.AcceptButton = Me.btnSend
         Me.ClientSize = New System.Drawing.Size(484, 355)

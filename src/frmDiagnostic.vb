@@ -9,6 +9,10 @@ Public Class frmDiagnostic
         Return frmSearch.serialCOMDiscover
     End Function
 
+    Private Sub frmDiagnostic_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        tmrRead.Start()
+    End Sub
+
     Private Sub tmrRead_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles tmrRead.Tick
         If IsNothing(Port) OrElse Not Port.IsOpen Then Exit Sub
         Dim Received As String = Port.ReadExisting()

@@ -494,13 +494,10 @@ Partial Class frmSearch
         Me.TabBaseSetup.Controls.Add(Me.Panel1)
         Me.TabBaseSetup.Controls.Add(Me.grpCommunicationProtocol)
         Me.TabBaseSetup.Controls.Add(Me.grpBaseStation)
-        Me.ErrorProvider1.SetError(Me.TabBaseSetup, resources.GetString("TabBaseSetup.Error"))
         Me.TabBaseSetup.Font = Nothing
         Me.HelpProvider1.SetHelpKeyword(Me.TabBaseSetup, Nothing)
         Me.HelpProvider1.SetHelpNavigator(Me.TabBaseSetup, CType(resources.GetObject("TabBaseSetup.HelpNavigator"), System.Windows.Forms.HelpNavigator))
         Me.HelpProvider1.SetHelpString(Me.TabBaseSetup, Nothing)
-        Me.ErrorProvider1.SetIconAlignment(Me.TabBaseSetup, CType(resources.GetObject("TabBaseSetup.IconAlignment"), System.Windows.Forms.ErrorIconAlignment))
-        Me.ErrorProvider1.SetIconPadding(Me.TabBaseSetup, CType(resources.GetObject("TabBaseSetup.IconPadding"), Integer))
         Me.TabBaseSetup.Name = "TabBaseSetup"
         Me.HelpProvider1.SetShowHelp(Me.TabBaseSetup, CType(resources.GetObject("TabBaseSetup.ShowHelp"), Boolean))
         Me.ToolTip1.SetToolTip(Me.TabBaseSetup, resources.GetString("TabBaseSetup.ToolTip"))
@@ -1434,13 +1431,10 @@ Partial Class frmSearch
         Me.TabWirelessSetup.Controls.Add(Me.lblAssociationStatus)
         Me.TabWirelessSetup.Controls.Add(Me.grpWirelessDeviceInformation)
         Me.TabWirelessSetup.Controls.Add(Me.GridSpread)
-        Me.ErrorProvider1.SetError(Me.TabWirelessSetup, resources.GetString("TabWirelessSetup.Error"))
         Me.TabWirelessSetup.Font = Nothing
         Me.HelpProvider1.SetHelpKeyword(Me.TabWirelessSetup, Nothing)
         Me.HelpProvider1.SetHelpNavigator(Me.TabWirelessSetup, CType(resources.GetObject("TabWirelessSetup.HelpNavigator"), System.Windows.Forms.HelpNavigator))
         Me.HelpProvider1.SetHelpString(Me.TabWirelessSetup, Nothing)
-        Me.ErrorProvider1.SetIconAlignment(Me.TabWirelessSetup, CType(resources.GetObject("TabWirelessSetup.IconAlignment"), System.Windows.Forms.ErrorIconAlignment))
-        Me.ErrorProvider1.SetIconPadding(Me.TabWirelessSetup, CType(resources.GetObject("TabWirelessSetup.IconPadding"), Integer))
         Me.TabWirelessSetup.Name = "TabWirelessSetup"
         Me.HelpProvider1.SetShowHelp(Me.TabWirelessSetup, CType(resources.GetObject("TabWirelessSetup.ShowHelp"), Boolean))
         Me.ToolTip1.SetToolTip(Me.TabWirelessSetup, resources.GetString("TabWirelessSetup.ToolTip"))

@@ -40,6 +40,14 @@ Public Module Ui
         If Failure IsNot Nothing Then Throw New Exception("On the UI thread: " & Failure.Message, Failure)
     End Sub
 
+    ''' <summary>Closes the windows an earlier test left open (call it on the UI thread).</summary>
+    Public Sub CloseAll()
+        For Each Open As Form In Application.OpenForms.Cast(Of Form).ToList()
+            Open.Close()
+            Open.Dispose()
+        Next
+    End Sub
+
     ''' <summary>Lets timers and repaints run for a while (call it on the UI thread).</summary>
     Public Sub Pump(ByVal Milliseconds As Integer)
         Dim Until As Date = Date.Now.AddMilliseconds(Milliseconds)

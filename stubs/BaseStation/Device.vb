@@ -6,7 +6,7 @@ Imports System.Globalization
 
 ''' <summary>State of the one base station.</summary>
 Public Class BaseState
-    Public Kind As String             ' usb, micro, legacy, gageway
+    Public Kind As String             ' usb, micro, mclegacy, gageway
     Public Model As String, FwVer As String, FwDate As String, Serial As String, Description As String
     Public Id As String = "BS0417"    ' six characters: Convert_szbaseID / Convert_MC_USB_Base_ID send six
     Public NetId As String = "00-13-A2-00-41-5B-7C-2D"  ' 16 hex digits: Convert_UC_Des_addr_Base
@@ -14,7 +14,10 @@ Public Class BaseState
     Public HomeChannel As Integer = 15   ' the stored channel the settings reply shows ("<#B" sets it)
     Public ActiveChannel As Integer = 15 ' the channel the radio is on now ("<#C" sets it)
     Public Format As String = "F05"   ' global output format ("<@F05")
+    Public ActivePan As String = "1A2B"  ' the PAN ID the radio uses now ("<#P" + two bytes sets it)
     Public Setup As Boolean           ' "<RS" setup mode, "<RN" normal mode
+    Public Verbose As Boolean         ' "<V"
+    Public PassThru As String = "OFF" ' "<PT" / "<33333" on, "<PTX>" off
     Public SavedCount As Integer      ' "<W" writes the settings
 End Class
 
@@ -38,7 +41,7 @@ Partial Public Class Device
                 B.Model = "MC-USB-2400" : B.Serial = "MC-USB-00417" : B.Description = "MobileCollect USB Base"
             Case "micro"
                 B.Model = "MC-MIB-2400" : B.Serial = "MC-MIB-00211" : B.Description = "MobileCollect USB MicroBase"
-            Case "legacy"
+            Case "mclegacy"
                 B.Model = "MC-2400" : B.Serial = "WB-00098" : B.Description = "MobileCollect USB Base legacy radio"
             Case Else
                 B.Model = "GW-TX1" : B.Serial = "TX1-00052" : B.Description = "GageWay Wireless TX-1"
@@ -73,7 +76,7 @@ Partial Public Class Device
             L.Add(Fld("Operation Mode", If(B.Setup, "Setup", "Normal")))  '8
             L.Add(Fld("Output Format", B.Format))            '9
             L.Add(Fld("Description", B.Description))         '10
-            L.Add(Fld("Baud Rate", "9600"))                  '11
+            L.Add(Fld("Active PAN ID", B.ActivePan))         '11
             L.Add(Fld("Active RF Channel", B.ActiveChannel.ToString(Inv)))  '12
             L.Add(Fld("Associated Gauges", AssociatedCount().ToString(Inv))) '13
             L.Add(Fld("Base ID", B.Id))                      '14
@@ -101,11 +104,11 @@ Partial Public Class Device
             L.Add(Fld("Radio", "802.15.4 2.4GHz"))           '9
             L.Add(Fld("Description", B.Description))         '10
             L.Add(Fld("Output Format", B.Format))            '11
-            L.Add(Fld("Verbose", "ON"))                      '12
-            L.Add(Fld("Baud Rate", "9600"))                  '13
-            L.Add(Fld("Data Bits", "8"))                     '14
-            L.Add(Fld("Parity", "None"))                     '15
-            L.Add(Fld("Stop Bits", "1"))                     '16
+            L.Add(Fld("Active PAN ID", B.ActivePan))         '12
+            L.Add(Fld("Verbose", If(B.Verbose, "ON", "OFF")))  '13
+            L.Add(Fld("Pass Through", B.PassThru))           '14
+            L.Add(Fld("Baud Rate", "9600"))                  '15
+            L.Add(Fld("Data Format", "8N1"))                 '16
             L.Add(Fld("Handshake", "None"))                  '17
             L.Add(Fld("Settings Saved", B.SavedCount.ToString(Inv)))  '18
             L.Add(Fld("Active RF Channel", B.ActiveChannel.ToString(Inv))) '19
@@ -230,10 +233,30 @@ Partial Public Class Device
                 Case "R"c
                     If At(2) < 0 AndAlso Not final Then Return 0
                     If At(2) = AscW("S"c) OrElse At(2) = AscW("N"c) Then Return 3
-                Case "W"c, "*"c
+                Case "W"c, "*"c, "V"c
                     Return 2
+                Case "P"c
+                    ' "<PT" pass-through on, "<PTX>" off (the lead's Send_Pass_Thru / Remove_Pass_Thru)
+                    If At(2) = AscW("T"c) Then
+                        If At(3) < 0 AndAlso Not final Then Return 0
+                        If At(3) = AscW("X"c) Then
+                            If At(4) < 0 AndAlso Not final Then Return 0
+                            Return If(At(4) = AscW(">"c), 5, 4)
+                        End If
+                        Return 3
+                    End If
+                    If At(2) < 0 AndAlso Not final Then Return 0
+                Case "3"c
+                    ' "<33333": MobileCollect USB pass-through (MC_USB_33333)
+                    If Buf.Count < 6 AndAlso Not final Then Return 0
+                    If Buf.Count >= 6 AndAlso Encoding.ASCII.GetString(Buf.GetRange(1, 5).ToArray()) = "33333" Then Return 6
                 Case "#"c
                     If At(2) < 0 AndAlso Not final Then Return 0
+                    If At(2) = AscW("P"c) Then
+                        ' "<#P" + two PAN ID bytes (Send_PAN_ID_Change + Send_*_PAN_ID_*_HEX)
+                        If Buf.Count < 5 AndAlso Not final Then Return 0
+                        Return Math.Min(5, Buf.Count)
+                    End If
                     If At(2) = AscW("C"c) OrElse At(2) = AscW("B"c) Then
                         Dim k = 3
                         While IsDigit(k) : k += 1 : End While
@@ -249,9 +272,12 @@ Partial Public Class Device
                         Return k
                     End If
                     If At(2) = AscW(":"c) Then
-                        ' "<@:L" + address + length digits + "<" + body + ">" (EditGages*, frmSearch.2)
+                        ' "<@:L" + address + length digits + "<" + body + ">" (EditGages*, frmSearch.2),
+                        ' or "<@:" + module ID + ">" with no inner "<": the indicator message of the
+                        ' association paths (StartID, module ID, FinishID).
                         Dim inner = -1, close = -1
                         For k = 3 To Buf.Count - 1
+                            If inner < 0 AndAlso Buf(k) = AscW(">"c) Then close = k : Exit For
                             If inner < 0 AndAlso Buf(k) = AscW("<"c) Then inner = k : Continue For
                             If inner >= 0 AndAlso Buf(k) = AscW(">"c) Then close = k : Exit For
                         Next
@@ -296,8 +322,8 @@ Partial Public Class Device
             Case TokKind.Skip
                 Return
             Case TokKind.Command
-                Dim s = Encoding.ASCII.GetString(tok)
-                Log("RX", s)
+                Dim s = Encoding.GetEncoding(28591).GetString(tok)
+                Log("RX", If(tok.All(Function(x) x >= 32 AndAlso x < 127), s, Show(tok) & "  (hex " & Hex(tok) & ")"))
                 BaseCommand(s)
             Case TokKind.McBlock
                 Log("RXB", tok.Length & " bytes: " & Hex(tok))
@@ -316,6 +342,17 @@ Partial Public Class Device
             B.Setup = True : Log("SET", "base in setup mode (no reply)")
         ElseIf s = "<RN" Then
             B.Setup = False : Log("SET", "base in normal mode (no reply)")
+        ElseIf s = "<V" Then
+            B.Verbose = True : Log("SET", "base verbose (no reply)")
+        ElseIf s = "<PT" OrElse s = "<33333" Then
+            B.PassThru = If(s = "<PT", "ON", "MC-USB") : Log("SET", "pass-through " & B.PassThru & " (no reply)")
+        ElseIf s.StartsWith("<PTX", StringComparison.Ordinal) Then
+            B.PassThru = "OFF" : Log("SET", "pass-through off (no reply)")
+        ElseIf s.StartsWith("<#P", StringComparison.Ordinal) Then
+            If s.Length < 5 Then Log("SET", "PAN change without two bytes: ignored") : Return
+            Dim pan = (AscW(s(3)) And &HFF).ToString("X2", Inv) & (AscW(s(4)) And &HFF).ToString("X2", Inv)
+            Log("SET", "active PAN ID " & B.ActivePan & " -> " & pan & " (no reply)")
+            B.ActivePan = pan
         ElseIf s = "<W" Then
             B.SavedCount += 1 : Log("SET", "settings written (" & B.SavedCount & "), no reply")
         ElseIf s = "<*" Then

@@ -31,7 +31,6 @@ Public Class Gauge
     Public Calibrated As Boolean = True
     Public CalAxis As String = ""    ' "", "A" (after <CAL>), "X", "Y" (TP)
     Public CalLowA As Double = Double.NaN, CalLowB As Double = Double.NaN
-    Public LastRemotePress As DateTime = DateTime.MinValue
     ' G-WHIZ
     Public ForceUnit As String = "m", VelUnit As String = "m", Param As String = "v", Desc As String = "1"
     Public DisplayFlags As String = "10100", SendFlags As String = "10010"
@@ -112,15 +111,17 @@ Partial Public Class Device
         Return Gauges.FirstOrDefault(Function(g) String.Equals(g.Id, id, StringComparison.OrdinalIgnoreCase))
     End Function
 
-    ''' <summary>The base hears a gauge when both are on one channel, or when it listens on the
-    ''' detection channel 14; 900 MHz gauges are on their own radio.</summary>
+    ''' <summary>The base hears a gauge when both use one channel and PAN ID, or when it listens on
+    ''' the detection channel 14; 900 MHz gauges are on their own radio.</summary>
     Private Function Heard(g As Gauge) As Boolean
-        Return g.Awake AndAlso (g.Radio900 OrElse B.ActiveChannel = DetectionChannel OrElse g.Channel = B.ActiveChannel)
+        Return g.Awake AndAlso (g.Radio900 OrElse B.ActiveChannel = DetectionChannel OrElse
+                                (g.Channel = B.ActiveChannel AndAlso g.Pan = B.ActivePan))
     End Function
 
     Private Function WhyNotHeard(g As Gauge) As String
         If Not g.Awake Then Return "gauge " & g.Id & " is not awake"
-        Return "gauge " & g.Id & " is on channel " & g.Channel & ", base radio on " & B.ActiveChannel & " (detection channel is " & DetectionChannel & ")"
+        Return "gauge " & g.Id & " is on channel " & g.Channel & " PAN " & g.Pan & ", base radio on channel " & B.ActiveChannel &
+               " PAN " & B.ActivePan & " (on the detection channel " & DetectionChannel & " it hears every gauge)"
     End Function
 
 #Region "Button report and readings"
@@ -279,7 +280,8 @@ Partial Public Class Device
     ''' against the gauges' IDs with or without the leading "L" of "&lt;@:L".</summary>
     Private Sub GaugeCommand(s As String)
         Dim inner = s.IndexOf("<"c, 1)
-        If Not s.StartsWith("<@:L", StringComparison.Ordinal) OrElse inner < 0 Then Log("ERR", "not a gauge command") : Return
+        If inner < 0 Then IndicatorMessage(s.Substring(3, s.Length - 4)) : Return
+        If Not s.StartsWith("<@:L", StringComparison.Ordinal) Then Log("ERR", "not a gauge command") : Return
         Dim head = s.Substring(4, inner - 4)
         Dim body = s.Substring(inner + 1, s.Length - inner - 2)
         Dim g As Gauge = Nothing, rest = ""
@@ -297,6 +299,18 @@ Partial Public Class Device
         Dim cmd = p(0).ToUpperInvariant()
         Dim arg = If(p.Length > 1, p(1), "")
         If g.IsGwhiz Then GwhizCommand(g, cmd, p, body) Else StandardCommand(g, cmd, arg, p)
+    End Sub
+
+    ''' <summary>"&lt;@:" + module ID + "&gt;" + CR LF / CR NUL (the lead's indicator StartID and
+    ''' FinishIDs): "simulate Gauge Button press" in the association and removal paths (frmSearch.3,
+    ''' frmSearch.4). The gauge sends one reading line in the output format; two of them before the
+    ''' 20-line INFO make the 22-line reply UpdateGrid strips by 2.</summary>
+    Private Sub IndicatorMessage(id As String)
+        Dim g = FindGauge(id)
+        If g Is Nothing AndAlso id.Length > 1 Then g = FindGauge(id.Substring(1))
+        If g Is Nothing Then Log("RF", "indicator message for '" & id & "': no such gauge") : Return
+        If Not Heard(g) Then Log("RF", "simulated button press not heard: " & WhyNotHeard(g)) : Return
+        Reply(OutputLine(g), "simulated button press: reading of " & g.Id & " in " & B.Format)
     End Sub
 
     Private Sub Changed(g As Gauge, what As String)
@@ -489,10 +503,8 @@ Partial Public Class Device
         End If
     End Sub
 
-    ''' <summary>Bytes the program's own code does not define (its lost module holds them: PAN change,
-    ''' verbose, pass-through, indicator start/finish IDs...). Logged in hex. If they carry a gauge's
-    ''' ID, it is the "simulate Gauge Button press" of the association paths (frmSearch.3/.4): that
-    ''' gauge sends its report, once per second at most.</summary>
+    ''' <summary>Bytes the base does not know, logged in hex. If they carry a gauge's ID they are taken
+    ''' as an indicator message (see IndicatorMessage).</summary>
     Private Sub UnknownBytes(d() As Byte)
         Dim s = Encoding.ASCII.GetString(d)
         If d.Length >= 2 Then
@@ -500,11 +512,7 @@ Partial Public Class Device
             If last = B.Pan OrElse Gauges.Any(Function(x) x.Pan = last) Then Log("NOTE", "ends with the bytes of PAN ID " & last)
         End If
         For Each g In Gauges
-            If s.Contains(g.Id) AndAlso Not s.StartsWith("<@:", StringComparison.Ordinal) Then
-                If (DateTime.Now - g.LastRemotePress).TotalMilliseconds < 1000 Then Log("RF", "remote button press of " & g.Id & " again: ignored") : Continue For
-                g.LastRemotePress = DateTime.Now
-                If Heard(g) Then Reply(Report(g), "remote button press: report of " & g.Id & " (20 lines)") Else Log("RF", "remote button press not heard: " & WhyNotHeard(g))
-            End If
+            If s.Contains(g.Id) Then IndicatorMessage(g.Id)
         Next
     End Sub
 #End Region

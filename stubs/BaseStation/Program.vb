@@ -3,13 +3,14 @@
 ' Programming_Choices.vb), which is the only spec of the protocol. It sits on the far end of a socat
 ' pty pair whose other end the program opens as COMn.
 '
-' Usage: mono BaseStation.exe --port PTY [--kind usb|micro|legacy|gageway] [--log FILE]
+' Usage: mono BaseStation.exe --port PTY [--kind usb|micro|legacy|mclegacy] [--log FILE]
 '                             [--control FILE] [--delay MS]
 '   --port     the pty to talk on (socat's second link, e.g. RUN/base-tty)
 '   --kind     which base: usb (default; "mc" too) = MobileCollect USB Base, 26-line settings reply,
 '              serial MC-USB-...; micro = MobileCollect USB MicroBase, 27 lines, MC-MIB-...;
-'              legacy = MobileCollect USB Base with a non-MC serial (legacy radio association path);
-'              gageway = GageWay Wireless base read by UpdateBaseUnit (20 lines)
+'              legacy (or gageway) = GageWay Wireless base read by UpdateBaseUnit (20 lines), which
+'              takes the legacy association path; mclegacy = MobileCollect USB Base with a non-MC
+'              serial (also the legacy association path)
 '   --log      log file (default base.log): every command and byte block received, every reply
 '   --control  operator command file: lines appended to it are run (as are lines on stdin)
 '   --delay    milliseconds before each reply (default 20)
@@ -59,9 +60,10 @@ Module Program
             End Select
             i += 1
         End While
-        If portPath = "" Then Console.Error.WriteLine("usage: BaseStation.exe --port PTY [--kind usb|micro|legacy|gageway] [--log FILE] [--control FILE] [--delay MS]") : Return 2
+        If portPath = "" Then Console.Error.WriteLine("usage: BaseStation.exe --port PTY [--kind usb|micro|legacy|mclegacy] [--log FILE] [--control FILE] [--delay MS]") : Return 2
         If kind = "mc" Then kind = "usb"
-        If Not {"usb", "micro", "legacy", "gageway"}.Contains(kind) Then Console.Error.WriteLine("unknown kind " & kind) : Return 2
+        If kind = "legacy" Then kind = "gageway"
+        If Not {"usb", "micro", "mclegacy", "gageway"}.Contains(kind) Then Console.Error.WriteLine("unknown kind " & kind) : Return 2
 
         LogWriter = New StreamWriter(logPath, True, New UTF8Encoding(False))
         Dev = New Device(kind, delay)
