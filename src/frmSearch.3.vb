@@ -256,6 +256,8 @@ Partial Public Class frmSearch
             End If
 
             grpWirelessDeviceInformation.Enabled = True
+            ' A removal reads the gauge from this report, which later replies replace.
+            MC_Remove_AssociationInformation = wirelessArray.Clone
 
             'This locates the Model Number
             MM_ModelNumber = wirelessArray(13)
@@ -697,9 +699,9 @@ Partial Public Class frmSearch
 
                 'Step 5 hit the passthroughmode Then Send the Gage ID 
                 serialCOMDiscover.Write(Send_Pass_Thru)
-                ' The legacy block is the 79 entries of Build_Configuration_Data_structure plus an
-                ' escape for the 0x13 of each 00-13-A2 radio address: 81 bytes in HexValues.
-                serialCOMDiscover.Write(HexValues.ToArray, 0, 81)
+                ' The legacy block sends 82 bytes, so convert_To_Byte must leave at least that
+                ' many in HexValues.
+                serialCOMDiscover.Write(HexValues.ToArray, 0, 82)
 
                 'Step 6 exit pass through mode and enter setupmode
                 Thread.Sleep(400)
@@ -790,7 +792,7 @@ Partial Public Class frmSearch
 
             'Step 5 hit the passthroughmode Then Send the Gage ID 
             serialCOMDiscover.Write(Send_Pass_Thru)
-            ' The same 81 bytes of HexValues go out here as in the legacy association. The
+            ' Only 81 bytes of HexValues go out here, one fewer than the legacy association. The
             ' PAN ID written before this is Send_PAN_ID_Change_HEX, not the module's own.
             serialCOMDiscover.Write(HexValues.ToArray, 0, 81)
 

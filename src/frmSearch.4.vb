@@ -39,7 +39,6 @@ Partial Public Class frmSearch
             ElseIf Wireless_MC_USB_Base_Serial.StartsWith("MC-USB") = True Or Wireless_MC_USB_Base_Serial.StartsWith("MC-MIB") Then
                 progressbar.Value = 100
                 _GaugeRemoved = True
-                MC_Remove_AssociationInformation = wirelessArray
                 SerialPortCOMControl_MC_USB()
 
                 ' Clears stale bytes so old replies or queued output do not mix with this command

@@ -8,6 +8,7 @@ Public Class BaseTests
     ''' <summary>The main window as the program has it: the default instance, shown (Load finds the base).</summary>
     Friend Shared Function Start(ByVal Boxes As Dialogs) As frmSearch
         Ui.CloseAll()
+        Ui.FreshProgram()
         Dim Main As frmSearch = Wireless_Interface.My.MyProject.Forms.frmSearch
         Main.Show()
         Return Main

@@ -48,6 +48,29 @@ Public Module Ui
         Next
     End Sub
 
+    Private Snapshot As Dictionary(Of Reflection.FieldInfo, Object)
+
+    ''' <summary>
+    ''' Puts the program's shared state (Module1) back as it is when the program starts, as a new
+    ''' run of the program has it (an earlier test's base or gauge must not carry over).
+    ''' </summary>
+    Public Sub FreshProgram()
+        Dim Fields = GetType(Wireless_Interface.Module1).GetFields(Reflection.BindingFlags.Public Or Reflection.BindingFlags.Static).Where(Function(f) Not f.IsLiteral)
+        If Snapshot Is Nothing Then
+            Snapshot = Fields.ToDictionary(Function(f) f, Function(f) Copy(f.GetValue(Nothing)))
+        Else
+            For Each Field In Fields
+                Field.SetValue(Nothing, Copy(Snapshot(Field)))
+            Next
+        End If
+    End Sub
+
+    Private Function Copy(ByVal Value As Object) As Object
+        If TypeOf Value Is List(Of Byte) Then Return New List(Of Byte)(CType(Value, List(Of Byte)))
+        If TypeOf Value Is ICloneable AndAlso Not TypeOf Value Is String Then Return CType(Value, ICloneable).Clone()
+        Return Value
+    End Function
+
     ''' <summary>Lets timers and repaints run for a while (call it on the UI thread).</summary>
     Public Sub Pump(ByVal Milliseconds As Integer)
         Dim Until As Date = Date.Now.AddMilliseconds(Milliseconds)

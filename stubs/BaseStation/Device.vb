@@ -9,7 +9,12 @@ Public Class BaseState
     Public Kind As String             ' usb, micro, mclegacy, gageway
     Public Model As String, FwVer As String, FwDate As String, Serial As String, Description As String
     Public Id As String = "BS0417"    ' six characters: Convert_szbaseID / Convert_MC_USB_Base_ID send six
-    Public NetId As String = "00-13-A2-00-41-5B-7C-2D"  ' 16 hex digits: Convert_UC_Des_addr_Base
+    ' 16 hex digits (Convert_UC_Des_addr_Base). An XBee-style 0013A200 address, like the gauges'; its
+    ' 0x13 and 0x11 bytes are escaped in the legacy block (convert_To_Byte), so with a gauge's address
+    ' (one 0x13) that block is 79 + 3 = 82 bytes, as btnAssociateGauge_Click writes (frmSearch.3;
+    ' Associate_NEW_Gage writes 81 of them), and the removal block (zero base address) 79 + 1 = 80,
+    ' as btnRemoveAssociation_Click writes (frmSearch.4).
+    Public NetId As String = "00-13-A2-00-40-11-7C-2D"
     Public Pan As String = "1A2B"     ' four hex digits: UpdateBaseUnit* read two bytes from it
     Public HomeChannel As Integer = 15   ' the stored channel the settings reply shows ("<#B" sets it)
     Public ActiveChannel As Integer = 15 ' the channel the radio is on now ("<#C" sets it)
@@ -127,19 +132,14 @@ Partial Public Class Device
         Return Gauges.Where(Function(g) g.BaseId = B.Id).Count()
     End Function
 
-    ''' <summary>"&lt;#C n": the radio goes to channel n. UpdateGrid (frmSearch.5) reads a reply of 2
-    ''' or 3 lines as "the RF Channel was changed" (Changed_Channel_Received), and a 2-line prefix
-    ''' before an INFO reply is what its 22-line branch strips (UpdateWirelessUnit sends "&lt;#C"
-    ''' then INFO). So a real change answers 2 lines; the same channel again answers nothing, which
-    ''' keeps the double-click INFO read (GridSpread_CellDoubleClick, unshifted indices) clean.</summary>
+    ''' <summary>"&lt;#C n": the radio goes to channel n, silently. UpdateWirelessUnit (frmSearch.3)
+    ''' writes "&lt;#C" + the base channel, then INFO, and UpdateGrid (frmSearch.5, its last Else)
+    ''' reads the reply 500 ms later and decodes it at unshifted indices, so nothing may come before
+    ''' the INFO lines; the double-click read (GridSpread_CellDoubleClick) is the same. The change
+    ''' shows in the settings reply ("Active RF Channel") and in which gauges the base hears.</summary>
     Private Sub SetActiveChannel(ch As Integer)
-        If ch = B.ActiveChannel Then
-            Log("SET", "active channel stays " & ch & " (no reply)")
-            Return
-        End If
-        Log("SET", "active channel " & B.ActiveChannel & " -> " & ch)
+        Log("SET", "active channel " & B.ActiveChannel & " -> " & ch & " (no reply)")
         B.ActiveChannel = ch
-        Reply("RF CHANNEL CHANGED" & vbCr & Fld("RF Channel", ch.ToString(Inv)) & vbCr, "channel ack (2 lines)")
     End Sub
 #End Region
 
@@ -323,7 +323,7 @@ Partial Public Class Device
                 Return
             Case TokKind.Command
                 Dim s = Encoding.GetEncoding(28591).GetString(tok)
-                Log("RX", If(tok.All(Function(x) x >= 32 AndAlso x < 127), s, Show(tok) & "  (hex " & Hex(tok) & ")"))
+                Log("RX", If(tok.All(Function(x) x >= 32 AndAlso x < 127) AndAlso Not s.StartsWith("<#P", StringComparison.Ordinal), s, Show(tok) & "  (hex " & Hex(tok) & ")"))
                 BaseCommand(s)
             Case TokKind.McBlock
                 Log("RXB", tok.Length & " bytes: " & Hex(tok))

@@ -210,7 +210,7 @@ Partial Public Class Device
     End Function
 
     ''' <summary>INFO of a standard gauge: 20 lines ending in CR, raw values. UpdateGrid's 20-line
-    ''' branch (frmSearch.5, no shift; after a 2-line channel ack it is the 22-line branch, shifted
+    ''' branch (frmSearch.5, no shift; after two lines of something else it is the 22-line branch, shifted
     ''' by 2) and EditGages LoadGaugeInformation / trmReadings / btnUpdate (EditGages.2/.4/.5/.7, the
     ''' double-click read split on CR) read: 0 firmware version, 1 date, 3 model ("SG", "DualSG",
     ''' "200", "TP", "241"), 4 ID (contains "L": grid column 2 = GageID), 5 label, 6 one character
@@ -259,13 +259,13 @@ Partial Public Class Device
     End Function
 
     ''' <summary>DL_CURVES: at least 257 non-empty lines split on CR LF (Programing_Choices
-    ''' btnDownloadCharts_Click reads line 256). Line 0 header, 1..256 "point,value" of the curve
-    ''' (the gauge's velocity over one stroke), 257 "END".</summary>
+    ''' btnDownloadCharts_Click reads line 256). Line 0 header, 1..256 one value each (the gauge's
+    ''' velocity over one stroke; dlgChartData plots the lines that are numbers), 257 "END".</summary>
     Private Function Curves(g As Gauge, what As String) As String
         Dim L As New List(Of String) From {"DL_CURVES," & what & "," & g.Id & ",256"}
         For p = 1 To 256
             Dim v = g.ReadA * Math.Sin(Math.PI * (p - 1) / 255.0)
-            L.Add(p.ToString(I) & "," & v.ToString("0.0000", I))
+            L.Add(v.ToString("0.0000", I))
         Next
         L.Add("END")
         Return String.Join(vbCrLf, L) & vbCrLf
@@ -303,13 +303,15 @@ Partial Public Class Device
 
     ''' <summary>"&lt;@:" + module ID + "&gt;" + CR LF / CR NUL (the lead's indicator StartID and
     ''' FinishIDs): "simulate Gauge Button press" in the association and removal paths (frmSearch.3,
-    ''' frmSearch.4). The gauge sends one reading line in the output format; two of them before the
-    ''' 20-line INFO make the 22-line reply UpdateGrid strips by 2.</summary>
+    ''' frmSearch.4). In normal mode the base outputs the gauge's reading line in the output format;
+    ''' in setup mode (where both paths send it) nothing, since the legacy path discards its input
+    ''' right after and the USB path reads INFO next (Update_Grid_After_Association).</summary>
     Private Sub IndicatorMessage(id As String)
         Dim g = FindGauge(id)
         If g Is Nothing AndAlso id.Length > 1 Then g = FindGauge(id.Substring(1))
         If g Is Nothing Then Log("RF", "indicator message for '" & id & "': no such gauge") : Return
         If Not Heard(g) Then Log("RF", "simulated button press not heard: " & WhyNotHeard(g)) : Return
+        If B.Setup Then Log("RF", "simulated button press of " & g.Id & " heard; the base is in setup mode, so it outputs no reading") : Return
         Reply(OutputLine(g), "simulated button press: reading of " & g.Id & " in " & B.Format)
     End Sub
 
@@ -459,6 +461,10 @@ Partial Public Class Device
     Private Sub Assign(g As Gauge, what As String, baseId As String, baseNet As String, pan As String, ch As Integer)
         If g Is Nothing Then Log("RF", what & ": no gauge with that ID") : Return
         If Not Heard(g) Then Log("RF", what & " not heard: " & WhyNotHeard(g)) : Return
+        ' An escaped byte is 0x11 or 0x13: if that is all that differs from this base's network ID, it is it.
+        If baseNet.Length = B.NetId.Length AndAlso Enumerable.Range(0, baseNet.Length \ 3 + 1).All(
+            Function(k) baseNet.Substring(k * 3, 2) = B.NetId.Substring(k * 3, 2) OrElse
+                        (baseNet.Substring(k * 3, 2) = "13" AndAlso B.NetId.Substring(k * 3, 2) = "11")) Then baseNet = B.NetId
         g.BaseId = baseId : g.BaseNet = baseNet : g.Pan = pan
         If ch >= 0 Then g.Channel = ch
         Changed(g, what & ": base " & baseId & ", base network " & baseNet & ", PAN " & pan & If(ch >= 0, ", channel " & ch, ""))
@@ -485,19 +491,28 @@ Partial Public Class Device
     ''' (Build_900Mhz_Radio_struture + convert_To_Byte_900mhz): 7E 00 4E 10 6D, 5-12 gauge address,
     ''' FF FE, radius, options, then 6D and the same body from the gauge ID on (18-23 ID, 33-38 base
     ''' ID, 39-46 base network, 47-48 PAN, 49 channel 204).</summary>
-    Private Sub ApplyRadioBlock(b() As Byte)
+    Private Sub ApplyRadioBlock(raw() As Byte)
+        ' convert_To_Byte writes each 0x11 or 0x13 entry as MM_UC_Escape_Byte, MM_UC_Extra_Byte (the
+        ' lead's Module1: 7D 20); one placeholder byte 0x13 stands for the pair so offsets hold.
+        Dim u As New List(Of Byte)
+        Dim escapes = 0
+        For k = 0 To raw.Length - 1
+            If raw(k) = &H7D AndAlso k + 1 < raw.Length AndAlso raw(k + 1) = &H20 Then u.Add(&H13) : k += 1 : escapes += 1 Else u.Add(raw(k))
+        Next
+        If escapes > 0 Then Log("NOTE", escapes & " escaped byte(s) (7D 20 = 0x11 or 0x13) taken as one byte each")
+        Dim b = u.ToArray()
         If b(2) = &H4B Then
             If b.Length < 47 Then Log("BLK", "legacy block too short (" & b.Length & " bytes)") : Return
             Dim sum = 0
             For k = 3 To b.Length - 2 : sum += b(k) : Next
-            Dim ok = ((&HFF - sum) And &HFF) = b(b.Length - 1)
-            Log("BLK", "legacy radio block (" & b.Length & " bytes, 79 without escapes): gauge address " & HexId(b, 5, 8, False) & ", gauge " & Ascii(b, 15, 6) &
+            Dim ok = If(escapes > 0, "not checked (escaped bytes)", If(((&HFF - sum) And &HFF) = b(b.Length - 1), "ok", "differs"))
+            Log("BLK", "legacy radio block (" & raw.Length & " bytes as sent, " & b.Length & " entries; the builder makes 79): gauge address " & HexId(b, 5, 8, False) & ", gauge " & Ascii(b, 15, 6) &
                 ", label '" & Ascii(b, 22, 8) & "', base " & Ascii(b, 30, 6) & ", base network " & HexId(b, 36, 8, False) &
-                ", PAN " & HexId(b, 44, 2, False).Replace("-", "") & ", channel " & b(46) & ", checksum " & If(ok, "ok", "differs"))
+                ", PAN " & HexId(b, 44, 2, False).Replace("-", "") & ", channel " & b(46) & ", checksum " & ok)
             Assign(FindGauge(Ascii(b, 15, 6)), "legacy association block", Ascii(b, 30, 6), HexId(b, 36, 8, False), HexId(b, 44, 2, False).Replace("-", ""), b(46))
         Else
             If b.Length < 50 Then Log("BLK", "900 MHz block too short (" & b.Length & " bytes)") : Return
-            Log("BLK", "900 MHz radio block (" & b.Length & " bytes): gauge address " & HexId(b, 5, 8, False) & ", gauge " & Ascii(b, 18, 6) &
+            Log("BLK", "900 MHz radio block (" & raw.Length & " bytes as sent, " & b.Length & " entries): gauge address " & HexId(b, 5, 8, False) & ", gauge " & Ascii(b, 18, 6) &
                 ", base " & Ascii(b, 33, 6) & ", base network " & HexId(b, 39, 8, False) & ", PAN " & HexId(b, 47, 2, False).Replace("-", "") & ", channel " & b(49))
             Assign(FindGauge(Ascii(b, 18, 6)), "900 MHz association block", Ascii(b, 33, 6), HexId(b, 39, 8, False), HexId(b, 47, 2, False).Replace("-", ""), -1)
         End If

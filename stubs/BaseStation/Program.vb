@@ -14,7 +14,19 @@
 '   --log      log file (default base.log): every command and byte block received, every reply
 '   --control  operator command file: lines appended to it are run (as are lines on stdin)
 '   --delay    milliseconds before each reply (default 20)
-' Operator commands: see Device.Operate (help prints them).
+' Operator commands (stdin or lines appended to the control file; "help" lists them):
+'   press ID      the gauge's button: its 20-line report if the base is in setup mode, else a reading
+'   report ID     the 20-line report regardless;   reading ID   a reading in the output format
+'   set channel N | set active N | set format F05 | set pan 1A2B | set id BS0417 | set netid ..
+'   set mode setup|normal
+'   set ID reading A[,B] | battery V | channel N | pan XXXX | baseid X | basenet .. | label X
+'          | awake 0/1 | fault 0/1 | calibrated 0/1 | config N | timeout N
+'   show (state to the log) | send TEXT (raw bytes; \r \n \xHH) | quit
+' Gauges: L01234 SG, L01235 DualSG, L01236 200 probe, L01237 TP, L01238 241, GW0001 G-WHIZ (all
+' associated), L04321 SG on another base/channel/PAN, L09000 SG on 900 MHz (PAN 3249, base "BASE").
+' Log: one line each, "HH:mm:ss.fff TAG  text": RX a command received (non-printable bytes as <XX>
+' plus hex), RXB a byte block in hex, BLK what a block carried, TX a reply (CR as \r), SET a state
+' change, RF a gauge the base does not hear, NOTE, OP an operator command, STAT state, ERR.
 Imports System.Globalization
 
 Module Program
@@ -68,10 +80,6 @@ Module Program
         LogWriter = New StreamWriter(logPath, True, New UTF8Encoding(False))
         Dev = New Device(kind, delay)
         Port = New FileStream(portPath, FileMode.Open, FileAccess.ReadWrite, FileShare.ReadWrite, 1)
-        Log("INFO", "base station stand-in started: kind=" & kind & " port=" & portPath & " log=" & logPath &
-            If(control <> "", " control=" & control, ""))
-        Dev.ShowState()
-
         Dim reader As New Thread(AddressOf ReadPort) With {.IsBackground = True}
         reader.Start()
         Dim parser As New Thread(AddressOf Dev.ParseLoop) With {.IsBackground = True}
@@ -82,6 +90,9 @@ Module Program
         End If
         Dim stdinReader As New Thread(AddressOf ReadStdin) With {.IsBackground = True}
         stdinReader.Start()
+        Log("INFO", "base station stand-in started: kind=" & kind & " port=" & portPath & " log=" & logPath &
+            If(control <> "", " control=" & control, ""))
+        Dev.ShowState()
         While Running
             Thread.Sleep(100)
         End While
@@ -114,10 +125,11 @@ Module Program
         End Try
     End Sub
 
-    ''' <summary>Runs every line appended to the control file (created empty if missing).</summary>
+    ''' <summary>Runs every line of the control file, from its start, and every line appended to it
+    ''' later (the file is created empty if missing).</summary>
     Private Sub TailControl(path As String)
         If Not File.Exists(path) Then File.WriteAllText(path, "")
-        Dim pos As Long = New FileInfo(path).Length
+        Dim pos As Long = 0
         Dim pending = ""
         Do
             Thread.Sleep(100)

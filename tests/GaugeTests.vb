@@ -1,0 +1,146 @@
+Imports System.Windows.Forms
+Imports Wireless_Interface
+Imports Xunit
+
+''' <summary>The main window's gauge jobs, against the stand-in base and gauges.</summary>
+Public Class GaugeTests
+
+    ''' <summary>The gauge presses its button, and the user presses Gage Info.</summary>
+    Friend Shared Sub Report(ByVal Base As BaseStandIn, ByVal Main As frmSearch, ByVal Gauge As String)
+        BaseStandIn.WaitFor(Function() Base.Log.Contains("<#C14"))
+        Base.Operate("press " & Gauge)
+        Main.TabBaseStation.SelectedTab = Main.TabWirelessSetup
+        Main.btnGageInfo.PerformClick()
+    End Sub
+
+    Friend Shared Function Row(ByVal Main As frmSearch, ByVal Index As Integer) As String
+        Dim Cells As New List(Of String)
+        For Column As Integer = 0 To 10
+            Cells.Add(Main.GridSpread.ActiveSheet.GetText(Index, Column))
+        Next
+        Return String.Join("|", Cells)
+    End Function
+
+    <Fact>
+    Public Sub GageInfoFillsTheRowOfTheGaugeThatReportedAndClearGridEmptiesIt()
+        Using Base As New BaseStandIn("usb")
+            Base.Operate("set L01234 label SGTEST1")
+            Ui.Run(Sub()
+                       Using Boxes As New Dialogs
+                           Dim Main = BaseTests.Start(Boxes)
+                           Report(Base, Main, "L01234")
+                           Assert.Equal("SG-700|SGTEST1|L01234|YES|0|10|0000|0000|0000|MM|(+) Sign", Row(Main, 0))
+                           Main.btnClearGrid.PerformClick()
+                           Assert.Equal("||||||||||", Row(Main, 0))
+                           Main.Close()
+                       End Using
+                   End Sub)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' A gauge of another base reports, is associated, and its next report shows it associated.
+    ''' </summary>
+    Private Shared Sub Associate(ByVal Kind As String, ByVal Gauge As String, ByVal Block As String)
+        Using Base As New BaseStandIn(Kind)
+            Base.Operate("set " & Gauge & " channel 15")
+            Ui.Run(Sub()
+                       Using Boxes As New Dialogs
+                           Dim Main = BaseTests.Start(Boxes)
+                           Report(Base, Main, Gauge)
+                           Assert.True(Boxes.Saw("is not associated with the current base station"))
+                           Main.btnAssociateGauge.PerformClick()
+                           BaseStandIn.WaitFor(Function() Base.Log.Contains(Block))
+                           Boxes.Shown.Clear()
+                           Report(Base, Main, Gauge)
+                           Assert.False(Boxes.Saw("is not associated"))
+                           Assert.Contains("is Associated with the Selected Base Unit", Main.lblAssociationStatus.Text)
+                           Main.Close()
+                       End Using
+                   End Sub)
+            Assert.Matches(Block & ".*base " & "BS0417", Base.Log)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AssociateOnTheUsbBase()
+        Associate("usb", "L04321", "MC-USB block")
+    End Sub
+
+    <Fact>
+    Public Sub AssociateOnTheLegacyBase()
+        Associate("legacy", "L04321", "legacy radio block")
+    End Sub
+
+    <Fact>
+    Public Sub AssociateA900MHzGauge()
+        Associate("usb", "L09000", "900 MHz radio block")
+    End Sub
+
+    <Fact>
+    Public Sub RemoveTakesTheGaugeOffTheBase()
+        Using Base As New BaseStandIn("usb")
+            Ui.Run(Sub()
+                       Using Boxes As New Dialogs
+                           Dim Main = BaseTests.Start(Boxes)
+                           Report(Base, Main, "L01234")
+                           Main.TabBaseStation.SelectedTab = Main.TabWirelessSetup
+                           CType(Main.PnlControls.Controls("btnRemoveAssociation"), Button).PerformClick()
+                           Assert.True(Boxes.Saw("De-association Steps"))
+                           Assert.Equal("NO", Main.GridSpread.ActiveSheet.GetText(0, 3))
+                           BaseStandIn.WaitFor(Function() Text.RegularExpressions.Regex.Matches(Base.Log, "RX   <#C14").Count = 2)
+                           Boxes.Shown.Clear()
+                           Report(Base, Main, "L01234")
+                           Assert.True(Boxes.Saw("is not associated"))
+                           Main.Close()
+                       End Using
+                   End Sub)
+            Assert.Matches("MC-USB block.*gauge L01234.*base BASE", Base.Log)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ChangeChannelMovesTheBaseAndTheLabelsFollow()
+        Using Base As New BaseStandIn("usb")
+            Ui.Run(Sub()
+                       Using Boxes As New Dialogs
+                           Dim Main = BaseTests.Start(Boxes)
+                           Main.btnChangeChannel.PerformClick()
+                           Dim Channel As frmChannelUpdate = Application.OpenForms.OfType(Of frmChannelUpdate)().Single()
+                           Assert.Same(Main, Channel.frmMain)
+                           Channel.cboChannel.Text = "20"
+                           Channel.btnOK.PerformClick()
+                           Assert.Equal("20", Main.lblBaseRFChannel.Text)
+                           Assert.True(Main.serialCOMDiscover.IsOpen)
+                           Main.Close()
+                       End Using
+                   End Sub)
+            Base.Operate("show")
+            Assert.Contains("channel=20", Base.Log)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub DiagnosticsShowsWhatArrivesAndSendsACommand()
+        Using Base As New BaseStandIn("usb")
+            Ui.Run(Sub()
+                       Using Boxes As New Dialogs
+                           Dim Main = BaseTests.Start(Boxes)
+                           GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Main, {New KeyEventArgs(Keys.Control Or Keys.F12)})
+                           Dim Diagnostics As frmDiagnostic = Application.OpenForms.OfType(Of frmDiagnostic)().Single()
+                           Assert.True(Hot_Key_Pushed)
+                           BaseStandIn.WaitFor(Function() Base.Log.Contains("<#C14"))
+                           Base.Operate("press L01234")
+                           Assert.True(Ui.PumpUntil(Function() Diagnostics.txtTraffic.Text.Contains("Setup Mode Report"), 5000))
+                           Diagnostics.txtCommand.Text = "<*"
+                           Diagnostics.btnSend.PerformClick()
+                           Assert.True(Ui.PumpUntil(Function() Diagnostics.txtTraffic.Text.Contains("Settings Review"), 5000))
+                           Diagnostics.Close()
+                           Assert.False(Hot_Key_Pushed)
+                           Main.Close()
+                       End Using
+                   End Sub)
+        End Using
+    End Sub
+
+End Class
