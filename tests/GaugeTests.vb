@@ -62,6 +62,9 @@ Public Class GaugeTests
                        End Using
                    End Sub)
             Assert.Matches(Block & ".*base " & "BS0417", Base.Log)
+            ' Closing after an association lists the gauge (under Mono the Windows path is a file name in the working folder).
+            Dim List As String = IO.Path.Combine(Base.Folder, "C:\Program Files\EVDARIA Corporation\VELDARIAWirelessList.txt")
+            Assert.Equal(Enumerable.Repeat(Gauge, 11), IO.File.ReadAllLines(List))
         End Using
     End Sub
 
