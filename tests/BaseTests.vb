@@ -69,6 +69,25 @@ Public Class BaseTests
     End Sub
 
     <Fact>
+    Public Sub APortChosenByHandFindsTheBaseThatWasOffAtStart()
+        Using Base As New BaseStandIn(Nothing)
+            Ui.Run(Sub()
+                       Using Boxes As New Dialogs(DialogResult.Retry)
+                           Dim Main = Start(Boxes)
+                           Assert.True(Boxes.Saw("There was a problem locating the Wireless Base COM Port"))
+                           Assert.Equal("-", Main.lblBaseStationID.Text)
+                           Base.StartDevice("usb")
+                           Main.cboCOMPort.SelectedIndex = Main.cboCOMPort.Items.IndexOf("COM3")
+                           Assert.Equal("MC-USB-00417", Main.lblbaseserial.Text)
+                           Assert.Equal("BS0417", Main.lblBaseStationID.Text)
+                           Assert.False(Main.cboCOMPort.Enabled)
+                           Main.Close()
+                       End Using
+                   End Sub)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub DisconnectRestoresTheBaseAndClosesThePort()
         Using Base As New BaseStandIn("usb")
             Ui.Run(Sub()

@@ -137,7 +137,7 @@ Public Class BaseStandIn
     Implements IDisposable
     Public ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), "wi-" & Guid.NewGuid().ToString("N"))
     Private ReadOnly Cable As Process
-    Private ReadOnly Device As Process
+    Private Device As Process
     Private ReadOnly OldFolder As String = Directory.GetCurrentDirectory()
 
     Public Sub New(ByVal Kind As String)
@@ -145,7 +145,11 @@ Public Class BaseStandIn
         Cable = Process.Start(New ProcessStartInfo("socat", "pty,raw,echo=0,link=" & Path.Combine(Folder, "COM3") & " pty,raw,echo=0,link=" & Path.Combine(Folder, "base-tty")) With {.UseShellExecute = False})
         WaitFor(Function() File.Exists(Path.Combine(Folder, "COM3")) AndAlso File.Exists(Path.Combine(Folder, "base-tty")))
         Directory.SetCurrentDirectory(Folder)
-        If Kind Is Nothing Then Return
+        If Kind IsNot Nothing Then StartDevice(Kind)
+    End Sub
+
+    ''' <summary>Starts the stand-in base on the cable (the constructor does, unless Kind is Nothing).</summary>
+    Public Sub StartDevice(ByVal Kind As String)
         Dim Exe As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "BaseStation.exe")
         Device = Process.Start(New ProcessStartInfo("mono", """" & Exe & """ --port base-tty --kind " & Kind & " --log base.log --control control") With {.UseShellExecute = False, .WorkingDirectory = Folder, .RedirectStandardOutput = True})
         Device.BeginOutputReadLine()
