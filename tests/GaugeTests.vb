@@ -149,4 +149,45 @@ Public Class GaugeTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub AChannelMismatchYesMovesTheBaseToTheGaugesChannel()
+        Using Base As New BaseStandIn("legacy")
+            Base.Operate("set L04321 pan 1A2B")
+            Ui.Run(Sub()
+                       Using Boxes As New Dialogs(DialogResult.Yes)
+                           Dim Main = BaseTests.Start(Boxes)
+                           Report(Base, Main, "L04321")
+                           Assert.True(Boxes.Saw("Channel Mismatch"))
+                           Assert.Contains("does not Match the Base RF Channel", Main.lblAssociationStatus.Text)
+                           BaseStandIn.WaitFor(Function() Base.Log.Contains("TX   INFO of L04321"))
+                           Threading.Thread.Sleep(300)
+                           Main.btnGageInfo.PerformClick()
+                           Assert.Equal("SG-700|SG00002|L04321|YES", String.Join("|", Row(Main, 0).Split("|"c).Take(4)))
+                           Main.Close()
+                       End Using
+                   End Sub)
+            Assert.Contains("active channel 15 -> 12", Base.Log)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub GageInfoTellsTheReplyKindsApart()
+        Using Base As New BaseStandIn("usb")
+            Ui.Run(Sub()
+                       Using Boxes As New Dialogs
+                           Dim Main = BaseTests.Start(Boxes)
+                           Main.TabBaseStation.SelectedTab = Main.TabWirelessSetup
+                           Base.Operate("send RF CHANNEL CHANGED\rRF Channel............15\r")
+                           Main.btnGageInfo.PerformClick()
+                           Assert.Equal("The Wireless Base RF Channel was changed correctly.", Main.WirelessSignal.Text)
+                           Base.Operate("send line 1\rline 2\rline 3\rline 4\rline 5\rline 6\rline 7\rline 8\rline 9\rline 10\rline 11\rline 12\r")
+                           Main.btnGageInfo.PerformClick()
+                           Assert.Equal("Requested Serial String was incorrectly sent to the Wireless Gauge", Main.WirelessSignal.Text)
+                           Assert.Equal(String.Empty, Main.GridSpread.ActiveSheet.GetText(0, 0))
+                           Main.Close()
+                       End Using
+                   End Sub)
+        End Using
+    End Sub
+
 End Class
