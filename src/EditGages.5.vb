@@ -190,22 +190,18 @@ Partial Public Class EditGages
         End If
 
         'Set Unit State of Measure
-        If rdoTPUnitsMM.Checked = True Then
+        If Unit_State_Switch = True Then
             UnitChange = "<@:L" + GageID + "08<GAGE,1>"
             serialCOMDiscover.WriteLine(UnitChange)
-        ElseIf rdoTPUnitInches.Checked = True Then
-            UnitChange = "<@:L" + GageID + "08<GAGE,1>"
-            serialCOMDiscover.WriteLine(UnitChange)
+            Unit_State_Switch = False
         End If
 
         'Finished Setting Unit State of Measure
         'Activate Calculations State
-        If ActivateTPCalculation = True Then
+        If ActivateTPCalculation <> (ConfigurationByteArray(5) = 1) Then
             UnitChange = "<@:L" + GageID + "08<GAGE,P>"
             serialCOMDiscover.WriteLine(UnitChange)
-        Else
-            UnitChange = "<@:L" + GageID + "08<GAGE,P>"
-            serialCOMDiscover.WriteLine(UnitChange)
+            ConfigurationByteArray(5) = ConfigurationByteArray(5) Xor 1
         End If
 
         'Set Enable Maual Buzzer

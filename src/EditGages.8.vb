@@ -286,9 +286,6 @@ Partial Public Class EditGages
                     Exit Sub
                 End If
                 ErrWarning.Clear()
-                ' Only the Work branch advances progress here, on top of the unconditional step
-                ' that follows.
-                Value = Value + 10
                 Application.DoEvents()
                 ProgressBarGWHIZUPload.Value = Value
             End If

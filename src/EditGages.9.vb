@@ -601,11 +601,11 @@ Partial Public Class EditGages
             Return True
         End If
 
-        If MissingUSL(GridSpread, errMsg, 5) Then
+        If MissingUSL(GridSpread, errMsg, 6) Then
             ErrWarning.SetError(btnUpdateGWHIZParameters, errMsg)
             Return True
         End If
-        If MissingLSL(GridSpread, errMsg, 6) Then
+        If MissingLSL(GridSpread, errMsg, 5) Then
             ErrWarning.SetError(btnUpdateGWHIZParameters, errMsg)
             Return True
         End If
@@ -723,14 +723,13 @@ Partial Public Class EditGages
             Dim CharRowStart As Integer = 0
             Dim errFound As Boolean = False
             Dim i As Integer
-            Dim j As Integer
             ' The first row of each five-row model after row 0.
             Dim ModelList = {5, 10, 15, 20, 25, 30, 35, 40, 45}
 
             For i = CharRowStart To gridGages.ActiveSheet.Rows.Count - 1
                 ' CBool throws on cell text that is not a Boolean or a number, such as an empty
                 ' cell, and the Catch then makes the function return False.
-                If Not CBool(gridGages.ActiveSheet.GetText(i, ActiveCol)) AndAlso (Not CBool(gridGages.ActiveSheet.GetText(i, ActiveCol)) And i = 0 Or Not CBool(gridGages.ActiveSheet.GetText(i, ActiveCol)) And i = ModelList(j)) Then
+                If Not CBool(gridGages.ActiveSheet.GetText(i, ActiveCol)) AndAlso (Not CBool(gridGages.ActiveSheet.GetText(i, ActiveCol)) And i = 0 Or Not CBool(gridGages.ActiveSheet.GetText(i, ActiveCol)) And ModelList.Contains(i)) Then
                     err = "All First Models Doors mut be checked "
                     errFound = True
                 End If

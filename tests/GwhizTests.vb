@@ -1,0 +1,350 @@
+Imports System.IO
+Imports System.Windows.Forms
+Imports System.Xml.Linq
+Imports Wireless_Interface
+Imports Xunit
+Imports Xunit.Abstractions
+Imports Xunit.Sdk
+
+''' <summary>
+''' The G-WHIZ window opened once, the way the program opens it: the gauge reports, Gage Info fills
+''' its row, and a double-click on the row runs the 30 s wait and INFO and opens EditGages.
+''' </summary>
+Public Class GwhizWindow
+    Implements IDisposable
+    Public ReadOnly Base As BaseStandIn
+    Public Boxes As Dialogs
+    Public Main As frmSearch
+    Public Edit As EditGages
+
+    Public Sub New()
+        Base = New BaseStandIn("usb")
+        Base.Operate("set GW0001 timeout 7")
+        Ui.Run(Sub()
+                   Boxes = New Dialogs
+                   Main = BaseTests.Start(Boxes)
+                   GaugeTests.Report(Base, Main, "GW0001")
+                   GwhizTests.Mouse(Main.GridSpread, MouseButtons.Left, 2, 0, 0)
+                   Edit = Application.OpenForms.OfType(Of EditGages).FirstOrDefault()
+               End Sub)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Ui.Run(Sub()
+                   If Edit IsNot Nothing Then Edit.Close()
+                   Ui.CloseAll()
+                   Boxes.Dispose()
+               End Sub)
+        Base.Dispose()
+    End Sub
+End Class
+
+''' <summary>Runs a class's tests in the order they are written in (each goes on from the last).</summary>
+Public Class WrittenOrder
+    Implements ITestCaseOrderer
+    Public Function OrderTestCases(Of TTestCase As ITestCase)(ByVal TestCases As IEnumerable(Of TTestCase)) As IEnumerable(Of TTestCase) Implements ITestCaseOrderer.OrderTestCases
+        Return TestCases.OrderBy(Function(t) CType(t.TestMethod.Method, IReflectionMethodInfo).MethodInfo.MetadataToken)
+    End Function
+End Class
+
+''' <summary>The G-WHIZ jobs of the gauge window, against the stand-in G-WHIZ gauge GW0001, in one window.</summary>
+<TestCaseOrderer("WirelessInterface.Tests.WrittenOrder", "WirelessInterface.Tests")>
+Public Class GwhizTests
+    Implements IClassFixture(Of GwhizWindow)
+
+    Private ReadOnly W As GwhizWindow
+    Private ReadOnly Base As BaseStandIn
+    Private ReadOnly Edit As EditGages
+
+    Public Sub New(ByVal Window As GwhizWindow)
+        W = Window
+        Base = Window.Base
+        Edit = Window.Edit
+        Assert.NotNull(Edit)
+    End Sub
+
+    ''' <summary>A mouse button pressed (and let go) on a cell of a grid; Clicks 2 is a double-click.</summary>
+    Friend Shared Sub Mouse(ByVal Grid As FarPoint.Win.Spread.FpSpread, ByVal Button As MouseButtons, ByVal Clicks As Integer, ByVal Row As Integer, ByVal Column As Integer, Optional ByVal DragToRow As Integer = -1)
+        Dim X As Single = 40 + 5
+        For c As Integer = 0 To Column - 1
+            X += Grid.ActiveSheet.Columns.Get(c).Width
+        Next
+        Dim Y = Function(r As Integer) Grid.Font.Height + 8 + r * (Grid.Font.Height + 6) + 3
+        Dim Raise = Sub(Name As String, Args As MouseEventArgs) GetType(Control).GetMethod(Name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Grid, New Object() {Args})
+        Raise("OnMouseDown", New MouseEventArgs(Button, Clicks, CInt(X), Y(Row), 0))
+        If DragToRow >= 0 Then Raise("OnMouseMove", New MouseEventArgs(Button, 0, CInt(X), Y(DragToRow), 0))
+        Raise("OnMouseUp", New MouseEventArgs(Button, 1, CInt(X), Y(If(DragToRow >= 0, DragToRow, Row)), 0))
+    End Sub
+
+    Private ReadOnly Property Sheet As FarPoint.Win.Spread.SheetView
+        Get
+            Return Edit.GridSpread.ActiveSheet
+        End Get
+    End Property
+
+    ''' <summary>A row of the model table as text, check boxes as True/False.</summary>
+    Private Function TableRow(ByVal Row As Integer) As String
+        Dim Cells As New List(Of String)
+        For Column As Integer = 0 To 10
+            If Column = 2 OrElse Column = 4 Then
+                Cells.Add(CStr(CBool(If(Sheet.GetValue(Row, Column), False))))
+            Else
+                Cells.Add(Sheet.GetText(Row, Column))
+            End If
+        Next
+        Return String.Join("|", Cells)
+    End Function
+
+    Private Function Table() As String
+        Return String.Join(vbLf, Enumerable.Range(0, 50).Select(Function(r) TableRow(r)))
+    End Function
+
+    ''' <summary>The log from a point on, with the state the stand-in shows now.</summary>
+    Private Function LogSince(ByVal Start As Integer) As String
+        Base.Operate("show")
+        Return Base.Log.Substring(Start)
+    End Function
+
+    ''' <summary>The user presses Update (model table) and OK; the errors it leaves on the button.</summary>
+    Private Function UpdateTable() As String
+        Edit.btnUpdateGWHIZParameters.PerformClick()
+        Return Edit.ErrWarning.GetError(Edit.btnUpdateGWHIZParameters) & "|" & Edit.ErrWarningGrid.GetError(Edit.btnUpdateGWHIZParameters)
+    End Function
+
+    ''' <summary>Changes one cell, presses Update, puts the cell back and returns the errors.</summary>
+    Private Function UpdateWith(ByVal Row As Integer, ByVal Column As Integer, ByVal Value As Object) As String
+        Dim Old As Object = Sheet.GetValue(Row, Column)
+        Sheet.SetValue(Row, Column, Value)
+        Try
+            Return UpdateTable()
+        Finally
+            Sheet.SetValue(Row, Column, Old)
+        End Try
+    End Function
+
+    Private Function UploadMessages() As List(Of String)
+        Ui.Pump(200)
+        Return Application.OpenForms.OfType(Of dlgUploadMessage).Select(Function(d) d.lblMessage.Text).ToList()
+    End Function
+
+    Private Sub CloseUploadMessages()
+        For Each d As dlgUploadMessage In Application.OpenForms.OfType(Of dlgUploadMessage).ToList()
+            d.btnOK.PerformClick()
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub DoubleClickOpensTheGwhizTabWithTheGaugesInfo()
+        Ui.Run(Sub()
+                   Assert.True(W.Boxes.Saw("Make sure G-WHIZ Wireless Gage is in Setup Mode"))
+                   Assert.Same(Edit.TabGWHIZ, Edit.TabControl1.SelectedTab)
+                   Assert.Equal("GWZ 4.12 - 2020-02-20", Edit.lblGWHIZ_Firmware_Version.Text)
+                   Assert.Equal("GW0001|G-WHIZ 3000|GWHIZ01|7", String.Join("|", Edit.txtIDGWHIZ.Text, Edit.txtGageModelGWHIZ.Text, Edit.txtGageLabelGWHIZ.Text, Edit.txtTimeOutGWHIZ.Text))
+                   Assert.Equal("Newtons(m)|m/sec(m)|Velocity(v)|<ON>", String.Join("|", Edit.cmbForce.Text, Edit.cmbVelunits.Text, Edit.cmbParameters.Text, Edit.lblDescriptionText.Text))
+                   ' Display flags 10100 and send flags 10010: time, (power), velocity, force, work.
+                   Assert.Equal({True, True, False, False}, {Edit.chkDisplayGWHIZTime.Checked, Edit.chkDisplayGWHIZVel.Checked, Edit.chkDisplayGWHIZForce.Checked, Edit.chkDisplayGWHIZWork.Checked})
+                   Assert.Equal({True, False, True, False}, {Edit.chkSendGWHIZTime.Checked, Edit.chkSendGWHIZVel.Checked, Edit.chkSendGWHIZForce.Checked, Edit.chkSendGWHIZWork.Checked})
+               End Sub)
+        Assert.Contains("<@:LGW000106<INFO>", Base.Log)
+    End Sub
+
+    <Fact>
+    Public Sub LoadModelsFillsTheTableFromTheStructReplies()
+        Ui.Run(Sub()
+                   Edit.btnLoadModels.PerformClick()
+                   Assert.True(Edit.btnUpdateGWHIZParameters.Enabled)
+                   ' Description, model, active, velocity, slider, LSL, USL, mass, CofMass, kill points, time constant.
+                   Assert.Equal("DF  |MD1 400 |True|400 Hz Vpeak|False|0|1.44|1|50|10|0.33", TableRow(0))
+                   Assert.Equal("DR  |MD1 400 |False|N/A|False|0|1.44|1|50|10|0.33", TableRow(1))
+                   Assert.Equal("LG  |MD1 400 |False|N/A|False|0|1.5|1|50|10|0.33", TableRow(4))
+                   Assert.Equal("DF  |MD8 200 |True|200 Hz Vpeak|False|0|1.44|1|50|10|0.33", TableRow(35))
+                   Assert.Equal("SLDR|MD9 SLDR|True|100 Hz Vpeak|True|0|1.44|1|50|10|0.33", TableRow(40))
+                   Assert.Equal("PR  |MD10 100|False|N/A|False|0|1.44|1|50|10|0.33", TableRow(48))
+               End Sub)
+        Dim Log As String = Base.Log
+        For Model As Integer = 0 To 9
+            Assert.Contains("<@:LGW000110<STRUCT," & Model & ">", Log)
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub FillCopiesTheFirstSelectedMassDownTheSelection()
+        Ui.Run(Sub()
+                   Assert.Same(Edit.ContextMenuStrip1, Edit.GridSpread.ContextMenuStrip)
+                   Sheet.SetValue(1, 7, 3.0)
+                   Mouse(Edit.GridSpread, MouseButtons.Left, 1, 1, 7, DragToRow:=4)
+                   Mouse(Edit.GridSpread, MouseButtons.Right, 1, 3, 7)
+                   Edit.cmnufill.PerformClick()
+                   Assert.Equal({"3", "3", "3", "3", "1"}, Enumerable.Range(1, 5).Select(Function(r) Sheet.GetText(r, 7)).ToArray())
+                   ' Only the mass and centre of mass columns are filled.
+                   Mouse(Edit.GridSpread, MouseButtons.Left, 1, 1, 0, DragToRow:=4)
+                   Edit.cmnufill.PerformClick()
+                   Assert.True(W.Boxes.Saw("The Fill command can only be used for the Description and Component columns."))
+                   Assert.Equal("DR  |PF  |PR  |LG  ", String.Join("|", Enumerable.Range(1, 4).Select(Function(r) Sheet.GetText(r, 0))))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub UpdateSendsEveryDoorAndModelNameAndSaysItIsDone()
+        Dim Start As Integer = Base.Log.Length
+        Ui.Run(Sub()
+                   CloseUploadMessages()
+                   Sheet.SetValue(0, 1, "MDX 500")
+                   Sheet.SetValue(0, 5, 0.5)
+                   Sheet.SetValue(6, 5, 0.25)
+                   Sheet.SetValue(6, 6, 2.5)
+                   Assert.Equal("|", UpdateTable())
+                   Assert.True(W.Boxes.Saw("Are you sure you want to update the G-WHIZ Program Structure?"))
+                   Assert.Equal({"The upload to the Wireless G-WHIZ Gauge is complete."}, UploadMessages().Distinct())
+                   Assert.Equal("Program Update Complete. Please Exit Screen to Commit Changes.", Edit.lblCALNotice.Text)
+                   CloseUploadMessages()
+               End Sub)
+        Dim Log As String = LogSince(Start)
+        Assert.Contains("GW0001 door 0 = DOOR,0,DF  ,A,1,0050,0144,1,50,10,33", Log)
+        Assert.Contains("GW0001 door 4 = DOOR,0,LG  ,0,5,0000,0150,3,50,10,33", Log)
+        Assert.Contains("GW0001 door 6 = DOOR,1,DR  ,0,2,0025,0250,1,50,10,33", Log)
+        Assert.Contains("GW0001 door 40 = DOOR,8,SLDR,c,1,0000,0144,1,50,10,33", Log)
+        Assert.Contains("GW0001 door 49 = DOOR,9,LG  ,0,5,0000,0150,1,50,10,33", Log)
+        Assert.Contains("GW0001 MOD_NAME,9,MD10 100", Log)
+        Assert.Contains("model0=MDX 500  door0=DF  /A/0050", Log)
+    End Sub
+
+    <Fact>
+    Public Sub AnUploadThatStopsOnABlankTimeConstantSaysItFailed()
+        Dim Start As Integer = Base.Log.Length
+        Ui.Run(Sub()
+                   CloseUploadMessages()
+                   Assert.Equal("|", UpdateWith(0, 10, Nothing))
+                   Assert.Equal({"The upload to the Wireless G-WHIZ Gauge failed. Please try again."}, UploadMessages())
+                   CloseUploadMessages()
+               End Sub)
+        Assert.DoesNotContain("<DOOR", Base.Log.Substring(Start))
+    End Sub
+
+    <Fact>
+    Public Sub ExportWritesTheTableAndImportPutsItBack()
+        Dim FileName As String = Path.Combine(Base.Folder, "models.xml")
+        Ui.Run(Sub()
+                   Dim Before As String = Table()
+                   Edit.ExportGWHIZFile(FileName)
+                   Sheet.SetValue(0, 1, "CHANGED")
+                   Sheet.SetValue(12, 7, 9.0)
+                   Sheet.SetValue(30, 2, False)
+                   Edit.ImportGWHIZFile(FileName)
+                   Assert.Equal(Before, Table())
+               End Sub)
+        Dim Records = XDocument.Load(FileName).Descendants("Description").Select(Function(d) d.Parent).ToList()
+        Assert.Equal(50, Records.Count)
+        Assert.Equal("DF  |MDX 500|true|400 Hz Vpeak|false|0.5|1.44|1|50|10|0.33", String.Join("|", Records(0).Elements().Select(Function(e) e.Value)))
+    End Sub
+
+    <Fact>
+    Public Sub UpdateNamesTheRowsWithMissingValues()
+        Ui.Run(Sub()
+                   Sheet.SetValue(2, 0, Nothing)
+                   Assert.Equal("There are missing Characteristic Values in rows 3, 5|", UpdateWith(4, 0, Nothing))
+                   Sheet.SetValue(2, 0, "PF  ")
+                   Assert.Equal("There are missing LSL Values in rows 8|", UpdateWith(7, 5, Nothing))
+                   Assert.Equal("There are missing USL Values in rows 9|", UpdateWith(8, 6, Nothing))
+                   Assert.Equal("There are missing Mass Values in rows 10|", UpdateWith(9, 7, Nothing))
+                   Assert.Equal("There are missing Center of Mass Values in rows 11|", UpdateWith(10, 8, Nothing))
+                   ' Kill points show on the grid's own error mark.
+                   Assert.EndsWith("|There are missing Kill Points Values in rows 12", UpdateWith(11, 9, Nothing))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub UpdateHoldsTheLimitsBeforeSendingAnything()
+        Dim Start As Integer = Base.Log.Length
+        Ui.Run(Sub()
+                   Assert.EndsWith("|The LSL value must be less then the USL value in row 4", UpdateWith(3, 5, 1.44))
+                   Assert.StartsWith("Center Of Mass Value entered must be 10-99.|", UpdateWith(0, 8, 5.0))
+               End Sub)
+        Assert.DoesNotContain("<DOOR", Base.Log.Substring(Start))
+    End Sub
+
+    <Fact>
+    Public Sub UpdateWantsTheFirstDoorOfEveryModelActive()
+        ' The grid locks those boxes; a file can still bring one in unchecked.
+        Dim FileName As String = Path.Combine(Base.Folder, "inactive.xml")
+        Dim Original As String = Path.Combine(Base.Folder, "original.xml")
+        Ui.Run(Sub()
+                   Edit.ExportGWHIZFile(Original)
+                   Dim Doc As XDocument = XDocument.Load(Original)
+                   Doc.Descendants("Active").ElementAt(10).Value = "false"
+                   Doc.Save(FileName)
+                   Edit.ImportGWHIZFile(FileName)
+                   Assert.Equal("All First Models Doors mut be checked |", UpdateTable())
+                   Edit.ImportGWHIZFile(Original)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub UpdateParametersSendsTheChoicesAndTheGaugeKeepsThem()
+        Dim Start As Integer = Base.Log.Length
+        Ui.Run(Sub()
+                   CloseUploadMessages()
+                   Edit.cmbForce.SelectedIndex = Edit.cmbForce.Items.IndexOf("Lbf(e)")
+                   Edit.cmbParameters.SelectedIndex = Edit.cmbParameters.Items.IndexOf("Work(w)")
+                   Edit.txtTimeOutGWHIZ.Text = "3"
+                   Edit.chkDescriptionText.Checked = False
+                   Edit.chkSendGWHIZForce.Checked = False
+                   Edit.chkSendGWHIZWork.Checked = True
+                   Edit.chkDisplayGWHIZTime.Checked = False
+                   Edit.chkDisplayGWHIZForce.Checked = True
+                   Edit.btnUpdateGWHIZParameters_2.PerformClick()
+                   Assert.Equal("", Edit.ErrWarning.GetError(Edit.txtTimeOutGWHIZ) & Edit.ErrWarning.GetError(Edit.cmbForce) & Edit.ErrWarning.GetError(Edit.chkSendGWHIZVel) & Edit.ErrWarning.GetError(Edit.chkDisplayGWHIZVel))
+                   Assert.Equal("Global Parameter Update Complete. Please Exit Screen to Commit Changes.", Edit.lblCALNotice.Text)
+                   Assert.Equal({"The upload to the Wireless G-WHIZ Gauge is complete."}, UploadMessages().Distinct())
+                   CloseUploadMessages()
+               End Sub)
+        ' The velocity units were left as loaded and are sent as they are.
+        Dim Log As String = LogSince(Start)
+        Assert.Contains("<@:LGW000111<V_UNITS,m>", Log)
+        Assert.Contains("units F=e V=m param=w desc=0 timeout=3 display=00110 send=10001", Log)
+    End Sub
+
+    <Fact>
+    Public Sub LoadDefaultsPutsTheFactoryTableBackOnTheGauge()
+        Dim Start As Integer = Base.Log.Length
+        Ui.Run(Sub()
+                   CloseUploadMessages()
+                   W.Boxes.Answer = Function(Text) If(Text.Contains("Reload Defaults"), DialogResult.Cancel, DialogResult.OK)
+                   Edit.btnLoadDefaults.PerformClick()
+                   Assert.Empty(UploadMessages())
+                   W.Boxes.Answer = Function(Text) DialogResult.OK
+                   Edit.btnLoadDefaults.PerformClick()
+                   Assert.Equal("Default Update Complete. Please Exit Screen to Commit Changes.", Edit.lblCALNotice.Text)
+                   Assert.Equal({"The upload to the Wireless G-WHIZ Gauge is complete."}, UploadMessages().Distinct())
+                   CloseUploadMessages()
+               End Sub)
+        Dim Log As String = LogSince(Start)
+        Assert.Equal(50, Log.Split({vbLf}, StringSplitOptions.None).Count(Function(l) l.Contains("DOOR echo")))
+        Assert.Contains("GW0001 door 6 = DOOR,1,DR  ,0,2,0000,0144,1,50,10,33", Log)
+        Assert.Contains("model0=MD1 400  door0=DF  /A/0000", Log)
+    End Sub
+
+    <Fact>
+    Public Sub DownloadedCurveShowsInTheChartDialog()
+        Ui.Run(Sub()
+                   Dim Choices As New Programing_Choices
+                   Choices.Show()
+                   Assert.False(Choices.btnDownloadCharts.Enabled)
+                   ' Nothing in the program enables Download Charts (its Load waits for a part file).
+                   Choices.btnDownloadCharts.Enabled = True
+                   Choices.btnDownloadCharts.PerformClick()
+                   Assert.Equal(258, TempChartArray.Length)
+                   Dim Charts = Application.OpenForms.OfType(Of dlgChartData).ToList()
+                   Assert.Equal({"256 points"}, Charts.Select(Function(c) c.lblPoints.Text))
+                   Edit.btnDownloadCurve.PerformClick()
+                   Charts = Application.OpenForms.OfType(Of dlgChartData).ToList()
+                   Assert.Equal({"256 points", "256 points"}, Charts.Select(Function(c) c.lblPoints.Text))
+                   For Each Chart As dlgChartData In Charts
+                       Chart.btnOK.PerformClick()
+                   Next
+                   Choices.Close()
+               End Sub)
+        Assert.Contains("<@:LGW000113<DL_CURVES,v>", Base.Log)
+    End Sub
+
+End Class
