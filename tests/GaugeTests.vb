@@ -28,16 +28,12 @@ Public Class GaugeTests
     Public Sub GageInfoFillsTheRowOfTheGaugeThatReportedAndClearGridEmptiesIt()
         Using Base As New BaseStandIn("usb")
             Base.Operate("set L01234 label SGTEST1")
-            Ui.Run(Sub()
-                       Using Boxes As New Dialogs
-                           Dim Main = BaseTests.Start(Boxes)
-                           Report(Base, Main, "L01234")
-                           Assert.Equal("SG-700|SGTEST1|L01234|YES|0|10|0000|0000|0000|MM|(+) Sign", Row(Main, 0))
-                           Main.btnClearGrid.PerformClick()
-                           Assert.Equal("||||||||||", Row(Main, 0))
-                           Main.Close()
-                       End Using
-                   End Sub)
+            OnMainWindow(Sub(Main, Boxes)
+                Report(Base, Main, "L01234")
+                Assert.Equal("SG-700|SGTEST1|L01234|YES|0|10|0000|0000|0000|MM|(+) Sign", Row(Main, 0))
+                Main.btnClearGrid.PerformClick()
+                Assert.Equal("||||||||||", Row(Main, 0))
+            End Sub)
         End Using
     End Sub
 
@@ -47,20 +43,16 @@ Public Class GaugeTests
     Private Shared Sub Associate(ByVal Kind As String, ByVal Gauge As String, ByVal Block As String)
         Using Base As New BaseStandIn(Kind)
             Base.Operate("set " & Gauge & " channel 15")
-            Ui.Run(Sub()
-                       Using Boxes As New Dialogs
-                           Dim Main = BaseTests.Start(Boxes)
-                           Report(Base, Main, Gauge)
-                           Assert.True(Boxes.Saw("is not associated with the current base station"))
-                           Main.btnAssociateGauge.PerformClick()
-                           BaseStandIn.WaitFor(Function() Base.Log.Contains(Block))
-                           Boxes.Shown.Clear()
-                           Report(Base, Main, Gauge)
-                           Assert.False(Boxes.Saw("is not associated"))
-                           Assert.Contains("is Associated with the Selected Base Unit", Main.lblAssociationStatus.Text)
-                           Main.Close()
-                       End Using
-                   End Sub)
+            OnMainWindow(Sub(Main, Boxes)
+                Report(Base, Main, Gauge)
+                Assert.True(Boxes.Saw("is not associated with the current base station"))
+                Main.btnAssociateGauge.PerformClick()
+                BaseStandIn.WaitFor(Function() Base.Log.Contains(Block))
+                Boxes.Shown.Clear()
+                Report(Base, Main, Gauge)
+                Assert.False(Boxes.Saw("is not associated"))
+                Assert.Contains("is Associated with the Selected Base Unit", Main.lblAssociationStatus.Text)
+            End Sub)
             Assert.Matches(Block & ".*base " & "BS0417", Base.Log)
             ' Closing after an association lists the gauge (under Mono the Windows path is a file name in the working folder).
             Dim List As String = IO.Path.Combine(Base.Folder, "C:\Program Files\EVDARIA Corporation\VELDARIAWirelessList.txt")
@@ -86,21 +78,17 @@ Public Class GaugeTests
     <Fact>
     Public Sub RemoveTakesTheGaugeOffTheBase()
         Using Base As New BaseStandIn("usb")
-            Ui.Run(Sub()
-                       Using Boxes As New Dialogs
-                           Dim Main = BaseTests.Start(Boxes)
-                           Report(Base, Main, "L01234")
-                           Main.TabBaseStation.SelectedTab = Main.TabWirelessSetup
-                           CType(Main.PnlControls.Controls("btnRemoveAssociation"), Button).PerformClick()
-                           Assert.True(Boxes.Saw("De-association Steps"))
-                           Assert.Equal("NO", Main.GridSpread.ActiveSheet.GetText(0, 3))
-                           BaseStandIn.WaitFor(Function() Text.RegularExpressions.Regex.Matches(Base.Log, "RX   <#C14").Count = 2)
-                           Boxes.Shown.Clear()
-                           Report(Base, Main, "L01234")
-                           Assert.True(Boxes.Saw("is not associated"))
-                           Main.Close()
-                       End Using
-                   End Sub)
+            OnMainWindow(Sub(Main, Boxes)
+                Report(Base, Main, "L01234")
+                Main.TabBaseStation.SelectedTab = Main.TabWirelessSetup
+                CType(Main.PnlControls.Controls("btnRemoveAssociation"), Button).PerformClick()
+                Assert.True(Boxes.Saw("De-association Steps"))
+                Assert.Equal("NO", Main.GridSpread.ActiveSheet.GetText(0, 3))
+                BaseStandIn.WaitFor(Function() Text.RegularExpressions.Regex.Matches(Base.Log, "RX   <#C14").Count = 2)
+                Boxes.Shown.Clear()
+                Report(Base, Main, "L01234")
+                Assert.True(Boxes.Saw("is not associated"))
+            End Sub)
             Assert.Matches("MC-USB block.*gauge L01234.*base BASE", Base.Log)
         End Using
     End Sub
@@ -108,19 +96,15 @@ Public Class GaugeTests
     <Fact>
     Public Sub ChangeChannelMovesTheBaseAndTheLabelsFollow()
         Using Base As New BaseStandIn("usb")
-            Ui.Run(Sub()
-                       Using Boxes As New Dialogs
-                           Dim Main = BaseTests.Start(Boxes)
-                           Main.btnChangeChannel.PerformClick()
-                           Dim Channel As frmChannelUpdate = Application.OpenForms.OfType(Of frmChannelUpdate)().Single()
-                           Assert.Same(Main, Channel.frmMain)
-                           Channel.cboChannel.Text = "20"
-                           Channel.btnOK.PerformClick()
-                           Assert.Equal("20", Main.lblBaseRFChannel.Text)
-                           Assert.True(Main.serialCOMDiscover.IsOpen)
-                           Main.Close()
-                       End Using
-                   End Sub)
+            OnMainWindow(Sub(Main, Boxes)
+                Main.btnChangeChannel.PerformClick()
+                Dim Channel As frmChannelUpdate = Application.OpenForms.OfType(Of frmChannelUpdate)().Single()
+                Assert.Same(Main, Channel.frmMain)
+                Channel.cboChannel.Text = "20"
+                Channel.btnOK.PerformClick()
+                Assert.Equal("20", Main.lblBaseRFChannel.Text)
+                Assert.True(Main.serialCOMDiscover.IsOpen)
+            End Sub)
             Base.Operate("show")
             Assert.Contains("channel=20", Base.Log)
         End Using
@@ -129,23 +113,19 @@ Public Class GaugeTests
     <Fact>
     Public Sub DiagnosticsShowsWhatArrivesAndSendsACommand()
         Using Base As New BaseStandIn("usb")
-            Ui.Run(Sub()
-                       Using Boxes As New Dialogs
-                           Dim Main = BaseTests.Start(Boxes)
-                           GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Main, {New KeyEventArgs(Keys.Control Or Keys.F12)})
-                           Dim Diagnostics As frmDiagnostic = Application.OpenForms.OfType(Of frmDiagnostic)().Single()
-                           Assert.True(Hot_Key_Pushed)
-                           BaseStandIn.WaitFor(Function() Base.Log.Contains("<#C14"))
-                           Base.Operate("press L01234")
-                           Assert.True(Ui.PumpUntil(Function() Diagnostics.txtTraffic.Text.Contains("Setup Mode Report"), 5000))
-                           Diagnostics.txtCommand.Text = "<*"
-                           Diagnostics.btnSend.PerformClick()
-                           Assert.True(Ui.PumpUntil(Function() Diagnostics.txtTraffic.Text.Contains("Settings Review"), 5000))
-                           Diagnostics.Close()
-                           Assert.False(Hot_Key_Pushed)
-                           Main.Close()
-                       End Using
-                   End Sub)
+            OnMainWindow(Sub(Main, Boxes)
+                GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Main, {New KeyEventArgs(Keys.Control Or Keys.F12)})
+                Dim Diagnostics As frmDiagnostic = Application.OpenForms.OfType(Of frmDiagnostic)().Single()
+                Assert.True(Hot_Key_Pushed)
+                BaseStandIn.WaitFor(Function() Base.Log.Contains("<#C14"))
+                Base.Operate("press L01234")
+                Assert.True(Ui.PumpUntil(Function() Diagnostics.txtTraffic.Text.Contains("Setup Mode Report"), 5000))
+                Diagnostics.txtCommand.Text = "<*"
+                Diagnostics.btnSend.PerformClick()
+                Assert.True(Ui.PumpUntil(Function() Diagnostics.txtTraffic.Text.Contains("Settings Review"), 5000))
+                Diagnostics.Close()
+                Assert.False(Hot_Key_Pushed)
+            End Sub)
         End Using
     End Sub
 
@@ -153,19 +133,15 @@ Public Class GaugeTests
     Public Sub AChannelMismatchYesMovesTheBaseToTheGaugesChannel()
         Using Base As New BaseStandIn("legacy")
             Base.Operate("set L04321 pan 1A2B")
-            Ui.Run(Sub()
-                       Using Boxes As New Dialogs(DialogResult.Yes)
-                           Dim Main = BaseTests.Start(Boxes)
-                           Report(Base, Main, "L04321")
-                           Assert.True(Boxes.Saw("Channel Mismatch"))
-                           Assert.Contains("does not Match the Base RF Channel", Main.lblAssociationStatus.Text)
-                           BaseStandIn.WaitFor(Function() Base.Log.Contains("TX   INFO of L04321"))
-                           Threading.Thread.Sleep(300)
-                           Main.btnGageInfo.PerformClick()
-                           Assert.Equal("SG-700|SG00002|L04321|YES", String.Join("|", Row(Main, 0).Split("|"c).Take(4)))
-                           Main.Close()
-                       End Using
-                   End Sub)
+            OnMainWindow(Sub(Main, Boxes)
+                Report(Base, Main, "L04321")
+                Assert.True(Boxes.Saw("Channel Mismatch"))
+                Assert.Contains("does not Match the Base RF Channel", Main.lblAssociationStatus.Text)
+                BaseStandIn.WaitFor(Function() Base.Log.Contains("TX   INFO of L04321"))
+                Threading.Thread.Sleep(300)
+                Main.btnGageInfo.PerformClick()
+                Assert.Equal("SG-700|SG00002|L04321|YES", String.Join("|", Row(Main, 0).Split("|"c).Take(4)))
+            End Sub, DialogResult.Yes)
             Assert.Contains("active channel 15 -> 12", Base.Log)
         End Using
     End Sub
@@ -173,20 +149,16 @@ Public Class GaugeTests
     <Fact>
     Public Sub GageInfoTellsTheReplyKindsApart()
         Using Base As New BaseStandIn("usb")
-            Ui.Run(Sub()
-                       Using Boxes As New Dialogs
-                           Dim Main = BaseTests.Start(Boxes)
-                           Main.TabBaseStation.SelectedTab = Main.TabWirelessSetup
-                           Base.Operate("send RF CHANNEL CHANGED\rRF Channel............15\r")
-                           Main.btnGageInfo.PerformClick()
-                           Assert.Equal("The Wireless Base RF Channel was changed correctly.", Main.WirelessSignal.Text)
-                           Base.Operate("send line 1\rline 2\rline 3\rline 4\rline 5\rline 6\rline 7\rline 8\rline 9\rline 10\rline 11\rline 12\r")
-                           Main.btnGageInfo.PerformClick()
-                           Assert.Equal("Requested Serial String was incorrectly sent to the Wireless Gauge", Main.WirelessSignal.Text)
-                           Assert.Equal(String.Empty, Main.GridSpread.ActiveSheet.GetText(0, 0))
-                           Main.Close()
-                       End Using
-                   End Sub)
+            OnMainWindow(Sub(Main, Boxes)
+                Main.TabBaseStation.SelectedTab = Main.TabWirelessSetup
+                Base.Operate("send RF CHANNEL CHANGED\rRF Channel............15\r")
+                Main.btnGageInfo.PerformClick()
+                Assert.Equal("The Wireless Base RF Channel was changed correctly.", Main.WirelessSignal.Text)
+                Base.Operate("send line 1\rline 2\rline 3\rline 4\rline 5\rline 6\rline 7\rline 8\rline 9\rline 10\rline 11\rline 12\r")
+                Main.btnGageInfo.PerformClick()
+                Assert.Equal("Requested Serial String was incorrectly sent to the Wireless Gauge", Main.WirelessSignal.Text)
+                Assert.Equal(String.Empty, Main.GridSpread.ActiveSheet.GetText(0, 0))
+            End Sub)
         End Using
     End Sub
 

@@ -13,19 +13,15 @@ Public Class HelpTests
     <Fact>
     Public Sub AboutShowsTheProgramsNameAndVersion()
         Using Base As New BaseStandIn("usb")
-            Ui.Run(Sub()
-                       Using Boxes As New Dialogs
-                           Dim Main = BaseTests.Start(Boxes)
-                           Item(Main, "mnuAbout").PerformClick()
-                           Dim About As frmHelp = Application.OpenForms.OfType(Of frmHelp)().Single()
-                           Assert.Equal("Wireless Interface", About.lblProduct.Text)
-                           Assert.Contains(Main.lblSoftwareVersion.Text, About.lblVersion.Text)
-                           Assert.Equal("1.0.0.0", Main.lblSoftwareVersion.Text)
-                           About.btnOK.PerformClick()
-                           Assert.True(About.IsDisposed)
-                           Main.Close()
-                       End Using
-                   End Sub)
+            OnMainWindow(Sub(Main, Boxes)
+                Item(Main, "mnuAbout").PerformClick()
+                Dim About As frmHelp = Application.OpenForms.OfType(Of frmHelp)().Single()
+                Assert.Equal("Wireless Interface", About.lblProduct.Text)
+                Assert.Contains(Main.lblSoftwareVersion.Text, About.lblVersion.Text)
+                Assert.Equal("1.0.0.0", Main.lblSoftwareVersion.Text)
+                About.btnOK.PerformClick()
+                Assert.True(About.IsDisposed)
+            End Sub)
         End Using
     End Sub
 
@@ -36,15 +32,11 @@ Public Class HelpTests
     <Fact>
     Public Sub WebsiteAndManualAreHandedToTheSystemToOpen()
         Using Base As New BaseStandIn("usb")
-            Ui.Run(Sub()
-                       Using Boxes As New Dialogs
-                           Dim Main = BaseTests.Start(Boxes)
-                           Assert.True(File.Exists(Path.Combine(Path.GetDirectoryName(New Uri(GetType(frmSearch).Assembly.CodeBase).LocalPath), "UserManual.html")))
-                           Assert.Throws(Of System.ComponentModel.Win32Exception)(Sub() Item(Main, "mnuEVDARIAWebsite").PerformClick())
-                           Assert.Throws(Of System.ComponentModel.Win32Exception)(Sub() Item(Main, "mnuWUManual").PerformClick())
-                           Main.Close()
-                       End Using
-                   End Sub)
+            OnMainWindow(Sub(Main, Boxes)
+                Assert.True(File.Exists(Path.Combine(Path.GetDirectoryName(New Uri(GetType(frmSearch).Assembly.CodeBase).LocalPath), "UserManual.html")))
+                Assert.Throws(Of System.ComponentModel.Win32Exception)(Sub() Item(Main, "mnuEVDARIAWebsite").PerformClick())
+                Assert.Throws(Of System.ComponentModel.Win32Exception)(Sub() Item(Main, "mnuWUManual").PerformClick())
+            End Sub)
         End Using
     End Sub
 

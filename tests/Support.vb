@@ -71,6 +71,26 @@ Public Module Ui
         Return Value
     End Function
 
+    ''' <summary>The main window as the program has it: the default instance, shown (Load finds the base).</summary>
+    Public Function StartMainWindow() As Wireless_Interface.frmSearch
+        CloseAll()
+        FreshProgram()
+        Dim Main As Wireless_Interface.frmSearch = Wireless_Interface.My.MyProject.Forms.frmSearch
+        Main.Show()
+        Return Main
+    End Function
+
+    ''' <summary>Runs Body on the UI thread with the main window open and its message boxes answered, then closes it.</summary>
+    Public Sub OnMainWindow(ByVal Body As Action(Of Wireless_Interface.frmSearch, Dialogs), Optional ByVal Reply As DialogResult = DialogResult.OK)
+        Run(Sub()
+                Using Boxes As New Dialogs(Reply)
+                    Dim Main = StartMainWindow()
+                    Body(Main, Boxes)
+                    If Not Main.IsDisposed Then Main.Close()
+                End Using
+            End Sub)
+    End Sub
+
     ''' <summary>Lets timers and repaints run for a while (call it on the UI thread).</summary>
     Public Sub Pump(ByVal Milliseconds As Integer)
         Dim Until As Date = Date.Now.AddMilliseconds(Milliseconds)
