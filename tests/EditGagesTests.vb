@@ -50,6 +50,7 @@ Public Class EditGagesTests
 
     ''' <summary>The gauge's commands after its window opened, without the INFO, READ and BATT requests.</summary>
     Private Shared Function Commands(ByVal Base As BaseStandIn, ByVal Gauge As String) As String()
+        Threading.Thread.Sleep(400)
         Dim All = Received(Base, Gauge).Select(Function(c) c.Substring(c.IndexOf("<", 3))).ToList()
         Return All.Skip(All.LastIndexOf("<INFO>") + 1).Where(Function(c) c <> "<READ>" AndAlso c <> "<BATT>").ToArray()
     End Function

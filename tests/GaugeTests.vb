@@ -8,10 +8,11 @@ Public Class GaugeTests
     ''' <summary>The gauge presses its button, and the user presses Gage Info.</summary>
     Friend Shared Sub Report(ByVal Base As BaseStandIn, ByVal Main As frmSearch, ByVal Gauge As String)
         BaseStandIn.WaitFor(Function() Base.Log.Contains("<#C14"))
+        Threading.Thread.Sleep(300)
         Dim Before As Integer = Base.Log.Length
         Base.Operate("press " & Gauge)
         BaseStandIn.WaitFor(Function() Base.Log.Substring(Before).Contains("TX   report of " & Gauge))
-        Threading.Thread.Sleep(300)
+        Threading.Thread.Sleep(800)
         Main.TabBaseStation.SelectedTab = Main.TabWirelessSetup
         Main.btnGageInfo.PerformClick()
     End Sub

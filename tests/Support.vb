@@ -85,8 +85,11 @@ Public Module Ui
         Run(Sub()
                 Using Boxes As New Dialogs(Reply)
                     Dim Main = StartMainWindow()
-                    Body(Main, Boxes)
-                    If Not Main.IsDisposed Then Main.Close()
+                    Try
+                        Body(Main, Boxes)
+                    Finally
+                        If Not Main.IsDisposed Then Main.Close()
+                    End Try
                 End Using
             End Sub)
     End Sub
