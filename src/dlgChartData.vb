@@ -1,6 +1,7 @@
 ''' <summary>
-''' Shows the curve that its callers leave in TempChartArray, one line a point; lines that hold no
-''' number (a heading, say) are passed over.
+''' Asks the gauge for its curve when it opens, as Programing_Choices' Download Charts does, and
+''' shows what comes back in TempChartArray, one line a point; lines that hold no number (a
+''' heading, say) are passed over.
 ''' </summary>
 Public Class dlgChartData
 
@@ -8,14 +9,15 @@ Public Class dlgChartData
 
     Private Sub dlgChartData_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim Point As Single
+        serialCOMDiscover.Write("<@:L" & EVDARIA_Wireless_Label & "13<DL_CURVES," & "v" & ">")
+        Threading.Thread.Sleep(6000)
+        TempChartArray = serialCOMDiscover.ReadExisting.Split(New String() {vbCrLf}, StringSplitOptions.RemoveEmptyEntries)
         Points.Clear()
-        If Not IsNothing(TempChartArray) Then
-            For Each Line As String In TempChartArray
-                If Single.TryParse(Line.Trim, Globalization.NumberStyles.Float, Globalization.CultureInfo.InvariantCulture, Point) Then
-                    Points.Add(Point)
-                End If
-            Next
-        End If
+        For Each Line As String In TempChartArray
+            If Single.TryParse(Line.Trim, Globalization.NumberStyles.Float, Globalization.CultureInfo.InvariantCulture, Point) Then
+                Points.Add(Point)
+            End If
+        Next
         lblPoints.Text = Points.Count & " points"
         picChart.Invalidate()
     End Sub

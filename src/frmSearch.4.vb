@@ -234,8 +234,11 @@ Partial Public Class frmSearch
 
     ''' <summary>
     ''' After the MobileCollect USB association the gauge is asked for its parameters again and its row is filled from the reply.
+    ''' The block just gave the gauge the base's PAN ID and channel, which UpdateGrid's checks compare.
     ''' </summary>
     Private Sub Update_Grid_After_Association()
+        MobilePanID = BasePanID
+        MobileRFChannel = BaseRFChannel
         ReadOutWirelessInformation()
         Sleep(500)
         UpdateGrid()

@@ -668,8 +668,7 @@ Partial Public Class frmSearch
                     Exit Sub
                 Else
                     ' This repeats the INFO decode on the new read. Unlike the first copy, it does
-                    ' not advance intcurrentrow and does nothing for gauge IDs outside the four
-                    ' listed.
+                    ' nothing for gauge IDs outside the four listed.
                     If INFOCommandSent = True Then
                         Dim i As Integer
                         Dim arrayindex As Integer
@@ -840,6 +839,7 @@ Partial Public Class frmSearch
                                 serialCOMDiscover.WriteLine("<@:L" & GageID & "06<EXIT>")
                                 _Updated_Gauge = False
                             End If
+                            intcurrentrow = intcurrentrow + 1
                         End If
                     End If
                 End If

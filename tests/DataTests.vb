@@ -39,4 +39,14 @@ Public Class DataTests
         Next
     End Sub
 
+    <Fact>
+    Public Sub ProgramingChoicesOpensWithDownloadChartsOff()
+        Ui.Run(Sub()
+                   Using Choices As New Programing_Choices
+                       Choices.Show()
+                       Assert.False(Choices.btnDownloadCharts.Enabled)
+                   End Using
+               End Sub)
+    End Sub
+
 End Class

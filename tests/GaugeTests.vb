@@ -32,8 +32,14 @@ Public Class GaugeTests
             OnMainWindow(Sub(Main, Boxes)
                 Report(Base, Main, "L01234")
                 Assert.Equal("SG-700|SGTEST1|L01234|YES|0|10|0000|0000|0000|MM|(+) Sign", Row(Main, 0))
+                Report(Base, Main, "L01237")
+                Assert.Equal("SG-700|SGTEST1|L01234|YES|0|10|0000|0000|0000|MM|(+) Sign", Row(Main, 0))
+                Assert.Equal("TP-080|TPP0001|L01237|YES|0 / 0|10 / 10|0000 / 0000|0000 / 0000|0000 / 0000|MM|(+) Sign", Row(Main, 1))
                 Main.btnClearGrid.PerformClick()
                 Assert.Equal("||||||||||", Row(Main, 0))
+                Assert.Equal("||||||||||", Row(Main, 1))
+                Report(Base, Main, "L01238")
+                Assert.Equal("241-FG|FGG0001|L01238", String.Join("|", Row(Main, 0).Split("|"c).Take(3)))
             End Sub)
         End Using
     End Sub
@@ -41,14 +47,21 @@ Public Class GaugeTests
     ''' <summary>
     ''' A gauge of another base reports, is associated, and its next report shows it associated.
     ''' </summary>
-    Private Shared Sub Associate(ByVal Kind As String, ByVal Gauge As String, ByVal Block As String)
+    Private Shared Sub Associate(ByVal Kind As String, ByVal Gauge As String, ByVal Block As String, Optional ByVal ShownAtOnce As Boolean = False)
         Using Base As New BaseStandIn(Kind)
             Base.Operate("set " & Gauge & " channel 15")
             OnMainWindow(Sub(Main, Boxes)
                 Report(Base, Main, Gauge)
                 Assert.True(Boxes.Saw("is not associated with the current base station"))
+                Boxes.Shown.Clear()
                 Main.btnAssociateGauge.PerformClick()
                 BaseStandIn.WaitFor(Function() Base.Log.Contains(Block))
+                If ShownAtOnce Then
+                    ' The USB path reads the gauge again at once: it now has the base's PAN ID and channel.
+                    Assert.False(Boxes.Saw("is not associated"))
+                    Assert.Equal(" The Current Wireless Gauge is Associated with the Selected Base Unit.", Main.lblAssociationStatus.Text)
+                    Assert.Equal("SG-700|SG00002|" & Gauge & "|YES", String.Join("|", Row(Main, 0).Split("|"c).Take(4)))
+                End If
                 Boxes.Shown.Clear()
                 Report(Base, Main, Gauge)
                 Assert.False(Boxes.Saw("is not associated"))
@@ -63,7 +76,7 @@ Public Class GaugeTests
 
     <Fact>
     Public Sub AssociateOnTheUsbBase()
-        Associate("usb", "L04321", "MC-USB block")
+        Associate("usb", "L04321", "MC-USB block", True)
     End Sub
 
     <Fact>

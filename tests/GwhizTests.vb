@@ -325,26 +325,15 @@ Public Class GwhizTests
     End Sub
 
     <Fact>
-    Public Sub DownloadedCurveShowsInTheChartDialog()
+    Public Sub DownloadCurveAsksTheGaugeForItsCurveAndShowsIt()
+        Dim Start As Integer = Base.Log.Length
         Ui.Run(Sub()
-                   Dim Choices As New Programing_Choices
-                   Choices.Show()
-                   Assert.False(Choices.btnDownloadCharts.Enabled)
-                   ' Nothing in the program enables Download Charts (its Load waits for a part file).
-                   Choices.btnDownloadCharts.Enabled = True
-                   Choices.btnDownloadCharts.PerformClick()
-                   Assert.Equal(258, TempChartArray.Length)
-                   Dim Charts = Application.OpenForms.OfType(Of dlgChartData).ToList()
-                   Assert.Equal({"256 points"}, Charts.Select(Function(c) c.lblPoints.Text))
                    Edit.btnDownloadCurve.PerformClick()
-                   Charts = Application.OpenForms.OfType(Of dlgChartData).ToList()
-                   Assert.Equal({"256 points", "256 points"}, Charts.Select(Function(c) c.lblPoints.Text))
-                   For Each Chart As dlgChartData In Charts
-                       Chart.btnOK.PerformClick()
-                   Next
-                   Choices.Close()
+                   Dim Chart As dlgChartData = Application.OpenForms.OfType(Of dlgChartData).Single()
+                   Assert.Equal("256 points", Chart.lblPoints.Text)
+                   Chart.btnOK.PerformClick()
                End Sub)
-        Assert.Contains("<@:LGW000113<DL_CURVES,v>", Base.Log)
+        Assert.Contains("<@:LGW000113<DL_CURVES,v>", LogSince(Start))
     End Sub
 
 End Class
