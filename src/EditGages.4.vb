@@ -25,7 +25,7 @@ Partial Public Class EditGages
             Dim unitstate As String
             Dim TimeString As String
             ' "DualSG" is tested before "SG" because any type text containing "DualSG" also
-            ' contains "SG". The Exit Sub at the end of the timeout block is what stops the SG
+            ' contains "SG". The Exit Sub after the timeout block is what stops the SG
             ' block below from also running on the same click.
             If wirelessArray(3).Contains("DualSG") Then
                 Dim OffsetFString As String
@@ -187,8 +187,7 @@ Partial Public Class EditGages
                 End If
                 ' Accepts a single digit or text starting with "0", such as "3" or "05". "12" is
                 ' rejected. CInt drops the leading zero, so "05" goes out as "<TIMEOUT,5>" and
-                ' keeps the 11-character payload. An empty box sends nothing and also skips the
-                ' success message and Exit Sub below.
+                ' keeps the 11-character payload. An empty box sends nothing.
                 If txtGageTimeOut.Text <> String.Empty Then
                     If txtGageTimeOut.Text.Length = 1 Or txtGageTimeOut.Text.StartsWith("0") Then
                         Dim GageTimeOut As Integer
@@ -200,16 +199,16 @@ Partial Public Class EditGages
                         ErrWarning.SetError(txtGageTimeOut, "Value entered must be in example format 3 is equal to 3 minutes.")
                         Exit Sub
                     End If
-                    ' These flags mark a finished upload. rdoZeroPosition is unchecked after every
-                    ' successful upload.
-                    UpdatedGaugeComplete = True
-                    MessageBox.Show("Parameter Upload Complete. Please Exit Screen to Commit Changes.", "Upload to Mobile Device Successful")
-                    _GaugeUpdated = True
-                    rdoZeroPosition.Checked = False
-                    _Updated_Gauge = True
-
-                    Exit Sub
                 End If
+                ' These flags mark a finished upload. rdoZeroPosition is unchecked after every
+                ' successful upload.
+                UpdatedGaugeComplete = True
+                MessageBox.Show("Parameter Upload Complete. Please Exit Screen to Commit Changes.", "Upload to Mobile Device Successful")
+                _GaugeUpdated = True
+                rdoZeroPosition.Checked = False
+                _Updated_Gauge = True
+
+                Exit Sub
             End If
             If wirelessArray(3).Contains("SG") Then
                 Dim OffsetFString As String

@@ -110,6 +110,17 @@ Public Class EditGagesTests
                          End Sub)
     End Sub
 
+    ''' <summary>A DualSG upload with the timeout box empty sends its commands once and reports success.</summary>
+    <Fact>
+    Public Sub DualSGUpdateWithoutATimeoutSendsEachCommandOnce()
+        WithGauge("L01235", Sub(Base, Main, Edit, Boxes)
+                                SetControls(Edit, "txtGaugeLabel=DSGNEW1;txtOffset=4.5;txtOffsetSGB=3;txtSpan=11;txtGageTimeOut=")
+                                Edit.btnUpdate.PerformClick()
+                                Assert.Equal({"<GL,DSGNEW1>", "<OFFSET,F,0450>", "<OFFSET,G,0300>", "<SPAN,F,1100>"}, Commands(Base, "L01235"))
+                                Assert.Equal({"Upload to Mobile Device Successful: Parameter Upload Complete. Please Exit Screen to Commit Changes."}, Boxes.Shown)
+                            End Sub)
+    End Sub
+
     ''' <summary>Mastering: entering the master group puts the gauge in calibration, then each Sample click
     ''' takes the low master, the high master (the gauge moved) and the zero.</summary>
     <Theory>
