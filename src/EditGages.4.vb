@@ -56,12 +56,11 @@ Partial Public Class EditGages
                 ' length limit of 5 leaves room for one decimal point among four digits.
                 If txtOffset.Text.Length > 0 And txtOffset.Text.Length <= 5 Then
                     Dim TotValue As Double
-                    TotValue = CDbl(txtOffset.Text)
+                    TotValue = If(IsNumeric(txtOffset.Text), Int(CDbl(txtOffset.Text)), -1)
                     Select Case TotValue
                         Case 0 To 9
                             If txtOffset.Text.Contains(".") Then
-                                OffsetFString = txtOffset.Text.Replace(".", "")
-                                OffsetFString = "0" & OffsetFString & "0"
+                                OffsetFString = Format(CDbl(txtOffset.Text) * 100, "0000")
                             Else
                                 OffsetFString = "0" & txtOffset.Text & "00"
                             End If
@@ -75,7 +74,7 @@ Partial Public Class EditGages
                                 OffsetFString = txtOffset.Text & "00"
                             End If
                         Case 99 To 9999
-                            OffsetFString = txtOffset.Text
+                            OffsetFString = txtOffset.Text.PadLeft(4, "0")
                         Case Else
                             ErrWarning.SetError(txtOffset, "Value entered must be in a correct format")
                             Exit Sub
@@ -92,17 +91,15 @@ Partial Public Class EditGages
                 ErrWarning.Clear()
 
                 ' Uses the same 4-digit layout as the first offset but is sent with G in place of
-                ' F. Here the text goes through CInt, so whole numbers are the usual input: "7"
-                ' becomes "0700" and "45" becomes "4500". An empty box stops the upload with an
-                ' error.
+                ' F. "7" becomes "0700", "4.5" becomes "0450" and "45" becomes "4500". An empty
+                ' box stops the upload with an error.
                 If txtOffsetSGB.Text.Length > 0 And txtOffsetSGB.Text.Length <= 5 Then
                     Dim TotValue As Integer
-                    TotValue = CInt(txtOffsetSGB.Text)
+                    TotValue = If(IsNumeric(txtOffsetSGB.Text), Int(CDbl(txtOffsetSGB.Text)), -1)
                     Select Case TotValue
                         Case 0 To 9
                             If txtOffsetSGB.Text.Contains(".") Then
-                                OffsetFString = txtOffsetSGB.Text.Replace(".", "")
-                                OffsetFString = "0" & OffsetFString & "0"
+                                OffsetFString = Format(CDbl(txtOffsetSGB.Text) * 100, "0000")
                             Else
                                 OffsetFString = "0" & txtOffsetSGB.Text & "00"
                             End If
@@ -116,7 +113,7 @@ Partial Public Class EditGages
                                 OffsetFString = txtOffsetSGB.Text & "00"
                             End If
                         Case 99 To 9999
-                            OffsetFString = txtOffsetSGB.Text
+                            OffsetFString = txtOffsetSGB.Text.PadLeft(4, "0")
                         Case Else
                             ErrWarning.SetError(txtOffsetSGB, "Value entered must be in a correct format")
                             Exit Sub
@@ -134,19 +131,18 @@ Partial Public Class EditGages
                 ' becomes "1200" and "1234" is sent unchanged.
                 If txtSpan.Text.Length > 0 And txtSpan.Text.Length <= 4 Then
                     Dim TotValue As Integer
-                    TotValue = CInt(txtSpan.Text)
+                    TotValue = If(IsNumeric(txtSpan.Text), Int(CDbl(txtSpan.Text)), -1)
                     Select Case TotValue
                         Case 0 To 9
                             If txtSpan.Text.Contains(".") Then
-                                SpanFString = txtSpan.Text.Replace(".", "")
-                                SpanFString = "0" & SpanFString & "0"
+                                SpanFString = Format(CDbl(txtSpan.Text) * 100, "0000")
                             Else
                                 SpanFString = "0" & txtSpan.Text & "00"
                             End If
                         Case 10 To 99
-                            SpanFString = txtSpan.Text & "00"
+                            SpanFString = Format(CDbl(txtSpan.Text) * 100, "0000")
                         Case 99 To 9999
-                            SpanFString = txtSpan.Text
+                            SpanFString = txtSpan.Text.PadLeft(4, "0")
                         Case Else
                             ErrWarning.SetError(txtSpan, "Value entered must be in a correct format")
                             Exit Sub
@@ -185,11 +181,11 @@ Partial Public Class EditGages
                     serialCOMDiscover.WriteLine(unitstate)
                     Signs_State_SwitchSG_B_Axis = False
                 End If
-                ' Accepts a single digit or text starting with "0", such as "3" or "05". "12" is
-                ' rejected. CInt drops the leading zero, so "05" goes out as "<TIMEOUT,5>" and
-                ' keeps the 11-character payload. An empty box sends nothing.
+                ' Accepts a single digit or text starting with "0", such as "3" or "05". "12" and
+                ' "012" are rejected. CInt drops the leading zero, so "05" goes out as
+                ' "<TIMEOUT,5>" and keeps the 11-character payload. An empty box sends nothing.
                 If txtGageTimeOut.Text <> String.Empty Then
-                    If txtGageTimeOut.Text.Length = 1 Or txtGageTimeOut.Text.StartsWith("0") Then
+                    If (txtGageTimeOut.Text.Length = 1 Or txtGageTimeOut.Text.StartsWith("0")) And IsNumeric(txtGageTimeOut.Text) AndAlso CInt(txtGageTimeOut.Text) <= 9 Then
                         Dim GageTimeOut As Integer
                         GageTimeOut = CInt(txtGageTimeOut.Text)
                         TimeString = "<@:L" & GageID & "11<TIMEOUT," & GageTimeOut & ">"
@@ -237,12 +233,11 @@ Partial Public Class EditGages
                     ' "7" becomes "0700", "45" becomes "4500" and "1234" is sent as typed.
                     If txtOffset.Text.Length > 0 And txtOffset.Text.Length <= 4 Then
                         Dim TotValue As Integer
-                        TotValue = CInt(txtOffset.Text)
+                        TotValue = If(IsNumeric(txtOffset.Text), Int(CDbl(txtOffset.Text)), -1)
                         Select Case TotValue
                             Case 0 To 9
                                 If txtOffset.Text.Contains(".") Then
-                                    OffsetFString = txtOffset.Text.Replace(".", "")
-                                    OffsetFString = "0" & OffsetFString & "0"
+                                    OffsetFString = Format(CDbl(txtOffset.Text) * 100, "0000")
                                 Else
                                     OffsetFString = "0" & txtOffset.Text & "00"
                                 End If
@@ -256,7 +251,7 @@ Partial Public Class EditGages
                                     OffsetFString = txtOffset.Text & "00"
                                 End If
                             Case 99 To 9999
-                                OffsetFString = txtOffset.Text
+                                OffsetFString = txtOffset.Text.PadLeft(4, "0")
                             Case Else
                                 ErrWarning.SetError(txtOffset, "Value entered must be in a correct format")
                                 Exit Sub
@@ -280,19 +275,18 @@ Partial Public Class EditGages
                     End If
                     If txtSpan.Text.Length > 0 And txtSpan.Text.Length <= 4 Then
                         Dim TotValue As Integer
-                        TotValue = CInt(txtSpan.Text)
+                        TotValue = If(IsNumeric(txtSpan.Text), Int(CDbl(txtSpan.Text)), -1)
                         Select Case TotValue
                             Case 0 To 9
                                 If txtSpan.Text.Contains(".") Then
-                                    SpanFString = txtSpan.Text.Replace(".", "")
-                                    SpanFString = "0" & SpanFString & "0"
+                                    SpanFString = Format(CDbl(txtSpan.Text) * 100, "0000")
                                 Else
                                     SpanFString = "0" & txtSpan.Text & "00"
                                 End If
                             Case 10 To 99
-                                SpanFString = txtSpan.Text & "00"
+                                SpanFString = Format(CDbl(txtSpan.Text) * 100, "0000")
                             Case 99 To 9999
-                                SpanFString = txtSpan.Text
+                                SpanFString = txtSpan.Text.PadLeft(4, "0")
                             Case Else
                                 ErrWarning.SetError(txtSpan, "Value entered must be in a correct format")
                                 Exit Sub
@@ -402,12 +396,11 @@ Partial Public Class EditGages
             End If
             If txtProbeOffset.Text.Length > 0 And txtProbeOffset.Text.Length <= 4 Then
                 Dim TotValue As Integer
-                TotValue = CInt(txtProbeOffset.Text)
+                TotValue = If(IsNumeric(txtProbeOffset.Text), Int(CDbl(txtProbeOffset.Text)), -1)
                 Select Case TotValue
                     Case 0 To 9
                         If txtProbeOffset.Text.Contains(".") Then
-                            OffsetFString = txtProbeOffset.Text.Replace(".", "")
-                            OffsetFString = "0" & OffsetFString & "0"
+                            OffsetFString = Format(CDbl(txtProbeOffset.Text) * 100, "0000")
                         Else
                             OffsetFString = "0" & txtProbeOffset.Text & "00"
                         End If
@@ -421,7 +414,7 @@ Partial Public Class EditGages
                             OffsetFString = txtProbeOffset.Text & "00"
                         End If
                     Case 99 To 9999
-                        OffsetFString = txtProbeOffset.Text
+                        OffsetFString = txtProbeOffset.Text.PadLeft(4, "0")
                     Case Else
                         ErrWarning.SetError(txtProbeOffset, "Value entered must be in a correct format")
                         Exit Sub
@@ -431,23 +424,21 @@ Partial Public Class EditGages
                 Exit Sub
             End If
 
-            ' The span has no decimal handling between 10 and 99. "45" becomes "4500" and "7"
-            ' becomes "0700".
+            ' "45" becomes "4500", "12.5" becomes "1250" and "7" becomes "0700".
             If txtProbeSpan.Text.Length > 0 And txtProbeSpan.Text.Length <= 4 Then
                 Dim TotValue As Integer
-                TotValue = CInt(txtProbeSpan.Text)
+                TotValue = If(IsNumeric(txtProbeSpan.Text), Int(CDbl(txtProbeSpan.Text)), -1)
                 Select Case TotValue
                     Case 0 To 9
                         If txtProbeSpan.Text.Contains(".") Then
-                            SpanFString = txtProbeSpan.Text.Replace(".", "")
-                            SpanFString = "0" & SpanFString & "0"
+                            SpanFString = Format(CDbl(txtProbeSpan.Text) * 100, "0000")
                         Else
                             SpanFString = "0" & txtProbeSpan.Text & "00"
                         End If
                     Case 10 To 99
-                        SpanFString = txtProbeSpan.Text & "00"
+                        SpanFString = Format(CDbl(txtProbeSpan.Text) * 100, "0000")
                     Case 99 To 9999
-                        SpanFString = txtProbeSpan.Text
+                        SpanFString = txtProbeSpan.Text.PadLeft(4, "0")
                     Case Else
                         ErrWarning.SetError(txtProbeSpan, "Value entered must be in a correct format")
                         Exit Sub
@@ -489,7 +480,7 @@ Partial Public Class EditGages
             ' Same timeout rule as the gauge path. "4" or "04" goes out as "<TIMEOUT,4>", and an
             ' empty box sends nothing.
             If txtProbeTimeOut.Text <> String.Empty Then
-                If txtProbeTimeOut.Text.Length = 1 Or txtProbeTimeOut.Text.StartsWith("0") Then
+                If (txtProbeTimeOut.Text.Length = 1 Or txtProbeTimeOut.Text.StartsWith("0")) And IsNumeric(txtProbeTimeOut.Text) AndAlso CInt(txtProbeTimeOut.Text) <= 9 Then
                     Dim ProbeTimeOut As Integer
                     ProbeTimeOut = CInt(txtProbeTimeOut.Text)
                     ProbeTimeString = "<@:L" & GageID & "11<TIMEOUT," & ProbeTimeOut & ">"

@@ -46,14 +46,13 @@ Partial Public Class EditGages
             If txtTPOffsetA.Text.Length > 0 And txtTPOffsetA.Text.Length <= 4 Then
                 ' Offsets go out as four digits with two implied decimals. For example, "5" gives
                 ' "0500", "5.2" gives "0520", "12" gives "1200", "12.5" gives "1250", and "1234"
-                ' is sent as typed. CInt rounds a decimal entry, so the rounded value picks the
-                ' branch while the typed digits build the string.
-                OffsetXValue = CInt(txtTPOffsetA.Text)
+                ' is sent as typed ("123" as "0123"). The whole part of the entry picks the branch
+                ' while the typed digits build the string; text that is not a number picks none.
+                OffsetXValue = If(IsNumeric(txtTPOffsetA.Text), Int(CDbl(txtTPOffsetA.Text)), -1)
                 Select Case OffsetXValue
                     Case 0 To 9
                         If txtTPOffsetA.Text.Contains(".") Then
-                            TPOffsetA = txtTPOffsetA.Text.Replace(".", "")
-                            TPOffsetA = "0" + TPOffsetA + "0"
+                            TPOffsetA = Format(CDbl(txtTPOffsetA.Text) * 100, "0000")
                         Else
                             TPOffsetA = "0" + txtTPOffsetA.Text + "00"
                         End If
@@ -71,7 +70,7 @@ Partial Public Class EditGages
                     ' Select Case takes the first matching case, so 99 goes to the case above.
                     ' From 100 up, the box text is sent unchanged.
                     Case 99 To 9999
-                        TPOffsetA = txtTPOffsetA.Text
+                        TPOffsetA = txtTPOffsetA.Text.PadLeft(4, "0")
                     Case Else
                         ErrWarning.SetError(txtTPOffsetA, "Value entered must be in a correct format")
                         Exit Sub
@@ -91,12 +90,11 @@ Partial Public Class EditGages
 
             'TPOffset B
             If txtTPOffsetB.Text.Length > 0 And txtTPOffsetB.Text.Length <= 4 Then
-                OffsetYValue = CInt(txtTPOffsetB.Text)
+                OffsetYValue = If(IsNumeric(txtTPOffsetB.Text), Int(CDbl(txtTPOffsetB.Text)), -1)
                 Select Case OffsetYValue
                     Case 0 To 9
                         If txtTPOffsetB.Text.Contains(".") Then
-                            TPOffsetB = txtTPOffsetB.Text.Replace(".", "")
-                            TPOffsetB = "0" + TPOffsetB + "0"
+                            TPOffsetB = Format(CDbl(txtTPOffsetB.Text) * 100, "0000")
                         Else
                             TPOffsetB = "0" + txtTPOffsetB.Text + "00"
                         End If
@@ -110,7 +108,7 @@ Partial Public Class EditGages
                             TPOffsetB = txtTPOffsetB.Text + "00"
                         End If
                     Case 99 To 9999
-                        TPOffsetB = txtTPOffsetB.Text
+                        TPOffsetB = txtTPOffsetB.Text.PadLeft(4, "0")
                     Case Else
                         ErrWarning.SetError(txtTPOffsetB, "Value entered must be in a correct format")
                         Exit Sub
@@ -128,21 +126,19 @@ Partial Public Class EditGages
             'Change Span A and B
             'Span A
             If txtTPASpan.Text.Length > 0 And txtTPASpan.Text.Length <= 4 Then
-                ' Spans follow the offset rule, except that 10 to 99 always appends "00", so "12"
-                ' becomes "1200".
-                SpanValue = CInt(txtTPASpan.Text)
+                ' Spans follow the offset rule, so "12" becomes "1200" and "12.5" becomes "1250".
+                SpanValue = If(IsNumeric(txtTPASpan.Text), Int(CDbl(txtTPASpan.Text)), -1)
                 Select Case SpanValue
                     Case 0 To 9
                         If txtTPASpan.Text.Contains(".") Then
-                            Span = txtTPASpan.Text.Replace(".", "")
-                            Span = "0" + Span + "0"
+                            Span = Format(CDbl(txtTPASpan.Text) * 100, "0000")
                         Else
                             Span = "0" + txtTPASpan.Text + "00"
                         End If
                     Case 10 To 99
-                        Span = txtTPASpan.Text + "00"
+                        Span = Format(CDbl(txtTPASpan.Text) * 100, "0000")
                     Case 99 To 9999
-                        Span = txtTPASpan.Text
+                        Span = txtTPASpan.Text.PadLeft(4, "0")
                     Case Else
                         ErrWarning.SetError(txtTPASpan, "Value entered must be in a correct format")
                         Exit Sub
@@ -160,19 +156,18 @@ Partial Public Class EditGages
 
             'Span B
             If txtTPBSpan.Text.Length > 0 And txtTPBSpan.Text.Length <= 4 Then
-                SpanValue = CInt(txtTPBSpan.Text)
+                SpanValue = If(IsNumeric(txtTPBSpan.Text), Int(CDbl(txtTPBSpan.Text)), -1)
                 Select Case SpanValue
                     Case 0 To 9
                         If txtTPBSpan.Text.Contains(".") Then
-                            Span = txtTPBSpan.Text.Replace(".", "")
-                            Span = "0" + Span + "0"
+                            Span = Format(CDbl(txtTPBSpan.Text) * 100, "0000")
                         Else
                             Span = "0" + txtTPBSpan.Text + "00"
                         End If
                     Case 10 To 99
-                        Span = txtTPBSpan.Text + "00"
+                        Span = Format(CDbl(txtTPBSpan.Text) * 100, "0000")
                     Case 99 To 9999
-                        Span = txtTPBSpan.Text
+                        Span = txtTPBSpan.Text.PadLeft(4, "0")
                     Case Else
                         ErrWarning.SetError(txtTPBSpan, "Value entered must be in a correct format")
                         Exit Sub
@@ -229,10 +224,10 @@ Partial Public Class EditGages
 
         'Change Time Out
         If Not txtTPTimeOut.Text = String.Empty Then
-            ' The entry is accepted when the box holds one character or starts with "0". The
-            ' integer is sent, so "03" goes out as "<TIMEOUT,3>", which is the 11 characters the
-            ' prefix expects.
-            If txtTPTimeOut.Text.Length = 1 Or txtTPTimeOut.Text.StartsWith("0") = True Then
+            ' The entry is accepted when it is a number up to 9 that is one character or starts
+            ' with "0". The integer is sent, so "03" goes out as "<TIMEOUT,3>", which is the 11
+            ' characters the prefix expects.
+            If (txtTPTimeOut.Text.Length = 1 Or txtTPTimeOut.Text.StartsWith("0") = True) And IsNumeric(txtTPTimeOut.Text) AndAlso CInt(txtTPTimeOut.Text) <= 9 Then
                 Time_Out_Width = CInt(txtTPTimeOut.Text)
                 TimeOutWrite = "<@:L" + GageID + "11<TIMEOUT," & Time_Out_Width & ">"
                 serialCOMDiscover.WriteLine(TimeOutWrite)
@@ -306,12 +301,11 @@ Partial Public Class EditGages
 
             'Offset Flush
             If txtOffsetFlush.Text.Length > 0 And txtOffsetFlush.Text.Length <= 4 Then
-                OffsetFlushValue = CInt(txtOffsetFlush.Text)
+                OffsetFlushValue = If(IsNumeric(txtOffsetFlush.Text), Int(CDbl(txtOffsetFlush.Text)), -1)
                 Select Case OffsetFlushValue
                     Case 0 To 9
                         If txtOffsetFlush.Text.Contains(".") Then
-                            OffsetFlush = txtOffsetFlush.Text.Replace(".", "")
-                            OffsetFlush = "0" + OffsetFlush + "0"
+                            OffsetFlush = Format(CDbl(txtOffsetFlush.Text) * 100, "0000")
                         Else
                             OffsetFlush = "0" + txtOffsetFlush.Text + "00"
                         End If
@@ -325,7 +319,7 @@ Partial Public Class EditGages
                             OffsetFlush = txtOffsetFlush.Text + "00"
                         End If
                     Case 99 To 9999
-                        OffsetFlush = txtOffsetFlush.Text
+                        OffsetFlush = txtOffsetFlush.Text.PadLeft(4, "0")
                     Case Else
                         ErrWarning.SetError(txtOffsetFlush, "Value entered must be in a correct format")
                         Exit Sub
@@ -343,12 +337,11 @@ Partial Public Class EditGages
 
             'Offset Gap
             If txtOffsetGap.Text.Length > 0 And txtOffsetGap.Text.Length <= 4 Then
-                OffsetGapValue = CInt(txtOffsetGap.Text)
+                OffsetGapValue = If(IsNumeric(txtOffsetGap.Text), Int(CDbl(txtOffsetGap.Text)), -1)
                 Select Case OffsetGapValue
                     Case 0 To 9
                         If txtOffsetGap.Text.Contains(".") Then
-                            OffsetGap = txtOffsetGap.Text.Replace(".", "")
-                            OffsetGap = "0" + OffsetGap + "0"
+                            OffsetGap = Format(CDbl(txtOffsetGap.Text) * 100, "0000")
                         Else
                             OffsetGap = "0" + txtOffsetGap.Text + "00"
                         End If
@@ -362,7 +355,7 @@ Partial Public Class EditGages
                             OffsetGap = txtOffsetGap.Text + "00"
                         End If
                     Case 99 To 9999
-                        OffsetGap = txtOffsetGap.Text
+                        OffsetGap = txtOffsetGap.Text.PadLeft(4, "0")
                     Case Else
                         ErrWarning.SetError(txtOffsetGap, "Value entered must be in a correct format")
                         Exit Sub
@@ -381,19 +374,18 @@ Partial Public Class EditGages
 
             'Span Flush
             If txtFlushSpan.Text.Length > 0 And txtFlushSpan.Text.Length <= 4 Then
-                SpanValue = CInt(txtFlushSpan.Text)
+                SpanValue = If(IsNumeric(txtFlushSpan.Text), Int(CDbl(txtFlushSpan.Text)), -1)
                 Select Case SpanValue
                     Case 0 To 9
                         If txtFlushSpan.Text.Contains(".") Then
-                            Span = txtFlushSpan.Text.Replace(".", "")
-                            Span = "0" + Span + "0"
+                            Span = Format(CDbl(txtFlushSpan.Text) * 100, "0000")
                         Else
                             Span = "0" + txtFlushSpan.Text + "00"
                         End If
                     Case 10 To 99
-                        Span = txtFlushSpan.Text + "00"
+                        Span = Format(CDbl(txtFlushSpan.Text) * 100, "0000")
                     Case 99 To 9999
-                        Span = txtFlushSpan.Text
+                        Span = txtFlushSpan.Text.PadLeft(4, "0")
                     Case Else
                         ErrWarning.SetError(txtFlushSpan, "Value entered must be in a correct format")
                         Exit Sub
@@ -410,19 +402,18 @@ Partial Public Class EditGages
 
             'Span Gap
             If txtGapSpan.Text.Length > 0 And txtGapSpan.Text.Length <= 4 Then
-                SpanValue = CInt(txtGapSpan.Text)
+                SpanValue = If(IsNumeric(txtGapSpan.Text), Int(CDbl(txtGapSpan.Text)), -1)
                 Select Case SpanValue
                     Case 0 To 9
                         If txtGapSpan.Text.Contains(".") Then
-                            Span = txtGapSpan.Text.Replace(".", "")
-                            Span = "0" + Span + "0"
+                            Span = Format(CDbl(txtGapSpan.Text) * 100, "0000")
                         Else
                             Span = "0" + txtGapSpan.Text + "00"
                         End If
                     Case 10 To 99
-                        Span = txtGapSpan.Text + "00"
+                        Span = Format(CDbl(txtGapSpan.Text) * 100, "0000")
                     Case 99 To 9999
-                        Span = txtGapSpan.Text
+                        Span = txtGapSpan.Text.PadLeft(4, "0")
                     Case Else
                         ErrWarning.SetError(txtGapSpan, "Value entered must be in a correct format")
                         Exit Sub
@@ -473,7 +464,7 @@ Partial Public Class EditGages
 
         'Change Time Out
         If Not txtFGTimeOut.Text = String.Empty Then
-            If txtFGTimeOut.Text.Length = 1 Or txtFGTimeOut.Text.StartsWith("0") = True Then
+            If (txtFGTimeOut.Text.Length = 1 Or txtFGTimeOut.Text.StartsWith("0") = True) And IsNumeric(txtFGTimeOut.Text) AndAlso CInt(txtFGTimeOut.Text) <= 9 Then
                 Time_Out_Width = CInt(txtFGTimeOut.Text)
                 TimeOutWrite = "<@:L" + GageID + "11<TIMEOUT," & Time_Out_Width & ">"
                 serialCOMDiscover.WriteLine(TimeOutWrite)

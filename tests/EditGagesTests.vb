@@ -100,13 +100,37 @@ Public Class EditGagesTests
     <InlineData("L01236", "btnProbeUpdate", "txtProbeLabel=PRBNEW1;txtProbeOffset=3;txtProbeSpan=9;txtProbeTimeOut=4;rdoProbeUnitInches=True;rdoProbeAudioOFF=True;rdoProbeNegativeSign=True")>
     <InlineData("L01237", "btnTPUpdate", "txtTPLabel=TPNEW01;txtTPOffsetA=12.5;txtTPOffsetB=2;txtTPASpan=15;txtTPBSpan=16;txtTPTimeOut=3;rdoTPUnitsMM=True;rdoTPAudioON=True;rdoTPPositiveSign_A=True;rdoTPPositiveSign_B=True;chkTPCalcActive=False")>
     <InlineData("L01238", "btnFGUpdate", "txtFGLabel=FGNEW01;txtOffsetFlush=1;txtOffsetGap=2.5;txtFlushSpan=15;txtGapSpan=16;txtFGTimeOut=3;rdoFGUnitInches=True;rdoFGAudioON=True;rdoFlushNegativeSign=True;rdoGapPositiveSign=True")>
+    <InlineData("L01234", "btnUpdate", "txtOffset=9.75;txtSpan=99.5;txtGageTimeOut=4")>
+    <InlineData("L01235", "btnUpdate", "txtOffset=9.5;txtOffsetSGB=99.5;txtSpan=12.5;txtGageTimeOut=5")>
+    <InlineData("L01236", "btnProbeUpdate", "txtProbeOffset=4.55;txtProbeSpan=12.5;txtProbeTimeOut=4")>
+    <InlineData("L01237", "btnTPUpdate", "txtTPOffsetA=9.6;txtTPOffsetB=4.55;txtTPASpan=12.5;txtTPBSpan=99.5;txtTPTimeOut=3")>
+    <InlineData("L01238", "btnFGUpdate", "txtOffsetFlush=9.6;txtOffsetGap=99.5;txtFlushSpan=12.5;txtGapSpan=2.25;txtFGTimeOut=3")>
     Public Sub UpdateSendsTheParametersAndTheWindowOpenedAgainShowsThem(ByVal Gauge As String, ByVal Button As String, ByVal Values As String)
         WithGauge(Gauge, Sub(Base, Main, Edit, Boxes)
                              SetControls(Edit, Values)
                              CType(Edit.Controls.Find(Button, True)(0), Button).PerformClick()
                              Assert.True(Boxes.Saw("Parameter Upload Complete"))
+                             Threading.Thread.Sleep(400)
+                             Assert.DoesNotContain("length digits", Base.Log)
                              Edit.Close()
                              Assert.Equal(Values, Showing(Open(Base, Main, Gauge), Values))
+                         End Sub)
+    End Sub
+
+    ''' <summary>A three-digit offset or span goes out as the four-digit field the command's length announces.</summary>
+    <Theory>
+    <InlineData("L01234", "btnUpdate", "txtOffset=250;txtSpan=125;txtGageTimeOut=4", "<OFFSET,F,0250>;<SPAN,F,0125>")>
+    <InlineData("L01235", "btnUpdate", "txtOffset=250;txtOffsetSGB=125;txtSpan=999;txtGageTimeOut=5", "<OFFSET,F,0250>;<OFFSET,G,0125>;<SPAN,F,0999>")>
+    <InlineData("L01236", "btnProbeUpdate", "txtProbeOffset=250;txtProbeSpan=125;txtProbeTimeOut=4", "<OFFSET,F,0250>;<SPAN,F,0125>")>
+    <InlineData("L01237", "btnTPUpdate", "txtTPOffsetA=250;txtTPOffsetB=125;txtTPASpan=999;txtTPBSpan=100;txtTPTimeOut=3", "<OFFSET,X,0250>;<OFFSET,Y,0125>;<SPAN,X,0999>;<SPAN,Y,0100>")>
+    <InlineData("L01238", "btnFGUpdate", "txtOffsetFlush=250;txtOffsetGap=125;txtFlushSpan=999;txtGapSpan=100;txtFGTimeOut=3", "<OFFSET,F,0250>;<OFFSET,G,0125>;<SPAN,F,0999>;<SPAN,G,0100>")>
+    Public Sub UpdateSendsAThreeDigitValueAsFourDigits(ByVal Gauge As String, ByVal Button As String, ByVal Values As String, ByVal Sent As String)
+        WithGauge(Gauge, Sub(Base, Main, Edit, Boxes)
+                             SetControls(Edit, Values)
+                             CType(Edit.Controls.Find(Button, True)(0), Button).PerformClick()
+                             Assert.True(Boxes.Saw("Parameter Upload Complete"))
+                             Assert.Equal(Sent.Split(";"c), Commands(Base, Gauge).Where(Function(c) c.StartsWith("<OFFSET") OrElse c.StartsWith("<SPAN")))
+                             Assert.DoesNotContain("length digits", Base.Log)
                          End Sub)
     End Sub
 
@@ -119,6 +143,21 @@ Public Class EditGagesTests
                                 Assert.Equal({"<GL,DSGNEW1>", "<OFFSET,F,0450>", "<OFFSET,G,0300>", "<SPAN,F,1100>"}, Commands(Base, "L01235"))
                                 Assert.Equal({"Upload to Mobile Device Successful: Parameter Upload Complete. Please Exit Screen to Commit Changes."}, Boxes.Shown)
                             End Sub)
+    End Sub
+
+    ''' <summary>Text that is not a number in an offset, span or timeout box is shown as an error on that box.</summary>
+    <Theory>
+    <InlineData("L01236", "btnProbeUpdate", "txtProbeOffset=abc")>
+    <InlineData("L01236", "btnProbeUpdate", "txtProbeTimeOut=a")>
+    <InlineData("L01237", "btnTPUpdate", "txtTPASpan=x2")>
+    <InlineData("L01238", "btnFGUpdate", "txtOffsetGap=abc")>
+    Public Sub UpdateShowsAnErrorOnABoxThatHoldsNoNumber(ByVal Gauge As String, ByVal Button As String, ByVal Value As String)
+        WithGauge(Gauge, Sub(Base, Main, Edit, Boxes)
+                             SetControls(Edit, Value)
+                             CType(Edit.Controls.Find(Button, True)(0), Button).PerformClick()
+                             Assert.NotEqual("", Edit.ErrWarning.GetError(Edit.Controls.Find(Value.Split("="c)(0), True)(0)))
+                             Assert.False(Boxes.Saw("Parameter Upload Complete"))
+                         End Sub)
     End Sub
 
     ''' <summary>Mastering: entering the master group puts the gauge in calibration, then each Sample click
