@@ -226,7 +226,7 @@ Partial Public Class EditGages
                 ' In this branch the offset is required, so an empty box stops with an error. An
                 ' empty label or timeout is simply not sent.
                 If txtOffset.Text <> String.Empty Then
-                    If InStr(txtOffset.Text, "Test") <> Nothing Then
+                    If InStr(txtOffset.Text, ",") <> Nothing Or InStr(txtOffset.Text, "-") <> Nothing Then
                         ErrWarning.SetError(txtOffset, "Value entered must be in a correct format it cannot have , . or a negative number ")
                         Exit Sub
                     End If
@@ -269,7 +269,7 @@ Partial Public Class EditGages
                     Exit Sub
                 End If
                 If txtSpan.Text <> String.Empty Then
-                    If InStr(txtSpan.Text, "Test") <> Nothing Then
+                    If InStr(txtSpan.Text, ",") <> Nothing Or InStr(txtSpan.Text, "-") <> Nothing Then
                         ErrWarning.SetError(txtSpan, "Value entered must be in a correct format it cannot have , . or a negative number ")
                         Exit Sub
                     End If

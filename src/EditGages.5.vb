@@ -738,7 +738,7 @@ Partial Public Class EditGages
                 End If
 
                 'Set values for HI position
-                If rdoFlushCALHI.Checked = True Or rdoAxis_B_CALHI.Checked = True Then
+                If rdoCALHI.Checked = True Or rdoAxis_B_CALHI.Checked = True Then
                     Printout = "<@:L" + GageID + "06<HIGH>"
                     serialCOMDiscover.WriteLine(Printout)
                     Thread.Sleep(300)
