@@ -96,10 +96,11 @@ Partial Public Class frmSearch
         'Operations Used to Update either New Gage or Updated Gauge 
         If _GaugeUpdated = False Then
             ' For a new gauge the method stops if column 2 of any row already holds field 4, so
-            ' the same gauge is never listed twice.
+            ' the same gauge is never listed twice. A read of line breaks alone has no field 4 and
+            ' goes on to the length checks below.
             For CurrentRow = 0 To GridSpread.ActiveSheet.Rows.Count - 1
                 'Operations if Wireless Gauge is new 
-                If GridSpread.ActiveSheet.GetText(CurrentRow, 2) = wirelessArray(4) Then
+                If wirelessArray.Length > 4 AndAlso GridSpread.ActiveSheet.GetText(CurrentRow, 2) = wirelessArray(4) Then
                     ' Only tempArray is cleared here; wirelessArray keeps its contents.
                     Array.Clear(tempArray, 0, tempArray.Length)
                     Exit Sub
@@ -111,7 +112,7 @@ Partial Public Class frmSearch
             ' intcurrentrow is stored one past the target row, and it is decremented again before
             ' the INFO fields are written. It stays 0 when no row matches and no blank row exists.
             For CurrentRow = 0 To GridSpread.ActiveSheet.Rows.Count - 1
-                If GridSpread.ActiveSheet.GetText(CurrentRow, 2) = wirelessArray(4) Then
+                If wirelessArray.Length > 4 AndAlso GridSpread.ActiveSheet.GetText(CurrentRow, 2) = wirelessArray(4) Then
                     'Change the Row Updated 
                     intcurrentrow = CurrentRow + 1
                     Exit For
@@ -146,8 +147,9 @@ Partial Public Class frmSearch
             Exit Sub
         End If
         'Update Grid Function for Wireless Gauge Parameters and Gage Configuration
-        If tempArray.Length < 10 Then
-            ' Fewer than 10 lines cannot carry a parameter set, so nothing is written.
+        If tempArray.Length < 10 Or (tempArray.Length < 15 And INFOCommandSent = False) Then
+            ' Fewer than 10 lines cannot carry a parameter set, and a reply that is not to INFO
+            ' needs the label and model at fields 13 and 14, so nothing is written.
             SerialPortStatus.Text = String.Empty
             Exit Sub
         Else

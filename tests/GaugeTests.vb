@@ -168,10 +168,22 @@ Public Class GaugeTests
                 Base.Operate("send RF CHANNEL CHANGED\rRF Channel............15\r")
                 Main.btnGageInfo.PerformClick()
                 Assert.Equal("The Wireless Base RF Channel was changed correctly.", Main.WirelessSignal.Text)
+                Base.Operate("send \r\n")
+                Main.btnGageInfo.PerformClick()
+                Assert.Equal("Requested Serial String was incorrectly sent to the Wireless Gauge", Main.WirelessSignal.Text)
                 Base.Operate("send line 1\rline 2\rline 3\rline 4\rline 5\rline 6\rline 7\rline 8\rline 9\rline 10\rline 11\rline 12\r")
                 Main.btnGageInfo.PerformClick()
                 Assert.Equal("Requested Serial String was incorrectly sent to the Wireless Gauge", Main.WirelessSignal.Text)
                 Assert.Equal(String.Empty, Main.GridSpread.ActiveSheet.GetText(0, 0))
+                ' After a full report: line breaks alone ask for setup mode, and a short reply changes nothing.
+                Report(Base, Main, "L01234")
+                Boxes.Shown.Clear()
+                Base.Operate("send \r\n")
+                Main.btnGageInfo.PerformClick()
+                Assert.True(Boxes.Saw("Please place the Wireless Gauge in Setup Mode"))
+                Base.Operate("send line 1\rline 2\rline 3\rline 4\rline 5\rline 6\rline 7\rline 8\rline 9\rline 10\rline 11\rline 12\r")
+                Main.btnGageInfo.PerformClick()
+                Assert.Equal("SG-700|SG00001|L01234|YES|0|10|0000|0000|0000|MM|(+) Sign", Row(Main, 0))
             End Sub)
         End Using
     End Sub
