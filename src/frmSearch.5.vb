@@ -534,11 +534,11 @@ Partial Public Class frmSearch
                 Dim strGageID As String
                 'Grid Loop to Check for Existing Gages.
                 For CurrentRow = 0 To GridSpread.ActiveSheet.Rows.Count - 1
-                    ' A label already present in column 0 ends processing, so no duplicate row is
-                    ' added.
+                    ' A label already present in column 1, where it is written below, ends
+                    ' processing, so no duplicate row is added.
                     strGageID = wirelessArray(13)
                     strGageID = strGageID.Substring(strGageID.LastIndexOf("..") + 2).Trim
-                    If GridSpread.ActiveSheet.GetText(CurrentRow, 0) = strGageID Then
+                    If GridSpread.ActiveSheet.GetText(CurrentRow, 1) = strGageID Then
                         Array.Clear(tempArray, 0, tempArray.Length)
                         Exit Sub
                     End If

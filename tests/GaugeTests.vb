@@ -188,4 +188,28 @@ Public Class GaugeTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' An SG gauge's window was opened and closed and the grid cleared; a G-WHIZ reports, Gage Info
+    ''' reads the SG gauge's INFO twice, and the G-WHIZ reports again: it keeps its one row.
+    ''' </summary>
+    <Fact>
+    Public Sub AGaugeFoundAgainKeepsItsOneRow()
+        Using Base As New BaseStandIn("usb")
+            OnMainWindow(Sub(Main, Boxes)
+                Dim InfoReplies = Function() Text.RegularExpressions.Regex.Matches(Base.Log, "TX   INFO of L01234").Count
+                EditGagesTests.Open(Base, Main, "L01234").Close()
+                Main.btnClearGrid.PerformClick()
+                Report(Base, Main, "GW0001")
+                ' Gage Info reads the SG gauge's INFO, asked for again, and reads that too.
+                Dim Before As Integer = InfoReplies()
+                Main.btnGageInfo.PerformClick()
+                BaseStandIn.WaitFor(Function() InfoReplies() > Before)
+                Threading.Thread.Sleep(300)
+                Main.btnGageInfo.PerformClick()
+                Report(Base, Main, "GW0001")
+                Assert.Single(Enumerable.Range(0, Main.GridSpread.ActiveSheet.RowCount).Where(Function(r) Main.GridSpread.ActiveSheet.GetText(r, 1) = "GW0001"))
+            End Sub)
+        End Using
+    End Sub
+
 End Class
