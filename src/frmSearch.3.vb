@@ -743,15 +743,20 @@ Partial Public Class frmSearch
             Button_Push_Associte_W_Gage = False
 
         Catch ex As Exception
-            ' On any failure the port leaves pass-through and returns to setup mode. The
-            ' configuration buffers and progress are reset so the next attempt starts empty.
-            serialCOMDiscover.Write(Remove_Pass_Thru, 0, 5)
-            Thread.Sleep(400)
-            serialCOMDiscover.Write(Send_Enter_Setup_Mode)
+            ' On any failure an open port leaves pass-through and returns to setup mode. The
+            ' configuration buffers and progress are reset so the next attempt starts empty, the
+            ' gauge is not counted as associated, and the user is told.
+            Gauge_Associated = False
+            If serialCOMDiscover.IsOpen Then
+                serialCOMDiscover.Write(Remove_Pass_Thru, 0, 5)
+                Thread.Sleep(400)
+                serialCOMDiscover.Write(Send_Enter_Setup_Mode)
+            End If
             MC_USB_Configuration_Data_Array.Clear()
             progressbar.Value = 0
             value = 0
             HexValues.Clear()
+            MessageBox.Show("The Wireless Gauge could not be associated with the current base station. Please check the Wireless Base connection and select the Association Gauge Button again.", "Association Failed", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
 
         End Try
 

@@ -90,6 +90,21 @@ Public Class GaugeTests
     End Sub
 
     <Fact>
+    Public Sub AnAssociationThatFailsSaysSoAndListsNoGauge()
+        Using Base As New BaseStandIn("usb")
+            OnMainWindow(Sub(Main, Boxes)
+                Report(Base, Main, "L04321")
+                Main.TabBaseStation.SelectedTab = Main.TabBaseSetup
+                Main.btnDisconnectBase.PerformClick()
+                Main.TabBaseStation.SelectedTab = Main.TabWirelessSetup
+                Main.btnAssociateGauge.PerformClick()
+                Assert.True(Boxes.Saw("could not be associated"))
+            End Sub)
+            Assert.False(IO.File.Exists(IO.Path.Combine(Base.Folder, "C:\Program Files\EVDARIA Corporation\VELDARIAWirelessList.txt")))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub RemoveTakesTheGaugeOffTheBase()
         Using Base As New BaseStandIn("usb")
             OnMainWindow(Sub(Main, Boxes)
