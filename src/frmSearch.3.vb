@@ -307,10 +307,10 @@ Partial Public Class frmSearch
 
             MM_Base_NetworkSN = wirelessArray(17)
             MM_Base_NetworkSN = MM_Base_NetworkSN.Substring(MM_Base_NetworkSN.LastIndexOf("..") + 2).Trim
-            ' These labels show the ID and network ID from the base station reply. The values just
-            ' parsed from fields 16 and 17 are stored but not shown.
-            lblMobileTargetBaseID.Text = BaseStationID
-            lblBaseNetworkSN.Text = BaseNetworkID
+            ' These labels show the base ID and base network ID the module targets, as just
+            ' parsed from fields 16 and 17.
+            lblMobileTargetBaseID.Text = MM_Base_BaseID
+            lblBaseNetworkSN.Text = MM_Base_NetworkSN
 
             'updating the Mobile setup panel
             MobilePanID = wirelessArray(18)
@@ -375,9 +375,9 @@ Partial Public Class frmSearch
                     ' Each port is probed inside its own Try, so a port that fails to open or
                     ' answer is skipped and the scan moves on.
                     Try
-                        ' Every probed port is added to the list, whether or not a base answers on
-                        ' it.
-                        cboCOMPort.Items.Add(ActiveCOM(intloop))
+                        ' Every probed port is in the list, whether or not a base answers on it,
+                        ' and a later scan does not add it twice.
+                        If Not cboCOMPort.Items.Contains(ActiveCOM(intloop)) Then cboCOMPort.Items.Add(ActiveCOM(intloop))
                         serialCOMDiscover.PortName = ActiveCOM(intloop)
                         Selected_COM_Port = ActiveCOM(intloop)
                         'This block ensures the RF value is changed ie different baud rate
