@@ -41,10 +41,14 @@ Partial Public Class EditGages
             gridGages.ActiveSheet.Cells(40, 2).Locked = True
             gridGages.ActiveSheet.Cells(45, 2).Locked = True
             ' The loop starts from the current value of the form field intloop2, not from zero, so
-            ' a recursive retry resumes at the channel that failed. The first call depends on
-            ' intloop2 being 0; once the loop finishes it holds 10, and a further call reads
-            ' nothing.
+            ' a recursive retry resumes at the channel that failed. A call starts from intloop2 0,
+            ' which the end of this method puts back for the next Load Models.
             For intloop2 = intloop2 To intZero - 1
+                ' Each channel starts at its own five rows and its own share of the progress, so a
+                ' retried channel is written again in place and an unanswered one is skipped.
+                RowCounter = intloop2 * gridLoop
+                ColCounter = 0
+                value = RowCounter * 2
                 ' Per channel this waits 0.5 s before sending and 2 s for the reply, plus another
                 ' 2 s if the first read is empty: up to 4.5 s blocking the calling thread.
                 Thread.Sleep(500)
@@ -152,8 +156,7 @@ Partial Public Class EditGages
                                 ' These checks run one after another on whatever entry intChannel
                                 ' now points at, and each match advances it. The nine-entry stride
                                 ' holds only when exactly one code matches per row; a code
-                                ' matching none leaves intChannel one short, so gain and every
-                                ' later field of the row are read one entry early.
+                                ' matching none is stepped past after the last check.
                                 If ArrayGWHIZModel(intChannel) = "A" Then  'Vp 400
                                     gridGages.ActiveSheet.Cells(RowCounter, ColCounter).Value = True
                                     ColCounter += 1 ' next cell
@@ -245,6 +248,10 @@ Partial Public Class EditGages
                                     gridGages.ActiveSheet.Cells(RowCounter, ColCounter).Value = True
                                     intChannel += 1
                                 End If
+                                If ColCounter = 2 Then ' no code matched: skip its entry and its two cells
+                                    ColCounter += 2
+                                    intChannel += 1
+                                End If
                             End If
                             ' intChannel skips one entry here on every path, so the entry after
                             ' the filter code is never shown.
@@ -282,17 +289,15 @@ Partial Public Class EditGages
                     Else  ' another problem 
                         intloop2 = intloop2
                         intloop = 0
-                        ' A wrong-length reply retries the same channel by recursion without
-                        ' adding to GWHIZError; only exceptions count toward the two-failure
-                        ' limit. When the call returns, intloop2 is already past 9, so this loop
-                        ' ends after the cleanup below.
-                        DetermineGWHIZStructure(GridSpread)
+                        ' A wrong-length reply counts toward the two-failure limit like an
+                        ' exception: the Catch retries the same channel once, then closes.
+                        Throw New Exception("The STRUCT reply has " & ArrayGWHIZModel.Length & " entries, not 46.")
                     End If
                 End If
                 intChannel = 0
                 ' If no reply has been split yet, ArrayGWHIZModel is Nothing and Array.Clear
                 ' throws, which lands in the Catch retry. After the first parsed reply, a channel
-                ' with two empty reads writes no rows and leaves RowCounter unchanged.
+                ' with two empty reads writes no rows; the next channel still starts at its own row.
                 Array.Clear(ArrayGWHIZModel, 0, ArrayGWHIZModel.Length)
             Next intloop2
         Catch ex As Exception  'problem 
@@ -325,6 +330,9 @@ Partial Public Class EditGages
         ProgressBarGWHIZUPload.Value = 0
         Me.Cursor = Cursors.Arrow
         btnUpdateGWHIZParameters.Enabled = True
+        ' The next Load Models reads every channel again, with no failure counted yet.
+        intloop2 = 0
+        GWHIZError = 0
     End Sub
 
 End Class

@@ -336,4 +336,122 @@ Public Class GwhizTests
         Assert.Contains("<@:LGW000113<DL_CURVES,v>", LogSince(Start))
     End Sub
 
+    <Fact>
+    Public Sub LoadModelsAgainReadsTheTableFromTheGaugeAgain()
+        Dim Start As Integer = Base.Log.Length
+        Ui.Run(Sub()
+                   Sheet.SetValue(0, 1, "CHANGED")
+                   Sheet.SetValue(12, 7, 9.0)
+                   Edit.btnLoadModels.PerformClick()
+                   Assert.Equal("DF  |MD1 400 |True|400 Hz Vpeak|False|0|1.44|1|50|10|0.33", TableRow(0))
+                   Assert.Equal("PF  |MD3 400 |False|N/A|False|0|1.44|1|50|10|0.33", TableRow(12))
+               End Sub)
+        Assert.Contains("<@:LGW000110<STRUCT,9>", Base.Log.Substring(Start))
+    End Sub
+
+End Class
+
+''' <summary>Load Models on a G-WHIZ gauge window of its own while the stand-in gauge's STRUCT replies go
+''' wrong for a while: each channel keeps its own five rows, and a channel that keeps failing ends the read.</summary>
+Public Class GwhizLoadModelsTests
+
+    Private Const Struct As String = "<@:LGW000110<STRUCT,"
+
+    ''' <summary>Runs the Load Models button's handler on a new gauge window (on the UI thread) while Operate
+    ''' plays the operator of the stand-in (on this thread, told whether the load is over), then Check.</summary>
+    Private Shared Sub LoadModels(ByVal Setup As String, ByVal Operate As Action(Of BaseStandIn, Func(Of Boolean)), ByVal Check As Action(Of BaseStandIn, frmSearch, EditGages))
+        Using Base As New BaseStandIn("usb")
+            If Setup <> "" Then Base.Operate(Setup)
+            Dim Boxes As Dialogs = Nothing, Main As frmSearch = Nothing, Edit As EditGages = Nothing
+            Ui.Run(Sub()
+                       Boxes = New Dialogs
+                       Main = BaseTests.Start(Boxes)
+                       Edit = New EditGages
+                   End Sub)
+            Try
+                BaseStandIn.WaitFor(Function() Base.Log.Contains("<#C14"))
+                Threading.Thread.Sleep(300)
+                ' As a double-click on the gauge's row does: the main window lets go of the port and
+                ' the gauge window opens it.
+                Ui.Run(Sub()
+                           Main.serialCOMDiscover.Close()
+                           Selected_COM_Port = "COM3"
+                           EVDARIA_Wireless_Label = "GW0001"
+                           Edit.SerialPortCOMControl()
+                       End Sub)
+                Dim Loading = Threading.Tasks.Task.Run(Sub() Ui.Run(Sub() GetType(EditGages).GetMethod("btnLoadModels_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Edit, New Object() {Edit.btnLoadModels, EventArgs.Empty})))
+                Operate(Base, Function() Loading.IsCompleted)
+                Loading.Wait()
+                Ui.Run(Sub() Check(Base, Main, Edit))
+            Finally
+                Ui.Run(Sub()
+                           Edit.Dispose()
+                           If serialCOMDiscover IsNot Nothing Then serialCOMDiscover.Close()
+                           Main.Close()
+                           Boxes.Dispose()
+                       End Sub)
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>How many times the program asked for the channel.</summary>
+    Private Shared Function Asked(ByVal Base As BaseStandIn, ByVal Channel As Integer) As Integer
+        Return Base.Log.Split(New Char() {ChrW(10)}).Count(Function(l) l.Contains(" RX ") AndAlso l.Contains(Struct & Channel & ">"))
+    End Function
+
+    Private Shared Function TableRow(ByVal Edit As EditGages, ByVal Row As Integer) As String
+        Dim Sheet = Edit.GridSpread.ActiveSheet
+        Return String.Join("|", Enumerable.Range(0, 11).Select(Function(c) If(c = 2 OrElse c = 4, CStr(CBool(If(Sheet.GetValue(Row, c), False))), Sheet.GetText(Row, c))))
+    End Function
+
+    <Fact>
+    Public Sub AChannelWithABadValueOnceIsReadAgainIntoItsOwnRows()
+        ' Door 12 is the third row of channel 2; the gauge sends it right again once the program has it.
+        LoadModels("set GW0001 door 12 usl 1x",
+                   Sub(Base, Done)
+                       BaseStandIn.WaitFor(Function() Base.Log.Contains("STRUCT,2 of GW0001"), 60000)
+                       Base.Operate("set GW0001 door 12 usl 0000")
+                   End Sub,
+                   Sub(Base, Main, Edit)
+                       Assert.Equal(2, Asked(Base, 2))
+                       Assert.Equal("DR  |MD3 400 |False|N/A|False|0|1.44|1|50|10|0.33", TableRow(Edit, 11))
+                       Assert.Equal("PF  |MD3 400 |False|N/A|False|0|1.44|1|50|10|0.33", TableRow(Edit, 12))
+                       Assert.Equal("DF  |MD4 400 |True|400 Hz Vpeak|False|0|1.44|1|50|10|0.33", TableRow(Edit, 15))
+                       Assert.Equal("LG  |MD10 100|False|N/A|False|0|1.5|1|50|10|0.33", TableRow(Edit, 49))
+                       Assert.DoesNotContain("not recognized", Main.SerialPortStatus.Text)
+                   End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub AChannelThatDoesNotAnswerLeavesItsRowsAndTheNextChannelsKeepTheirs()
+        LoadModels("",
+                   Sub(Base, Done)
+                       BaseStandIn.WaitFor(Function() Base.Log.Contains("STRUCT,2 of GW0001"), 60000)
+                       Base.Operate("set GW0001 awake 0")
+                       BaseStandIn.WaitFor(Function() Asked(Base, 3) = 2, 60000)
+                       Base.Operate("set GW0001 awake 1")
+                   End Sub,
+                   Sub(Base, Main, Edit)
+                       Assert.Equal("", Edit.GridSpread.ActiveSheet.GetText(15, 1))
+                       Assert.Equal("DF  |MD5 400 |True|400 Hz Vpeak|False|0|1.44|1|50|10|0.33", TableRow(Edit, 20))
+                       Assert.Equal("LG  |MD10 100|False|N/A|False|0|1.5|1|50|10|0.33", TableRow(Edit, 49))
+                   End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub AChannelWhoseReplyKeepsTheWrongLengthEndsTheReadOnTheSecondTry()
+        ' An empty field (door 7, channel 1) drops out of the split reply: 45 entries instead of 46.
+        LoadModels("set GW0001 door 7 kill",
+                   Sub(Base, Done)
+                       BaseStandIn.WaitFor(Function() Done() OrElse Asked(Base, 1) >= 4, 60000)
+                       ' Sent right again, so that a read still retrying comes to an end.
+                       Base.Operate("set GW0001 door 7 kill 10")
+                   End Sub,
+                   Sub(Base, Main, Edit)
+                       Assert.Equal(2, Asked(Base, 1))
+                       Assert.Equal(0, Asked(Base, 2))
+                       Assert.Equal(" The Wireless G-WHIZ Struct command not recognized. Please double click selected row again.", Main.SerialPortStatus.Text)
+                   End Sub)
+    End Sub
+
 End Class

@@ -400,7 +400,7 @@ Partial Public Class Device
                 Case "help"
                     Log("INFO", "press ID | report ID | reading ID | set channel N | set active N | set format F05 | " &
                         "set pan XXXX | set id XXXXXX | set netid XX-..-XX | set mode setup|normal | " &
-                        "set ID FIELD VALUE (reading A[,B] battery channel pan baseid basenet label awake fault calibrated config timeout) | " &
+                        "set ID FIELD VALUE (reading A[,B] battery channel pan baseid basenet label awake fault calibrated config timeout; door N FIELD [VALUE]) | " &
                         "gauges | show | send TEXT (\r \n \xHH) | quit")
                 Case "press", "report", "reading"
                     Dim g = FindGauge(w(1))

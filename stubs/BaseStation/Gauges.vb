@@ -550,6 +550,9 @@ Partial Public Class Device
             Case "calibrated" : g.Calibrated = (v = "1" OrElse v.ToLowerInvariant() = "true")
             Case "config" : g.Config = Integer.Parse(v, I)
             Case "timeout" : g.Timeout = Integer.Parse(v, I)
+            Case "door"   ' door N FIELD [VALUE]: one field of a G-WHIZ door as STRUCT sends it (no VALUE: empty)
+                Dim d = v.Split(New Char() {" "c}, 3)
+                GetType(Door).GetField(d(1), Reflection.BindingFlags.IgnoreCase Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance).SetValue(g.Doors(Integer.Parse(d(0), I)), If(d.Length > 2, d(2), ""))
             Case Else : Log("ERR", "unknown gauge field " & field) : Return
         End Select
         Changed(g, field & " = " & v & " (operator)")

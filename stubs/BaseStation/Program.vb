@@ -21,6 +21,7 @@
 '   set mode setup|normal
 '   set ID reading A[,B] | battery V | channel N | pan XXXX | baseid X | basenet .. | label X
 '          | awake 0/1 | fault 0/1 | calibrated 0/1 | config N | timeout N
+'          | door N FIELD [VALUE] (G-WHIZ door N's name code rank usl lsl mass cofm kill tc; no VALUE: empty)
 '   show (state to the log) | send TEXT (raw bytes; \r \n \xHH) | quit
 ' Gauges: L01234 SG, L01235 DualSG, L01236 200 probe, L01237 TP, L01238 241, GW0001 G-WHIZ (all
 ' associated), L04321 SG on another base/channel/PAN, L09000 SG on 900 MHz (PAN 3249, base "BASE").
