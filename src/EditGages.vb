@@ -41,8 +41,8 @@ Partial Public Class EditGages
 
     ''' <summary>
     ''' Both blocks run if both flags are set. If neither is set, nothing is written and the search
-    ''' window is not shown again. Because any exception is ignored, a failed write also skips the
-    ''' search-window refresh that follows it.
+    ''' window is not shown again. A failed exit write (port not open, write timeout) is ignored, so
+    ''' the port is still closed and the search window still shown and refreshed.
     ''' </summary>
     Private Sub EditGages_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         Try
@@ -53,7 +53,10 @@ Partial Public Class EditGages
                 Threading.Thread.Sleep(500)
                 ' The command includes element 4, the gauge ID that is also shown in txtIDGWHIZ.
                 ' Standard gauges use a different command, shown below.
-                serialCOMDiscover.WriteLine("<@:L" + WirelessArrayGWHIZ(4) + "07<BREAK>")
+                Try
+                    serialCOMDiscover.WriteLine("<@:L" + WirelessArrayGWHIZ(4) + "07<BREAK>")
+                Catch ex As Exception
+                End Try
                 System.Threading.Thread.Sleep(1000)
                 _Updated_Gauge = True
                 _GaugeUpdated = True
@@ -70,7 +73,10 @@ Partial Public Class EditGages
             If Standard_Wireless_Gages Then
                 trmReadings.Enabled = False
                 Threading.Thread.Sleep(500)
-                serialCOMDiscover.WriteLine("<@:L" + wirelessArray(4) + "06<EXIT>")
+                Try
+                    serialCOMDiscover.WriteLine("<@:L" + wirelessArray(4) + "06<EXIT>")
+                Catch ex As Exception
+                End Try
                 System.Threading.Thread.Sleep(1000)
                 _Updated_Gauge = True
                 _GaugeUpdated = True

@@ -283,6 +283,17 @@ Public Class EditGagesTests
                             End Sub)
     End Sub
 
+    <Fact>
+    Public Sub ClosingWhenThePortIsNoLongerOpenStillBringsBackTheMainWindow()
+        WithGauge("L01234", Sub(Base, Main, Edit, Boxes)
+                                Assert.False(Main.Visible)
+                                serialCOMDiscover.Close()
+                                Edit.Close()
+                                Assert.True(Main.Visible)
+                                Assert.True(Main.serialCOMDiscover.IsOpen)
+                            End Sub)
+    End Sub
+
     ''' <summary>Each type's decoding of an INFO (from the model on): the configuration character's bits pick
     ''' the option buttons, spans and offsets come in hundredths, and the timeout sits where the type keeps it.</summary>
     <Theory>
