@@ -106,10 +106,15 @@ Partial Public Class EditGages
                 Zero_Gauge = False
                 rdoNormal.Checked = True
 
+            Else
+
+                ' No step or zero is selected, so nothing was sent and nothing is mastered.
+                Return
+
             End If
 
-            ' Reached after the ZERO branch, after the zero-only branch, and also when no step is
-            ' selected, because only the LO and HI branches return early.
+            ' Reached after the ZERO branch and after the zero-only branch; the LO and HI branches
+            ' return early.
             ALL_Gage_Calibration_Steps_Good = True
             trmReadings.Enabled = True
             btnProbeUpdate.Enabled = True
@@ -247,7 +252,7 @@ Partial Public Class EditGages
 
                         lblCALNotice.Text = "CAL INVALID - Please Re-CAL LO Position"
 
-                        rdoCALLO.Enabled = True
+                        rdoTPACALLO.Enabled = True
 
                         grpTPAxisMaster.Select()
 
@@ -263,7 +268,7 @@ Partial Public Class EditGages
 
                         trmReadings.Enabled = True
 
-                        btnProbeUpdate.Enabled = True
+                        btnTPUpdate.Enabled = True
 
                         rdoTPACALHI.Checked = False
 
