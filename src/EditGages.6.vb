@@ -181,7 +181,7 @@ Partial Public Class EditGages
 
                         rdoTPBCALLO.Checked = True
 
-                        grpTPAxisMaster.Select()
+                        grpTPBXisMaster.Select()
 
                         Exit Sub
 

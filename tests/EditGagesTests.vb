@@ -195,6 +195,20 @@ Public Class EditGagesTests
                             End Sub)
     End Sub
 
+    ''' <summary>A TP B-axis high master not above the low one: the click (focus on Sample) returns to the B axis's LO step.</summary>
+    <Fact>
+    Public Sub ATPBAxisHighMasterNotAboveTheLowOneSendsTheUserBackToBLow()
+        WithGauge("L01237", Sub(Base, Main, Edit, Boxes)
+                                Edit.rdoTPBCALLO.Select()
+                                Edit.btnTPSample.Select()
+                                Edit.btnTPSample.PerformClick()
+                                Edit.btnTPSample.PerformClick()
+                                Assert.Equal(" Please place TP Probe in Master OSM Block and align the Master B-Axis Low Position.", Edit.lblCALNotice.Text)
+                                Assert.Equal({"<CAL,Y>", "<LOW>", "<HIGH>", "<CAL,Y>"}, Commands(Base, "L01237"))
+                                Assert.True(Edit.rdoTPBCALLO.Checked)
+                            End Sub)
+    End Sub
+
     ''' <summary>Zero position: the gauge is zeroed where it stands by the Sample click, and readings resume from there.</summary>
     <Theory>
     <InlineData("L01234", "rdoZeroPosition", "btnSample", "lblLiveReadings", "")>
