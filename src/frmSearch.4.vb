@@ -176,11 +176,21 @@ Partial Public Class frmSearch
 
 
             ' Runs for an exception in either branch. It leaves pass-through and returns the base
-            ' to setup mode.
-            serialCOMDiscover.Write(Remove_Pass_Thru, 0, 5)
-            Sleep(400)
+            ' to setup mode; if the port is closed or unavailable these writes fail too, and the
+            ' user is told below.
+            Try
+                serialCOMDiscover.Write(Remove_Pass_Thru, 0, 5)
+                Sleep(400)
 
-            serialCOMDiscover.Write(Send_Enter_Setup_Mode)
+                serialCOMDiscover.Write(Send_Enter_Setup_Mode)
+            Catch
+            End Try
+            _GaugeRemoved = False
+            progressbar.Value = 0
+            value = 0
+            MessageBox.Show("The selected EVDARIA Wireless Gauge was not removed from the Wireless Base association." + vbCrLf + vbCrLf +
+                            "Please check the Wireless Base connection and press the Remove Association button again.",
+                            "Wireless Utility Error", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
 
 
 

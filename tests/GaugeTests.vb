@@ -123,6 +123,23 @@ Public Class GaugeTests
     End Sub
 
     <Fact>
+    Public Sub RemoveWithThePortClosedKeepsTheGaugeAndTheProgram()
+        Using Base As New BaseStandIn("legacy")
+            OnMainWindow(Sub(Main, Boxes)
+                Report(Base, Main, "L01234")
+                Main.TabBaseStation.SelectedTab = Main.TabBaseSetup
+                Main.btnDisconnectBase.PerformClick()
+                Assert.False(Main.serialCOMDiscover.IsOpen)
+                Main.TabBaseStation.SelectedTab = Main.TabWirelessSetup
+                Dim Remove As Button = CType(Main.PnlControls.Controls("btnRemoveAssociation"), Button)
+                Remove.PerformClick()
+                Remove.PerformClick()
+                Assert.Equal("YES", Main.GridSpread.ActiveSheet.GetText(0, 3))
+            End Sub)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub ChangeChannelMovesTheBaseAndTheLabelsFollow()
         Using Base As New BaseStandIn("usb")
             OnMainWindow(Sub(Main, Boxes)
