@@ -260,12 +260,14 @@ Partial Public Class frmSearch
         Dim frmDiagnostic As New frmDiagnostic
         grpBaseStation.Enabled = False
 
-        ' This is the same restore sequence as on form close, sent before the IsOpen check. If the
-        ' port is already closed, Write throws here and nothing below runs.
-        serialCOMDiscover.Write("<#C" + OriginaBaseRFChannel)
-        serialCOMDiscover.Write(Remove_Pass_Thru, 0, 5)
-        serialCOMDiscover.Write("<RN")
-        serialCOMDiscover.Write("<W")
+        ' This is the same restore sequence as on form close. It is sent only while the port is
+        ' open: Change Channel may already have closed it, and the steps below must still run.
+        If serialCOMDiscover.IsOpen = True Then
+            serialCOMDiscover.Write("<#C" + OriginaBaseRFChannel)
+            serialCOMDiscover.Write(Remove_Pass_Thru, 0, 5)
+            serialCOMDiscover.Write("<RN")
+            serialCOMDiscover.Write("<W")
+        End If
 
         cboCOMPort.Text = "NONE"
         btnFindButton2.Enabled = True

@@ -83,6 +83,22 @@ Public Class BaseTests
     End Sub
 
     <Fact>
+    Public Sub DisconnectAfterChangeChannelClosedThePortStillDisconnects()
+        Using Base As New BaseStandIn("usb")
+            OnMainWindow(Sub(Main, Boxes)
+                Main.btnChangeChannel.PerformClick()
+                Dim Channel As frmChannelUpdate = Application.OpenForms.OfType(Of frmChannelUpdate)().Single()
+                Assert.False(Main.serialCOMDiscover.IsOpen)
+                Main.btnDisconnectBase.PerformClick()
+                Assert.Equal("NONE", Main.cboCOMPort.Text)
+                Assert.True(Main.btnFindButton2.Enabled)
+                Assert.False(Main.grpGlobalOutput.Enabled)
+                Channel.Close()
+            End Sub)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub OutputFormatIsSentAndTheBaseKeepsIt()
         Using Base As New BaseStandIn("usb")
             OnMainWindow(Sub(Main, Boxes)
