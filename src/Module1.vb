@@ -122,7 +122,7 @@ Public Module Module1
     Public MC_USB_Configuration_Data_Array As New ArrayList
     Public HexValues As New List(Of Byte)
     Public HexValues_900mHz As New List(Of Byte)
-    ''' <summary>Chosen here: 0x11 and 0x13 (XON/XOFF) go out as this escape byte and the extra byte.</summary>
+    ''' <summary>Chosen here: 0x11 and 0x13 (XON/XOFF) go out as this escape byte and the value Xor the extra byte.</summary>
     Public MM_UC_Escape_Byte As Byte = &H7D
     Public MM_UC_Extra_Byte As Byte = &H20
     Public MM_UC_Des_addr_Wireless(7) As Byte

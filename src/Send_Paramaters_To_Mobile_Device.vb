@@ -463,19 +463,19 @@ Public Class Send_Paramaters_To_Mobile_Device
         For b As Integer = 0 To MM_Configuration_Data_Array.Count - 1
             Dim element As String = MM_Configuration_Data_Array.Item(b)
             ' Matching is done on decimal text, so Byte entries are compared after conversion to
-            ' text: a Byte 0x13 becomes "19" and 0x11 becomes "17". Both values are replaced by
-            ' the same two-entry pair, MM_UC_Escape_Byte then MM_UC_Extra_Byte. The output list
-            ' therefore grows by one byte for each match.
+            ' text: a Byte 0x13 becomes "19" and 0x11 becomes "17". Each is replaced by the pair
+            ' MM_UC_Escape_Byte then the value Xor MM_UC_Extra_Byte (0x13 -> 7D 33, 0x11 -> 7D 31),
+            ' so the receiver can tell them apart. The output list grows by one byte per match.
             Select Case element
 
                 Case "19"
 
                     HexValues.Add(MM_UC_Escape_Byte)
-                    HexValues.Add(MM_UC_Extra_Byte)
+                    HexValues.Add(CByte(19 Xor MM_UC_Extra_Byte))
 
                 Case "17"
                     HexValues.Add(MM_UC_Escape_Byte)
-                    HexValues.Add(MM_UC_Extra_Byte)
+                    HexValues.Add(CByte(17 Xor MM_UC_Extra_Byte))
                 Case Else
                     ' Every other entry must be decimal text from 0 to 255. Hex text such as "7E",
                     ' or a value above 255, makes Byte.Parse throw.
@@ -703,11 +703,11 @@ Public Class Send_Paramaters_To_Mobile_Device
                 Case "19"
 
                     HexValues_900mHz.Add(MM_UC_Escape_Byte)
-                    HexValues_900mHz.Add(MM_UC_Extra_Byte)
+                    HexValues_900mHz.Add(CByte(19 Xor MM_UC_Extra_Byte))
 
                 Case "17"
                     HexValues_900mHz.Add(MM_UC_Escape_Byte)
-                    HexValues_900mHz.Add(MM_UC_Extra_Byte)
+                    HexValues_900mHz.Add(CByte(17 Xor MM_UC_Extra_Byte))
                 Case Else
                     HexValues_900mHz.Add(Byte.Parse(MM_900MHz_configuration_Data_Array.Item(d)))
 
@@ -724,11 +724,11 @@ Public Class Send_Paramaters_To_Mobile_Device
                 Case "19"
 
                     HexValues.Add(MM_UC_Escape_Byte)
-                    HexValues.Add(MM_UC_Extra_Byte)
+                    HexValues.Add(CByte(19 Xor MM_UC_Extra_Byte))
 
                 Case "17"
                     HexValues.Add(MM_UC_Escape_Byte)
-                    HexValues.Add(MM_UC_Extra_Byte)
+                    HexValues.Add(CByte(17 Xor MM_UC_Extra_Byte))
                 Case Else
                     HexValues.Add(Byte.Parse(MM_Configuration_Data_Array.Item(b)))
 

@@ -18,7 +18,9 @@ Public Class BlockTests
         Builder.convert_To_Byte()
         Assert.Equal(79, MM_Configuration_Data_Array.Count)
         Assert.Equal(82, HexValues.Count)
-        Assert.Equal(New Byte() {&H7E, 0, &H4B, 0, &H6D, 0, &H7D, &H20, &HA2}, HexValues.Take(9).ToArray())
+        Assert.Equal(New Byte() {&H7E, 0, &H4B, 0, &H6D, 0, &H7D, &H33, &HA2}, HexValues.Take(9).ToArray())
+        ' The base network 00-13-A2-00-40-11-7C-2D: 0x13 and 0x11 go out as different escape pairs.
+        Assert.Equal(New Byte() {0, &H7D, &H33, &HA2, 0, &H40, &H7D, &H31, &H7C, &H2D}, HexValues.Skip(37).Take(10).ToArray())
         Dim Sum As Integer = 0
         For i As Integer = 3 To 77
             Sum += CInt(MM_Configuration_Data_Array(i))

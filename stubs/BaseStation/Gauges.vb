@@ -461,10 +461,6 @@ Partial Public Class Device
     Private Sub Assign(g As Gauge, what As String, baseId As String, baseNet As String, pan As String, ch As Integer)
         If g Is Nothing Then Log("RF", what & ": no gauge with that ID") : Return
         If Not Heard(g) Then Log("RF", what & " not heard: " & WhyNotHeard(g)) : Return
-        ' An escaped byte is 0x11 or 0x13: if that is all that differs from this base's network ID, it is it.
-        If baseNet.Length = B.NetId.Length AndAlso Enumerable.Range(0, baseNet.Length \ 3 + 1).All(
-            Function(k) baseNet.Substring(k * 3, 2) = B.NetId.Substring(k * 3, 2) OrElse
-                        (baseNet.Substring(k * 3, 2) = "13" AndAlso B.NetId.Substring(k * 3, 2) = "11")) Then baseNet = B.NetId
         g.BaseId = baseId : g.BaseNet = baseNet : g.Pan = pan
         If ch >= 0 Then g.Channel = ch
         Changed(g, what & ": base " & baseId & ", base network " & baseNet & ", PAN " & pan & If(ch >= 0, ", channel " & ch, ""))
@@ -492,20 +488,20 @@ Partial Public Class Device
     ''' FF FE, radius, options, then 6D and the same body from the gauge ID on (18-23 ID, 33-38 base
     ''' ID, 39-46 base network, 47-48 PAN, 49 channel 204).</summary>
     Private Sub ApplyRadioBlock(raw() As Byte)
-        ' convert_To_Byte writes each 0x11 or 0x13 entry as MM_UC_Escape_Byte, MM_UC_Extra_Byte (the
-        ' lead's Module1: 7D 20); one placeholder byte 0x13 stands for the pair so offsets hold.
+        ' convert_To_Byte writes each 0x11 or 0x13 entry as MM_UC_Escape_Byte, then the value Xor
+        ' MM_UC_Extra_Byte (Module1: 7D, 20): 7D 31 is 0x11, 7D 33 is 0x13.
         Dim u As New List(Of Byte)
         Dim escapes = 0
         For k = 0 To raw.Length - 1
-            If raw(k) = &H7D AndAlso k + 1 < raw.Length AndAlso raw(k + 1) = &H20 Then u.Add(&H13) : k += 1 : escapes += 1 Else u.Add(raw(k))
+            If raw(k) = &H7D AndAlso k + 1 < raw.Length Then u.Add(CByte(raw(k + 1) Xor &H20)) : k += 1 : escapes += 1 Else u.Add(raw(k))
         Next
-        If escapes > 0 Then Log("NOTE", escapes & " escaped byte(s) (7D 20 = 0x11 or 0x13) taken as one byte each")
+        If escapes > 0 Then Log("NOTE", escapes & " escaped byte(s) (7D xx = xx Xor 20) taken as one byte each")
         Dim b = u.ToArray()
         If b(2) = &H4B Then
             If b.Length < 47 Then Log("BLK", "legacy block too short (" & b.Length & " bytes)") : Return
             Dim sum = 0
             For k = 3 To b.Length - 2 : sum += b(k) : Next
-            Dim ok = If(escapes > 0, "not checked (escaped bytes)", If(((&HFF - sum) And &HFF) = b(b.Length - 1), "ok", "differs"))
+            Dim ok = If(((&HFF - sum) And &HFF) = b(b.Length - 1), "ok", "differs")
             Log("BLK", "legacy radio block (" & raw.Length & " bytes as sent, " & b.Length & " entries; the builder makes 79): gauge address " & HexId(b, 5, 8, False) & ", gauge " & Ascii(b, 15, 6) &
                 ", label '" & Ascii(b, 22, 8) & "', base " & Ascii(b, 30, 6) & ", base network " & HexId(b, 36, 8, False) &
                 ", PAN " & HexId(b, 44, 2, False).Replace("-", "") & ", channel " & b(46) & ", checksum " & ok)
