@@ -797,9 +797,9 @@ Partial Public Class frmSearch
 
             'Step 5 hit the passthroughmode Then Send the Gage ID 
             serialCOMDiscover.Write(Send_Pass_Thru)
-            ' Only 81 bytes of HexValues go out here, one fewer than the legacy association. The
-            ' PAN ID written before this is Send_PAN_ID_Change_HEX, not the module's own.
-            serialCOMDiscover.Write(HexValues.ToArray, 0, 81)
+            ' The whole block goes out, escapes and checksum included. The PAN ID written before
+            ' this is Send_PAN_ID_Change_HEX, not the module's own.
+            serialCOMDiscover.Write(HexValues.ToArray, 0, HexValues.Count)
 
             'Step 6 exit pass through mode and enter setupmode
             Thread.Sleep(400)

@@ -85,6 +85,18 @@ Public Class GaugeTests
     End Sub
 
     <Fact>
+    Public Sub AddingANewGaugeSendsTheWholeLegacyBlock()
+        Using Base As New BaseStandIn("legacy")
+            OnMainWindow(Sub(Main, Boxes)
+                Report(Base, Main, "L04321")
+                GetType(frmSearch).GetMethod("Associate_NEW_Gage", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Main, Nothing)
+            End Sub)
+            BaseStandIn.WaitFor(Function() Base.Log.Contains("legacy radio block"))
+            Assert.Matches("legacy radio block \(82 bytes as sent, 79 entries.*gauge L04321.*base BS0417, base network 00-13-A2-00-40-11-7C-2D.*checksum ok", Base.Log)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub AssociateA900MHzGauge()
         Associate("usb", "L09000", "900 MHz radio block")
     End Sub

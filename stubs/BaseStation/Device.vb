@@ -11,9 +11,9 @@ Public Class BaseState
     Public Id As String = "BS0417"    ' six characters: Convert_szbaseID / Convert_MC_USB_Base_ID send six
     ' 16 hex digits (Convert_UC_Des_addr_Base). An XBee-style 0013A200 address, like the gauges'; its
     ' 0x13 and 0x11 bytes are escaped in the legacy block (convert_To_Byte), so with a gauge's address
-    ' (one 0x13) that block is 79 + 3 = 82 bytes, as btnAssociateGauge_Click writes (frmSearch.3;
-    ' Associate_NEW_Gage writes 81 of them), and the removal block (zero base address) 79 + 1 = 80,
-    ' as btnRemoveAssociation_Click writes (frmSearch.4).
+    ' (one 0x13) that block is 79 + 3 = 82 bytes, as btnAssociateGauge_Click and Associate_NEW_Gage
+    ' write (frmSearch.3), and the removal block (zero base address) 79 + 1 = 80, as
+    ' btnRemoveAssociation_Click writes (frmSearch.4); a channel of 17 or 19 adds one more.
     Public NetId As String = "00-13-A2-00-40-11-7C-2D"
     Public Pan As String = "1A2B"     ' four hex digits: UpdateBaseUnit* read two bytes from it
     Public HomeChannel As Integer = 15   ' the stored channel the settings reply shows ("<#B" sets it)
