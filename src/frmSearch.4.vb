@@ -13,6 +13,8 @@ Partial Public Class frmSearch
     ''' serial writes run on the UI thread, so the form is blocked while they run.
     ''' </summary>
     Private Sub btnRemoveAssociation_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        ' A click while a removal runs (its DoEvents let clicks through) must not start another.
+        If _GaugeRemoved = True Then Exit Sub
         Try
 
 
@@ -25,6 +27,8 @@ Partial Public Class frmSearch
                                 "4. Press the Remove Association button in the software to confirm the De-Association of the selected Wireless Gage.",
                                 "De-association Steps", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 Button_Push_Remove_W_from_List = True
+                ' The removal runs on the next click, after the gauge has sent its report.
+                Exit Sub
 
             End If
             ' The progress bar counts down by 10 after each step. There are ten updates in the
@@ -47,7 +51,7 @@ Partial Public Class frmSearch
                 serialCOMDiscover.DiscardOutBuffer()
                 SetupParameters.Build_Configuration_Message_Structure_MC_USB()
                 ' Lets the progress bar repaint between blocking steps. Other UI events, including
-                ' clicks, can also run here.
+                ' clicks, can also run here; a click on this button is ignored while _GaugeRemoved is set.
                 Application.DoEvents()
                 progressbar.Value = value
                 value = value - 10

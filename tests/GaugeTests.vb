@@ -122,10 +122,28 @@ Public Class GaugeTests
             OnMainWindow(Sub(Main, Boxes)
                 Report(Base, Main, "L01234")
                 Main.TabBaseStation.SelectedTab = Main.TabWirelessSetup
-                CType(Main.PnlControls.Controls("btnRemoveAssociation"), Button).PerformClick()
+                Dim Remove As Button = CType(Main.PnlControls.Controls("btnRemoveAssociation"), Button)
+                Remove.PerformClick()
                 Assert.True(Boxes.Saw("De-association Steps"))
+                ' The first click only shows the steps; the gauge is removed on the confirming click.
+                Assert.Equal("YES", Main.GridSpread.ActiveSheet.GetText(0, 3))
+                Assert.DoesNotContain("MC-USB block", Base.Log)
+                Report(Base, Main, "L01234")
+                ' A click while the removal runs (it pumps messages) must not start a second one.
+                Dim Again As New Timer With {.Interval = 300}
+                AddHandler Again.Tick, Sub()
+                                           Again.Stop()
+                                           Remove.PerformClick()
+                                       End Sub
+                Again.Start()
+                Remove.PerformClick()
+                Again.Dispose()
                 Assert.Equal("NO", Main.GridSpread.ActiveSheet.GetText(0, 3))
                 BaseStandIn.WaitFor(Function() Text.RegularExpressions.Regex.Matches(Base.Log, "RX   <#C14").Count = 2)
+                Threading.Thread.Sleep(500)
+                ' One removal sequence: the base PAN is changed twice and the block sent once.
+                Assert.Equal(2, Text.RegularExpressions.Regex.Matches(Base.Log, "RX   <#P").Count)
+                Assert.Equal(1, Text.RegularExpressions.Regex.Matches(Base.Log, "MC-USB block").Count)
                 Boxes.Shown.Clear()
                 Report(Base, Main, "L01234")
                 Assert.True(Boxes.Saw("is not associated"))
