@@ -126,6 +126,9 @@ Public Class Send_Paramaters_To_Mobile_Device
 
         Catch ex As Exception
             MessageBox.Show("Requested Serial String was incorrectly sent to the Wireless Gauge")
+            ' The list holds only part of the frame and no checksum, so the caller must not
+            ' convert or send it: its own Catch takes the radio out of pass-through.
+            Throw
         End Try
 
     End Sub

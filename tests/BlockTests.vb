@@ -32,6 +32,19 @@ Public Class BlockTests
     End Sub
 
     <Fact>
+    Public Sub ALegacyBlockThatCannotBeBuiltIsNotHandedOn()
+        Gauge()
+        BaseStationID = "BS04"
+        Dim Builder As New Send_Paramaters_To_Mobile_Device
+        Ui.Run(Sub()
+                   Using Boxes As New Dialogs()
+                       Assert.ThrowsAny(Of Exception)(Sub() Builder.Build_Configuration_Data_structure())
+                       Assert.True(Boxes.Saw("Requested Serial String was incorrectly sent"))
+                   End Using
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub TheRemovalBlockSendsNoBaseAndTheDefaultPan()
         Gauge()
         _GaugeRemoved = True
