@@ -145,7 +145,7 @@ Partial Public Class frmSearch
                 serialCOMDiscover.Write(Send_PAN_ID_Original_HEX, 0, 2)
                 Sleep(400)
                 serialCOMDiscover.Write(Send_Pass_Thru)
-                serialCOMDiscover.Write(HexValues.ToArray, 0, 80)
+                serialCOMDiscover.Write(HexValues.ToArray, 0, HexValues.Count)
                 Sleep(400)
                 serialCOMDiscover.Write(Remove_Pass_Thru, 0, 5)
                 Sleep(400)

@@ -153,6 +153,25 @@ Public Class GaugeTests
     End Sub
 
     <Fact>
+    Public Sub RemoveOnTheLegacyBaseSendsTheWholeBlock()
+        Using Base As New BaseStandIn("legacy")
+            ' Channel 17 is 0x11, escaped in the block: it is one byte longer than usual.
+            Base.Operate("set channel 17")
+            Base.Operate("set L01234 channel 17")
+            OnMainWindow(Sub(Main, Boxes)
+                Report(Base, Main, "L01234")
+                Dim Remove As Button = CType(Main.PnlControls.Controls("btnRemoveAssociation"), Button)
+                Remove.PerformClick()
+                Report(Base, Main, "L01234")
+                Remove.PerformClick()
+                Assert.Equal("NO", Main.GridSpread.ActiveSheet.GetText(0, 3))
+            End Sub)
+            BaseStandIn.WaitFor(Function() Base.Log.Contains("legacy radio block"))
+            Assert.Matches("legacy radio block \(81 bytes as sent, 79 entries.*gauge L01234.*base BASE.*channel 17, checksum ok", Base.Log)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub RemoveWithThePortClosedKeepsTheGaugeAndTheProgram()
         Using Base As New BaseStandIn("legacy")
             OnMainWindow(Sub(Main, Boxes)
