@@ -137,11 +137,13 @@ Partial Public Class frmSearch
 
             PageLoad = True
             ' This blocks the UI thread for one second before the base is queried. Any exception
-            ' in this method skips the remaining steps without notice.
+            ' in this method skips the remaining steps, and the user is told so below.
             Thread.Sleep(1000)
             FindBaseInformation()
 
         Catch ex As Exception
+
+            MessageBox.Show("The Wireless Interface could not finish starting. Please check the Wireless Base connection and press Find Base.", "Wireless Base Communication Issues", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
 
         End Try
 
@@ -318,6 +320,8 @@ Partial Public Class frmSearch
             End If
 
         Catch ex As Exception
+
+            MessageBox.Show("The Global Output was not changed. Please check the Wireless Base connection.", "Global Output Change", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
 
         End Try
 

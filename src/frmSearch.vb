@@ -142,6 +142,10 @@ Partial Public Class frmSearch
 
             Next m
 
+            ' Frees the WMI resources now rather than at finalization.
+            queryCollection.Dispose()
+            searcher.Dispose()
+
         Catch ex As Exception
 
             ' Any failure of the WMI query lands here. An empty result does not; it just leaves

@@ -10,6 +10,7 @@ Imports System.Text.RegularExpressions
 Namespace System.Management
 
     Public Class ManagementObjectSearcher
+        Implements IDisposable
         Private ReadOnly Query As String
 
         Public Sub New(ByVal scope As String, ByVal queryString As String)
@@ -30,10 +31,13 @@ Namespace System.Management
             Next
             Return Found
         End Function
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+        End Sub
     End Class
 
     Public Class ManagementObjectCollection
-        Implements IEnumerable
+        Implements IEnumerable, IDisposable
         Private ReadOnly Items As New ArrayList
 
         Friend Sub Add(ByVal Item As ManagementObject)
@@ -43,6 +47,9 @@ Namespace System.Management
         Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
             Return Items.GetEnumerator()
         End Function
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+        End Sub
     End Class
 
     Public Class ManagementObject
