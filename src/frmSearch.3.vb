@@ -699,9 +699,9 @@ Partial Public Class frmSearch
 
                 'Step 5 hit the passthroughmode Then Send the Gage ID 
                 serialCOMDiscover.Write(Send_Pass_Thru)
-                ' The legacy block sends 82 bytes, so convert_To_Byte must leave at least that
-                ' many in HexValues.
-                serialCOMDiscover.Write(HexValues.ToArray, 0, 82)
+                ' The whole block goes out: 82 bytes for the usual addresses, one more for each
+                ' further 0x11 or 0x13 entry (a channel of 17 or 19, or such a checksum).
+                serialCOMDiscover.Write(HexValues.ToArray, 0, HexValues.Count)
 
                 'Step 6 exit pass through mode and enter setupmode
                 Thread.Sleep(400)
@@ -743,15 +743,17 @@ Partial Public Class frmSearch
             Button_Push_Associte_W_Gage = False
 
         Catch ex As Exception
-            ' On any failure an open port leaves pass-through and returns to setup mode. The
-            ' configuration buffers and progress are reset so the next attempt starts empty, the
-            ' gauge is not counted as associated, and the user is told.
+            ' On any failure the port leaves pass-through and returns to setup mode, unless the
+            ' port is closed or unavailable and these writes fail too. The configuration buffers
+            ' and progress are reset so the next attempt starts empty, the gauge is not counted
+            ' as associated, and the user is told.
             Gauge_Associated = False
-            If serialCOMDiscover.IsOpen Then
+            Try
                 serialCOMDiscover.Write(Remove_Pass_Thru, 0, 5)
                 Thread.Sleep(400)
                 serialCOMDiscover.Write(Send_Enter_Setup_Mode)
-            End If
+            Catch
+            End Try
             MC_USB_Configuration_Data_Array.Clear()
             progressbar.Value = 0
             value = 0
@@ -821,9 +823,12 @@ Partial Public Class frmSearch
             serialCOMDiscover.DiscardOutBuffer()
 
         Catch ex As Exception
-            serialCOMDiscover.Write(Remove_Pass_Thru, 0, 5)
-            Thread.Sleep(400)
-            serialCOMDiscover.Write(Send_Enter_Setup_Mode)
+            Try
+                serialCOMDiscover.Write(Remove_Pass_Thru, 0, 5)
+                Thread.Sleep(400)
+                serialCOMDiscover.Write(Send_Enter_Setup_Mode)
+            Catch
+            End Try
 
         End Try
 

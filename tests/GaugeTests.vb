@@ -85,6 +85,37 @@ Public Class GaugeTests
     End Sub
 
     <Fact>
+    Public Sub AssociateOnTheLegacyBaseOnChannel17SendsTheWholeBlock()
+        Using Base As New BaseStandIn("legacy")
+            ' Channel 17 is 0x11, escaped in the block: it is one byte longer than usual.
+            Base.Operate("set channel 17")
+            Base.Operate("set L04321 channel 17")
+            OnMainWindow(Sub(Main, Boxes)
+                Report(Base, Main, "L04321")
+                Main.btnAssociateGauge.PerformClick()
+            End Sub)
+            BaseStandIn.WaitFor(Function() Base.Log.Contains("legacy radio block"))
+            Assert.Matches("legacy radio block \(83 bytes as sent, 79 entries.*gauge L04321.*base BS0417.*channel 17, checksum ok", Base.Log)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AssociateWithThePortClosedKeepsTheProgram()
+        Using Base As New BaseStandIn("usb")
+            OnMainWindow(Sub(Main, Boxes)
+                Report(Base, Main, "L04321")
+                Main.TabBaseStation.SelectedTab = Main.TabBaseSetup
+                Main.btnDisconnectBase.PerformClick()
+                Assert.False(Main.serialCOMDiscover.IsOpen)
+                Main.TabBaseStation.SelectedTab = Main.TabWirelessSetup
+                Main.btnAssociateGauge.PerformClick()
+                GetType(frmSearch).GetMethod("Associate_NEW_Gage", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Main, Nothing)
+                Assert.Equal(0, Main.progressbar.Value)
+            End Sub)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub AddingANewGaugeSendsTheWholeLegacyBlock()
         Using Base As New BaseStandIn("legacy")
             OnMainWindow(Sub(Main, Boxes)
