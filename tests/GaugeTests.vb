@@ -53,6 +53,10 @@ Public Class GaugeTests
             OnMainWindow(Sub(Main, Boxes)
                 Report(Base, Main, Gauge)
                 Assert.True(Boxes.Saw("is not associated with the current base station"))
+                ' A reply to the INFO that Gage Info sent arrives before the user presses Associate,
+                ' whose DiscardInBuffer then clears it (else it mixes into the next report).
+                BaseStandIn.WaitFor(Function() Base.Log.Contains("<@:L" & Gauge & "06<INFO>"))
+                Threading.Thread.Sleep(300)
                 Boxes.Shown.Clear()
                 Main.btnAssociateGauge.PerformClick()
                 BaseStandIn.WaitFor(Function() Base.Log.Contains(Block))
