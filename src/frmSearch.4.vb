@@ -37,6 +37,7 @@ Partial Public Class frmSearch
             If MobilePanID = "3249" Then
                 _900MhZGage = True
                 Remove_900Mhz_Radio_Association()
+                Button_Push_Remove_W_from_List = False
                 Exit Sub
 
 

@@ -188,6 +188,25 @@ Public Class GaugeTests
     End Sub
 
     <Fact>
+    Public Sub AfterA900MHzRemovalTheNextRemovalShowsTheStepsFirst()
+        Using Base As New BaseStandIn("usb")
+            OnMainWindow(Sub(Main, Boxes)
+                Report(Base, Main, "L09000")
+                Dim Remove As Button = CType(Main.PnlControls.Controls("btnRemoveAssociation"), Button)
+                Remove.PerformClick()
+                Report(Base, Main, "L09000")
+                Remove.PerformClick()
+                BaseStandIn.WaitFor(Function() Base.Log.Contains("900 MHz radio block"))
+                Boxes.Shown.Clear()
+                Remove.PerformClick()
+                Assert.True(Boxes.Saw("De-association Steps"))
+                Threading.Thread.Sleep(1000)
+                Assert.Equal(1, Text.RegularExpressions.Regex.Matches(Base.Log, "900 MHz radio block").Count)
+            End Sub)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub RemoveOnTheLegacyBaseSendsTheWholeBlock()
         Using Base As New BaseStandIn("legacy")
             ' Channel 17 is 0x11, escaped in the block: it is one byte longer than usual.
