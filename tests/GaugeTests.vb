@@ -104,22 +104,6 @@ Public Class GaugeTests
     End Sub
 
     <Fact>
-    Public Sub AssociateWithThePortClosedKeepsTheProgram()
-        Using Base As New BaseStandIn("usb")
-            OnMainWindow(Sub(Main, Boxes)
-                Report(Base, Main, "L04321")
-                Main.TabBaseStation.SelectedTab = Main.TabBaseSetup
-                Main.btnDisconnectBase.PerformClick()
-                Assert.False(Main.serialCOMDiscover.IsOpen)
-                Main.TabBaseStation.SelectedTab = Main.TabWirelessSetup
-                Main.btnAssociateGauge.PerformClick()
-                GetType(frmSearch).GetMethod("Associate_NEW_Gage", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Main, Nothing)
-                Assert.Equal(0, Main.progressbar.Value)
-            End Sub)
-        End Using
-    End Sub
-
-    <Fact>
     Public Sub AddingANewGaugeSendsTheWholeLegacyBlock()
         Using Base As New BaseStandIn("legacy")
             OnMainWindow(Sub(Main, Boxes)
@@ -146,6 +130,8 @@ Public Class GaugeTests
                 Main.TabBaseStation.SelectedTab = Main.TabWirelessSetup
                 Main.btnAssociateGauge.PerformClick()
                 Assert.True(Boxes.Saw("could not be associated"))
+                GetType(frmSearch).GetMethod("Associate_NEW_Gage", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Main, Nothing)
+                Assert.Equal(0, Main.progressbar.Value)
             End Sub)
             Assert.False(IO.File.Exists(IO.Path.Combine(Base.Folder, "C:\Program Files\EVDARIA Corporation\VELDARIAWirelessList.txt")))
         End Using
