@@ -823,6 +823,8 @@ Partial Public Class frmSearch
             serialCOMDiscover.DiscardOutBuffer()
 
         Catch ex As Exception
+            ' A failed association leaves the gauge off the closing list.
+            Gauge_Associated = False
             Try
                 serialCOMDiscover.Write(Remove_Pass_Thru, 0, 5)
                 Thread.Sleep(400)
