@@ -449,6 +449,9 @@ Partial Public Class EditGages
                     serialCOMDiscover.WriteLine("<@:L" & WirelessArrayGWHIZ(4) & count & "<" & state & "," & PartName & "," & gagedescription & "," & DescFR & "," & DescVal & "," & Velo1 & "," & StopRes _
                                      & "," & Vel1 & "," & PtHitVal & "," & ForceVal & "," & density & ">")
 
+                    ' The resent point gets the same reply window as the first send.
+                    Thread.Sleep(1500)
+
                     receivedata = serialCOMDiscover.ReadExisting()
                     serialCOMDiscover.DiscardOutBuffer()
                     Thread.Sleep(2000)

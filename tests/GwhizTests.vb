@@ -307,6 +307,14 @@ Public Class GwhizTests
     <Fact>
     Public Sub LoadDefaultsPutsTheFactoryTableBackOnTheGauge()
         Dim Start As Integer = Base.Log.Length
+        ' A stray byte comes in with the reply of two points, so each of them is sent once more.
+        Dim Echoes = Function() Base.Log.Substring(Start).Split({vbLf}, StringSplitOptions.None).Count(Function(l) l.Contains("DOOR echo"))
+        Dim Stray = Task.Run(Sub()
+                                 For Each Point As Integer In {3, 8}
+                                     BaseStandIn.WaitFor(Function() Echoes() >= Point, 120000)
+                                     Base.Operate("send X")
+                                 Next
+                             End Sub)
         Ui.Run(Sub()
                    CloseUploadMessages()
                    W.Boxes.Answer = Function(Text) If(Text.Contains("Reload Defaults"), DialogResult.Cancel, DialogResult.OK)
@@ -318,8 +326,10 @@ Public Class GwhizTests
                    Assert.Equal({"The upload to the Wireless G-WHIZ Gauge is complete."}, UploadMessages().Distinct())
                    CloseUploadMessages()
                End Sub)
+        Stray.Wait()
+        Assert.False(W.Boxes.Saw("There was a problem with Communicating"))
         Dim Log As String = LogSince(Start)
-        Assert.Equal(50, Log.Split({vbLf}, StringSplitOptions.None).Count(Function(l) l.Contains("DOOR echo")))
+        Assert.Equal(52, Log.Split({vbLf}, StringSplitOptions.None).Count(Function(l) l.Contains("DOOR echo")))
         Assert.Contains("GW0001 door 6 = DOOR,1,DR  ,0,2,0000,0144,1,50,10,33", Log)
         Assert.Contains("model0=MD1 400  door0=DF  /A/0000", Log)
     End Sub
