@@ -199,7 +199,7 @@ Partial Public Class EditGages
 
                             Case 2 To 3.2
                                 lblBatteryLevel_SealGap.Text = "0%"
-                                picBatteryLevels_SG.Image = My.Resources.Battery_Third_75
+                                picBatteryLevels_SG.Image = My.Resources.Battery_Empty_75
                                 lblCALNotice.Text = "Gauge must be recharged for continued use!!!!"
 
                         End Select
@@ -280,7 +280,7 @@ Partial Public Class EditGages
 
                             Case 2 To 3.2
                                 lblBatteryLevel_SealGap.Text = "0%"
-                                picBatteryLevels_SG.Image = My.Resources.Battery_Third_75
+                                picBatteryLevels_SG.Image = My.Resources.Battery_Empty_75
                                 lblCALNotice.Text = "Gauge must be recharged for continued use!!!!"
                         End Select
 
@@ -314,7 +314,7 @@ Partial Public Class EditGages
                     If (sg_tp = "BAD READING") Or (sg_tp = String.Empty) Then
                         serialCOMDiscover.Write("<@:L" & GageID & "06<READ>")
                         Thread.Sleep(300)
-                        sg_tp = serialCOMDiscover.ReadExisting
+                        sg_tp = serialCOMDiscover.ReadExisting.Replace("TP", "")
                         Thread.Sleep(150)
                         If Count <= 9 Then
                             Continue For
@@ -414,6 +414,9 @@ Partial Public Class EditGages
                                 picBatteryLevels_TP.Image = My.Resources.Battery_Empty_75
                                 lblCALNotice.Text = "Gauge must be recharged for continued use!!!!"
                         End Select
+                        ' The battery cases above clear the notice, so an uncalibrated reading sets
+                        ' it again; as with the seal gap gauges, calibration comes first.
+                        If tempArray(0) = "9999.99" Then lblCALNotice.Text = "Gauge must be calibrated before initial use!!!!"
                     End If
                 End If
 
@@ -516,6 +519,8 @@ Partial Public Class EditGages
                                 picBatteryLevels_241.Image = My.Resources.Battery_Empty_75
                                 lblCALNotice.Text = "Gauge must be recharged for continued use!!!!"
                         End Select
+                        ' As for the TP, an uncalibrated field keeps the calibration notice up.
+                        If tempArray(0) = "9999.99" Or tempArray(1) = "9999.99" Then lblCALNotice.Text = "Gauge must be calibrated before initial use!!!!"
                     End If
 
                 End If
@@ -535,9 +540,9 @@ Partial Public Class EditGages
             If box = MsgBoxResult.Retry Then
 
                 SerialPortCOMControl()
-                serialCOMDiscover.Write("<RS") 'respond with receive
-                ' The timer only restarts after the port is reopened and the "<RS" command is
-                ' written. If either step throws, the exception escapes this handler.
+                ' SerialPortCOMControl ignores a failed open; with the port still closed nothing is
+                ' written, and the restarted timer's next tick lands here again.
+                If serialCOMDiscover.IsOpen Then serialCOMDiscover.Write("<RS") 'respond with receive
                 trmReadings.Enabled = True
             End If
             If box = MsgBoxResult.Cancel Then

@@ -272,6 +272,33 @@ Public Class EditGagesTests
                             End Sub, "set L01234 calibrated 0")
     End Sub
 
+    ''' <summary>The TP and the 241 read their battery after the reading: a good battery leaves the notice up.</summary>
+    <Theory>
+    <InlineData("L01237")>
+    <InlineData("L01238")>
+    Public Sub ReadingsOfAnUncalibratedGaugeWithAGoodBatteryAskForCalibration(ByVal Gauge As String)
+        WithGauge(Gauge, Sub(Base, Main, Edit, Boxes)
+                             Ui.Pump(2500)
+                             Assert.Equal("Gauge must be calibrated before initial use!!!!", Edit.lblCALNotice.Text)
+                         End Sub, "set " & Gauge & " calibrated 0")
+    End Sub
+
+    ''' <summary>The port goes away under the readings timer: Retry on the link-lost box, with the port
+    ''' still gone, leaves the timer running, so its next tick asks again.</summary>
+    <Fact>
+    Public Sub RetryWhileThePortIsStillGoneAsksAgain()
+        WithGauge("L01234", Sub(Base, Main, Edit, Boxes)
+                                Boxes.Answer = Function(Text) DialogResult.Retry
+                                IO.File.Delete(IO.Path.Combine(Base.Folder, "COM3"))
+                                serialCOMDiscover.Close()
+                                Dim Asked = Function() Boxes.Shown.Where(Function(s) s.Contains("Data Communications link has been terminated")).Count()
+                                Assert.True(Ui.PumpUntil(Function() Asked() >= 2, 10000))
+                                Assert.True(Edit.trmReadings.Enabled)
+                                Edit.trmReadings.Enabled = False
+                                Boxes.Answer = Function(Text) DialogResult.OK
+                            End Sub)
+    End Sub
+
     <Fact>
     Public Sub TPCalculationSwitchIsSentOnceAndTheGaugeThenSendsOneCalculatedValue()
         WithGauge("L01237", Sub(Base, Main, Edit, Boxes)
