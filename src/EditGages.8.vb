@@ -61,9 +61,9 @@ Partial Public Class EditGages
                 varDa1 = ""
                 ' Only a single character is accepted, so the timeout range is 0 to 9. An empty
                 ' box skips the timeout command entirely and the update carries on with the next
-                ' step.
+                ' step. A character that is not a number goes to Case Else.
                 If txtTimeOutGWHIZ.Text.Length = 1 And txtTimeOutGWHIZ.Text <> "" Then
-                    Select Case CInt(txtTimeOutGWHIZ.Text)
+                    Select Case If(IsNumeric(txtTimeOutGWHIZ.Text), CInt(txtTimeOutGWHIZ.Text), -1)
                         Case 0 To 9     'it is a number 0 - 9
                             varTimeOut = txtTimeOutGWHIZ.Text
 
@@ -110,7 +110,7 @@ Partial Public Class EditGages
                     Application.DoEvents()
                     ProgressBarGWHIZUPload.Value = Value
                 Else
-                    ErrWarning.SetError(txtProbeTimeOut, "Value entered must be in example format 3 is equal to 3 minutes")
+                    ErrWarning.SetError(txtTimeOutGWHIZ, "Value entered must be in example format 3 is equal to 3 minutes")
                     Me.Cursor = Cursors.Arrow
                     Value = 0
                     Application.DoEvents()

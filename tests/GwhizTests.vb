@@ -286,6 +286,9 @@ Public Class GwhizTests
                    CloseUploadMessages()
                    Edit.cmbForce.SelectedIndex = Edit.cmbForce.Items.IndexOf("Lbf(e)")
                    Edit.cmbParameters.SelectedIndex = Edit.cmbParameters.Items.IndexOf("Work(w)")
+                   Edit.txtTimeOutGWHIZ.Text = "a"
+                   Edit.btnUpdateGWHIZParameters_2.PerformClick()
+                   Assert.StartsWith("Value entered must be in example format", Edit.ErrWarning.GetError(Edit.txtTimeOutGWHIZ))
                    Edit.txtTimeOutGWHIZ.Text = "3"
                    Edit.chkDescriptionText.Checked = False
                    Edit.chkSendGWHIZForce.Checked = False
@@ -300,6 +303,7 @@ Public Class GwhizTests
                End Sub)
         ' The velocity units were left as loaded and are sent as they are.
         Dim Log As String = LogSince(Start)
+        Assert.DoesNotContain("<TIMEOUT,a>", Log)
         Assert.Contains("<@:LGW000111<V_UNITS,m>", Log)
         Assert.Contains("units F=e V=m param=w desc=0 timeout=3 display=00110 send=10001", Log)
     End Sub
