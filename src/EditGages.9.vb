@@ -69,6 +69,7 @@ Partial Public Class EditGages
                 If SerialNo.Length > 4 Then
                     Dim ser As Integer = 0
                     ser = 4 - SerialNo.Length
+                    SerialNo = SerialNo.Substring(0, 4)
                 ElseIf SerialNo.Length < 4 Then
                     SerialNo = SerialNo.PadRight(4, " ")
                 End If
@@ -316,7 +317,7 @@ Partial Public Class EditGages
                 End If
 
 
-                If Killpoints.Length > 3 Then
+                If Killpoints.Length > 2 Then
                     ErrWarning.SetError(btnUpdateGWHIZParameters, "Kill Points Value entered must be 1-99.")
                     Exit Sub
                 Else
@@ -385,9 +386,9 @@ Partial Public Class EditGages
                     ' whole upload abort it, not ten on one row.
                     ProgWriteFailCount = ProgWriteFailCount + 1
                     Cursor = Cursors.Arrow
-                    ' A failed row shows the bar one step back without changing value. The retry's
-                    ' success then moves it on by two from where it was.
-                    Me.ProgressBarGWHIZUPload.Value = Me.value - 2
+                    ' A failed row shows the bar one step back, but not below zero, without changing
+                    ' value. The retry's success then moves it on by two from where it was.
+                    Me.ProgressBarGWHIZUPload.Value = Math.Max(Me.value - 2, 0)
 
                     ' On the tenth failure two commands are sent five seconds apart before the
                     ' error is shown. Model names are then not sent, because Change_Models runs
@@ -727,9 +728,8 @@ Partial Public Class EditGages
             Dim ModelList = {5, 10, 15, 20, 25, 30, 35, 40, 45}
 
             For i = CharRowStart To gridGages.ActiveSheet.Rows.Count - 1
-                ' CBool throws on cell text that is not a Boolean or a number, such as an empty
-                ' cell, and the Catch then makes the function return False.
-                If Not CBool(gridGages.ActiveSheet.GetText(i, ActiveCol)) AndAlso (Not CBool(gridGages.ActiveSheet.GetText(i, ActiveCol)) And i = 0 Or Not CBool(gridGages.ActiveSheet.GetText(i, ActiveCol)) And ModelList.Contains(i)) Then
+                ' The cell's value is read, so an empty cell counts as unchecked.
+                If Not CBool(gridGages.ActiveSheet.GetValue(i, ActiveCol)) AndAlso (Not CBool(gridGages.ActiveSheet.GetValue(i, ActiveCol)) And i = 0 Or Not CBool(gridGages.ActiveSheet.GetValue(i, ActiveCol)) And ModelList.Contains(i)) Then
                     err = "All First Models Doors mut be checked "
                     errFound = True
                 End If

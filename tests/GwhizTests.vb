@@ -187,12 +187,22 @@ Public Class GwhizTests
     <Fact>
     Public Sub UpdateSendsEveryDoorAndModelNameAndSaysItIsDone()
         Dim Start As Integer = Base.Log.Length
+        ' The gauge does not hear the first send, so the first row goes again while progress is 0.
+        Base.Operate("set GW0001 awake 0")
+        Dim Wake = Task.Run(Sub()
+                                BaseStandIn.WaitFor(Function() Base.Log.Substring(Start).Contains("not heard"), 60000)
+                                Base.Operate("set GW0001 awake 1")
+                            End Sub)
         Ui.Run(Sub()
                    CloseUploadMessages()
                    Sheet.SetValue(0, 1, "MDX 500")
                    Sheet.SetValue(0, 5, 0.5)
                    Sheet.SetValue(6, 5, 0.25)
                    Sheet.SetValue(6, 6, 2.5)
+                   Sheet.SetValue(11, 5, 1.15)
+                   Sheet.SetValue(11, 10, 0.07)
+                   Sheet.SetValue(12, 10, 0.29)
+                   Sheet.SetValue(13, 0, "PR/1")
                    Assert.Equal("|", UpdateTable())
                    Assert.True(W.Boxes.Saw("Are you sure you want to update the G-WHIZ Program Structure?"))
                    Assert.Equal({"The upload to the Wireless G-WHIZ Gauge is complete."}, UploadMessages().Distinct())
@@ -203,6 +213,13 @@ Public Class GwhizTests
         Assert.Contains("GW0001 door 0 = DOOR,0,DF  ,A,1,0050,0144,1,50,10,33", Log)
         Assert.Contains("GW0001 door 4 = DOOR,0,LG  ,0,5,0000,0150,3,50,10,33", Log)
         Assert.Contains("GW0001 door 6 = DOOR,1,DR  ,0,2,0025,0250,1,50,10,33", Log)
+        ' Hundredths that binary holds inexactly (1.15, 0.07, 0.29) go out whole.
+        Assert.Contains("GW0001 door 11 = DOOR,2,DR  ,0,2,0115,0144,1,50,10,7", Log)
+        Assert.Contains("GW0001 door 12 = DOOR,2,PF  ,0,3,0000,0144,1,50,10,29", Log)
+        ' "/" goes out as "LG", and the description is cut to its four characters.
+        Assert.Contains("GW0001 door 13 = DOOR,2,PRLG,0,4,0000,0144,1,50,10,33", Log)
+        Assert.DoesNotContain("length digits", Log)
+        Wake.Wait()
         Assert.Contains("GW0001 door 40 = DOOR,8,SLDR,c,1,0000,0144,1,50,10,33", Log)
         Assert.Contains("GW0001 door 49 = DOOR,9,LG  ,0,5,0000,0150,1,50,10,33", Log)
         Assert.Contains("GW0001 MOD_NAME,9,MD10 100", Log)
@@ -276,6 +293,7 @@ Public Class GwhizTests
                    Edit.ImportGWHIZFile(FileName)
                    Assert.Equal("All First Models Doors mut be checked |", UpdateTable())
                    Edit.ImportGWHIZFile(Original)
+                   Assert.Equal("All First Models Doors mut be checked |", UpdateWith(5, 2, Nothing))
                End Sub)
     End Sub
 
