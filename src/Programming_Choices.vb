@@ -29,8 +29,9 @@ Public Class Programing_Choices
         ' RemoveEmptyEntries drops blank lines, so indexes count only non-empty lines.
         TempChartArray = ChartData.Split(New String() {vbCrLf}, StringSplitOptions.RemoveEmptyEntries)
 
-        ' Needs at least 257 non-empty lines; a shorter reply throws IndexOutOfRangeException.
-        Dim Value As String = TempChartArray(256)
+        ' Line 256 is read only when the reply has at least 257 non-empty lines; a shorter or late
+        ' reply leaves Value empty, and the chart dialog still opens.
+        Dim Value As String = If(TempChartArray.Length > 256, TempChartArray(256), String.Empty)
 
         Dim DlGData As New dlgChartData
 

@@ -381,6 +381,26 @@ Public Class GwhizTests
         Assert.Contains("<@:LGW000110<STRUCT,9>", Base.Log.Substring(Start))
     End Sub
 
+    <Fact>
+    Public Sub DownloadChartsOpensTheChartWhenTheGaugeSendsNothing()
+        Base.Operate("set GW0001 awake 0")
+        Try
+            Ui.Run(Sub()
+                       Using Choices As New Programing_Choices
+                           Choices.Show()
+                           ' Nothing in the program turns the button on; here it is on.
+                           Choices.btnDownloadCharts.Enabled = True
+                           Choices.btnDownloadCharts.PerformClick()
+                           Dim Chart As dlgChartData = Application.OpenForms.OfType(Of dlgChartData).Single()
+                           Assert.Equal("0 points", Chart.lblPoints.Text)
+                           Chart.btnOK.PerformClick()
+                       End Using
+                   End Sub)
+        Finally
+            Base.Operate("set GW0001 awake 1")
+        End Try
+    End Sub
+
 End Class
 
 ''' <summary>Load Models on a G-WHIZ gauge window of its own while the stand-in gauge's STRUCT replies go
