@@ -675,6 +675,14 @@ Partial Public Class frmSearch
                         Dim i As Integer
                         Dim arrayindex As Integer
                         If tempArray(3).Contains("200") Or tempArray(3).Contains("241") Or tempArray(3).Contains("TP") Or tempArray(3).Contains("SG") Then
+                            ' As for a new gauge at the top of this method, a gauge that the grid already
+                            ' lists is not listed twice.
+                            For CurrentRow = 0 To GridSpread.ActiveSheet.Rows.Count - 1
+                                If GridSpread.ActiveSheet.GetText(CurrentRow, 2) = tempArray(4) Then
+                                    INFOCommandSent = False
+                                    Exit Sub
+                                End If
+                            Next
                             ' basic value comes first of all
                             tempArray(6) = "&H" & Hex(Asc(tempArray(6)))
                             arrayindex = 0

@@ -35,6 +35,9 @@ Public Class GaugeTests
                 Report(Base, Main, "L01237")
                 Assert.Equal("SG-700|SGTEST1|L01234|YES|0|10|0000|0000|0000|MM|(+) Sign", Row(Main, 0))
                 Assert.Equal("TP-080|TPP0001|L01237|YES|0 / 0|10 / 10|0000 / 0000|0000 / 0000|0000 / 0000|MM|(+) Sign", Row(Main, 1))
+                ' A gauge already listed keeps its one row.
+                Report(Base, Main, "L01234")
+                Assert.Equal("||||||||||", Row(Main, 2))
                 Main.btnClearGrid.PerformClick()
                 Assert.Equal("||||||||||", Row(Main, 0))
                 Assert.Equal("||||||||||", Row(Main, 1))
