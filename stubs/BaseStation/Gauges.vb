@@ -4,7 +4,7 @@
 ' Every reply layout cites the program code that reads it.
 Imports System.Globalization
 
-''' <summary>One door of a G-WHIZ model: a row of the STRUCT reply, set by DOOR (EditGages.9/.10).</summary>
+''' <summary>One door of a G-WHIZ model: a row of the STRUCT reply, set by DOOR (EditGages.GWHIZUpload/.GWHIZModelTable).</summary>
 Public Class Door
     Public Name As String = "DF  ", Code As String = "0", Rank As String = "1"
     Public Usl As String = "0000", Lsl As String = "0144", Mass As String = "1", CofM As String = "50", Kill As String = "10", Tc As String = "33"
@@ -60,7 +60,7 @@ Public Class Gauge
         If IsGwhiz Then
             ForceUnit = "m" : VelUnit = "m" : Param = "v" : Desc = "1" : Timeout = 5
             DisplayFlags = "10100" : SendFlags = "10010"
-            ' The defaults EditGages.10 (UploadDefault_GWHIZParameters, Load_Default_Models) writes.
+            ' The defaults EditGages.GWHIZModelTable (UploadDefault_GWHIZParameters, Load_Default_Models) writes.
             Dim names = {"MD1 400 ", "MD2 400 ", "MD3 400 ", "MD4 400 ", "MD5 400 ", "MD6 400 ", "MD7 400 ", "MD8 200 ", "MD9 SLDR", "MD10 100"}
             Dim doorNames = {"DF  ", "DR  ", "PF  ", "PR  ", "LG  "}
             For p = 0 To 9
@@ -102,7 +102,7 @@ Partial Public Class Device
         ' Not associated with this base: another base ID, PAN ID and channel.
         Dim un = add("L04321", "SG", "SG-700", "SG00002", "00-13-A2-00-40-A1-B2-C7")
         un.BaseId = "BASE" : un.BaseNet = "00-00-00-00-00-00-00-00" : un.Pan = "2C3D" : un.Channel = 12
-        ' A 900 MHz gauge: PAN ID 3249 (frmSearch.3/.4/.5), custom base "BASE".
+        ' A 900 MHz gauge: PAN ID 3249 (frmSearch.BaseUnitAndAssociation/.RemoveAssociation/.UpdateGrid), custom base "BASE".
         Dim m9 = add("L09000", "SG", "SG-900", "SG00900", "00-13-A2-00-40-A1-B2-C8")
         m9.BaseId = "BASE" : m9.BaseNet = "00-00-00-00-00-00-00-00" : m9.Pan = "3249" : m9.Radio900 = True
     End Sub
@@ -126,11 +126,11 @@ Partial Public Class Device
 
 #Region "Button report and readings"
     ''' <summary>The gauge's button report (setup mode), 20 lines ending in CR. UpdateGrid
-    ''' (frmSearch.5) needs 20 lines (its 20-line branch, "Length &lt; 20" rejected) and reads 9
-    ''' description ("G-WHIZ" picks that path), 13 label (StartsWith "L0" or six characters), 14
+    ''' needs 20 lines (its 20-line branch, "Length &lt; 20" rejected) and reads 9 description ("G-WHIZ" picks that path), 13 label (StartsWith "L0" or six characters), 14
     ''' indicator model, 6 serial; for an "L0" label it cuts GageID from the first "L0" to the next
     ''' space, so line 13 ends in a space and no earlier text holds "L0". UpdateWirelessUnit
-    ''' (frmSearch.3) reads 3, 4, 5, 6, 9, 10, 11, 13, 15 network SN, 16 base ID, 17 base network,
+    ''' (frmSearch.BaseUnitAndAssociation) reads 3, 4, 5, 6, 9, 10, 11, 13, 15 network SN, 16 base ID,
+    ''' 17 base network,
     ''' 18 PAN ID (3249 = 900 MHz), 19 RF channel; MC_USB_WirelessArray_Parse reads 13, 14, 15, 18.</summary>
     Public Function Report(g As Gauge) As String
         Dim L As New List(Of String) From {
@@ -157,7 +157,7 @@ Partial Public Class Device
         Return String.Join(vbCr, L) & vbCr
     End Function
 
-    ''' <summary>A value as the gauge shows it: "9999.99" until calibrated (EditGages.7 tests it),
+    ''' <summary>A value as the gauge shows it: "9999.99" until calibrated (EditGages.Readings tests it),
     ''' otherwise reading - zero + offset, in mm (config bit 0) or inches.</summary>
     Private Function Shown(g As Gauge, raw As Double, zero As Integer, offset As Integer) As String
         If Not g.Calibrated Then Return "9999.99"
@@ -166,7 +166,7 @@ Partial Public Class Device
         Return v.ToString("0.000", I)
     End Function
 
-    ''' <summary>Reply to READ (trmReadings_Tick, EditGages.7): text with a comma, under 30
+    ''' <summary>Reply to READ (trmReadings_Tick, EditGages.Readings): text with a comma, under 30
     ''' characters; CR, "M", "E" and spaces are stripped there. 200 and SG: value,battery (SG takes
     ''' the battery from field 1); DualSG and 241: A,B; TP: A,B, or one calculated value when config
     ''' bit 5 (TP calculation) is set. "BAD READING" makes the program ask again.</summary>
@@ -210,9 +210,9 @@ Partial Public Class Device
     End Function
 
     ''' <summary>INFO of a standard gauge: 20 lines ending in CR, raw values. UpdateGrid's 20-line
-    ''' branch (frmSearch.5, no shift; after two lines of something else it is the 22-line branch, shifted
-    ''' by 2) and EditGages LoadGaugeInformation / trmReadings / btnUpdate (EditGages.2/.4/.5/.7, the
-    ''' double-click read split on CR) read: 0 firmware version, 1 date, 3 model ("SG", "DualSG",
+    ''' branch (no shift; after two lines of something else it is the 22-line branch, shifted by 2)
+    ''' and EditGages LoadGaugeInformation / trmReadings / btnUpdate (EditGages.LoadGaugeInformation,
+    ''' .SGProbeUpdate, .TPFlushGapUpdateAndCalibration, .Readings; the double-click read split on CR) read: 0 firmware version, 1 date, 3 model ("SG", "DualSG",
     ''' "200", "TP", "241"), 4 ID (contains "L": grid column 2 = GageID), 5 label, 6 one character
     ''' whose bits are the options, 7 "FALSE" = push button reversed, 8 span A, 9 offset A, 10 zero,
     ''' 11 cal, 12 raw zero, 13 timeout (SG, 200) or span B, 14 offset B, 15..17 zero/cal/raw B,
@@ -230,7 +230,7 @@ Partial Public Class Device
     End Function
 
     ''' <summary>INFO of a G-WHIZ: exactly 26 non-empty lines split on CR (GridSpread_CellDoubleClick,
-    ''' frmSearch.2). LoadGWHIZGaugeInformation (EditGages.vb) reads 0 and 1 firmware, 3 model
+    ''' frmSearch.MenusAndButtons). LoadGWHIZGaugeInformation (EditGages.vb) reads 0 and 1 firmware, 3 model
     ''' (contains "G-WHIZ"), 4 ID (address of every later command), 5 label, 6 force unit m/e, 7
     ''' velocity unit m/e, 8 parameter w/v/f, 9 description 0/1, 21 timeout, 24 display flags, 25
     ''' send flags (five characters: time, power, velocity, force, work).</summary>
@@ -245,7 +245,7 @@ Partial Public Class Device
         Return String.Join(vbCr, L) & vbCr
     End Function
 
-    ''' <summary>STRUCT,n: 46 lines split on CR (DetermineGWHIZStructure, EditGages.3): 0 the model
+    ''' <summary>STRUCT,n: 46 lines split on CR (DetermineGWHIZStructure, EditGages.GWHIZStructure): 0 the model
     ''' name (grid column 1, sent back by MOD_NAME), then five doors of nine: door name ("/" shows
     ''' as "LG"), filter code (0 x q u A C Q S I K Y [ a c i k), one unread entry, USL and LSL in
     ''' hundredths, mass, centre of mass, kill points, time constant in hundredths.</summary>
@@ -276,7 +276,7 @@ Partial Public Class Device
     Private Shared ReadOnly AckCr As String = ChrW(6) & vbCr
 
     ''' <summary>"&lt;@:L" + address + length digits + "&lt;" + body + "&gt;". The address is GageID
-    ''' ("L01234", frmSearch.5), WirelessArrayGWHIZ(4) or EVDARIA_Wireless_Label; it is matched
+    ''' ("L01234", frmSearch.UpdateGrid), WirelessArrayGWHIZ(4) or EVDARIA_Wireless_Label; it is matched
     ''' against the gauges' IDs with or without the leading "L" of "&lt;@:L".</summary>
     Private Sub GaugeCommand(s As String)
         Dim inner = s.IndexOf("<"c, 1)
@@ -302,8 +302,8 @@ Partial Public Class Device
     End Sub
 
     ''' <summary>"&lt;@:" + module ID + "&gt;" + CR LF / CR NUL (the lead's indicator StartID and
-    ''' FinishIDs): "simulate Gauge Button press" in the association and removal paths (frmSearch.3,
-    ''' frmSearch.4). In normal mode the base outputs the gauge's reading line in the output format;
+    ''' FinishIDs): "simulate Gauge Button press" in the association and removal paths (frmSearch.BaseUnitAndAssociation,
+    ''' frmSearch.RemoveAssociation). In normal mode the base outputs the gauge's reading line in the output format;
     ''' in setup mode (where both paths send it) nothing, since the legacy path discards its input
     ''' right after and the USB path reads INFO next (Update_Grid_After_Association).</summary>
     Private Sub IndicatorMessage(id As String)
@@ -326,7 +326,7 @@ Partial Public Class Device
             Case "READ"
                 Reply(ReadReply(g), "READ " & g.Id)
             Case "BATT"
-                ' BATT: the voltage alone; the DualSG keeps it whole for CSng (EditGages.2/.7).
+                ' BATT: the voltage alone; the DualSG keeps it whole for CSng (EditGages.LoadGaugeInformation/.Readings).
                 Reply(g.Battery.ToString("0.00", I), "BATT " & g.Id)
             Case "EXIT"
                 g.CalAxis = "" : Changed(g, "leaves setup mode (no reply)")
@@ -349,7 +349,7 @@ Partial Public Class Device
                 End If
                 Changed(g, cmd.ToLowerInvariant() & " " & If(axisB, "B", "A") & " = " & v)
             Case "GAGE"
-                ' One switch per command, toggled (EditGages.4/.5 send it when the user flips it):
+                ' One switch per command, toggled (EditGages.SGProbeUpdate/.TPFlushGapUpdateAndCalibration send it when the user flips it):
                 ' 1 units, 2 buzzer, 4 sign (A), 8 sign B / invert B, P TP calculation.
                 Dim bit = If(arg = "P", 32, Integer.Parse(arg, I))
                 g.Config = g.Config Xor bit
@@ -384,7 +384,7 @@ Partial Public Class Device
 
     ''' <summary>HIGH: "BAD CAL - recal required" (SG, DualSG, 200, 241) or "BAD X/Y CAL - recal
     ''' required" (TP) when the high master is not above the low one; the TP answers "X calibration
-    ''' complete" / "Y calibration complete" when good, the others nothing (EditGages.5/.6).</summary>
+    ''' complete" / "Y calibration complete" when good, the others nothing (EditGages.TPFlushGapUpdateAndCalibration/.SamplesAndSwitches).</summary>
     Private Sub HighCommand(g As Gauge)
         Dim tp = (g.Kind = "TP")
         Dim useB = tp AndAlso g.CalAxis = "Y"
@@ -409,7 +409,7 @@ Partial Public Class Device
             Case "STRUCT"
                 Reply(Struct(g, Integer.Parse(arg, I)), "STRUCT," & arg & " of " & g.Id & " (46 lines)")
             Case "TIMEOUT", "F_UNITS", "V_UNITS", "PARAMETER", "DESC", "SEND", "DISPLAY", "MOD_NAME"
-                ' btnUpdateGWHIZParameters_2_Click (EditGages.8) waits for exactly ACK + CR after each.
+                ' btnUpdateGWHIZParameters_2_Click (EditGages.GWHIZParameters) waits for exactly ACK + CR after each.
                 Select Case cmd
                     Case "TIMEOUT" : g.Timeout = Integer.Parse(arg, I)
                     Case "F_UNITS" : g.ForceUnit = arg
@@ -424,8 +424,8 @@ Partial Public Class Device
                 Reply(AckCr, "ack")
             Case "DOOR"
                 ' DOOR,model,name,filter,door(1-5),USL,LSL,mass,centre of mass,kill points,time
-                ' constant. UploadMessage (EditGages.9) wants the name somewhere in the reply,
-                ' UploadDefault_GWHIZParameters (EditGages.10) wants the reply to be the name exactly.
+                ' constant. UploadMessage (EditGages.GWHIZUpload) wants the name somewhere in the reply,
+                ' UploadDefault_GWHIZParameters (EditGages.GWHIZModelTable) wants the reply to be the name exactly.
                 If p.Length < 11 Then Log("NOTE", "DOOR with " & p.Length & " fields; no reply") : Return
                 Dim idx = Integer.Parse(p(1), I) * 5 + Integer.Parse(p(4), I) - 1
                 g.Doors(idx) = New Door With {.Name = p(2), .Code = p(3), .Rank = p(4), .Usl = p(5), .Lsl = p(6),

@@ -1,2 +1,0 @@
-Partial Class EditGages
-End Class
