@@ -12,8 +12,9 @@ Public Class BaseState
     ' 16 hex digits (Convert_UC_Des_addr_Base). An XBee-style 0013A200 address, like the gauges'; its
     ' 0x13 and 0x11 bytes are escaped in the legacy block (convert_To_Byte), so with a gauge's address
     ' (one 0x13) that block is 79 + 3 = 82 bytes, as btnAssociateGauge_Click and Associate_NEW_Gage
-    ' write (frmSearch.3), and the removal block (zero base address) 79 + 1 = 80, as
-    ' btnRemoveAssociation_Click writes (frmSearch.4); a channel of 17 or 19 adds one more.
+    ' write (frmSearch.BaseUnitAndAssociation), and the removal block (zero base address) 79 + 1 = 80,
+    ' as btnRemoveAssociation_Click writes (frmSearch.RemoveAssociation); a channel of 17 or 19 adds
+    ' one more.
     Public NetId As String = "00-13-A2-00-40-11-7C-2D"
     Public Pan As String = "1A2B"     ' four hex digits: UpdateBaseUnit* read two bytes from it
     Public HomeChannel As Integer = 15   ' the stored channel the settings reply shows ("<#B" sets it)
@@ -27,8 +28,9 @@ Public Class BaseState
 End Class
 
 Partial Public Class Device
-    Public Const DetectionChannel As Integer = 14   ' "<#C14" 'Set it to wireless Detection Mode (frmSearch.3)
-    Public ReadOnly B As New BaseState
+    ' "<#C14" 'Set it to wireless Detection Mode (frmSearch.BaseUnitAndAssociation)
+    Public Const DetectionChannel As Integer = 14
+    Public ReadOnly Base As New BaseState
     Public ReadOnly Gauges As New List(Of Gauge)
     Private ReadOnly ReplyDelay As Integer
     Private ReadOnly Buf As New List(Of Byte)
@@ -39,18 +41,18 @@ Partial Public Class Device
 
     Public Sub New(kind As String, delay As Integer)
         ReplyDelay = delay
-        B.Kind = kind
-        B.FwVer = "3.21" : B.FwDate = "2018-06-14"
+        Base.Kind = kind
+        Base.FwVer = "3.21" : Base.FwDate = "2018-06-14"
         Select Case kind
             Case "usb"
-                B.Model = "MC-USB-2400" : B.Serial = "MC-USB-00417" : B.Description = "MobileCollect USB Base"
+                Base.Model = "MC-USB-2400" : Base.Serial = "MC-USB-00417" : Base.Description = "MobileCollect USB Base"
             Case "micro"
-                B.Model = "MC-MIB-2400" : B.Serial = "MC-MIB-00211" : B.Description = "MobileCollect USB MicroBase"
+                Base.Model = "MC-MIB-2400" : Base.Serial = "MC-MIB-00211" : Base.Description = "MobileCollect USB MicroBase"
             Case "mclegacy"
-                B.Model = "MC-2400" : B.Serial = "WB-00098" : B.Description = "MobileCollect USB Base legacy radio"
+                Base.Model = "MC-2400" : Base.Serial = "WB-00098" : Base.Description = "MobileCollect USB Base legacy radio"
             Case Else
-                B.Model = "GW-TX1" : B.Serial = "TX1-00052" : B.Description = "GageWay Wireless TX-1"
-                B.FwVer = "1.08" : B.FwDate = "2011-09-30"
+                Base.Model = "GW-TX1" : Base.Serial = "TX1-00052" : Base.Description = "GageWay Wireless TX-1"
+                Base.FwVer = "1.08" : Base.FwDate = "2011-09-30"
         End Select
         MakeGauges()
     End Sub
@@ -63,65 +65,68 @@ Partial Public Class Device
     End Function
 
     ''' <summary>The reply to "&lt;*" (after "&lt;RS"). Lines end in CR alone: every reader splits on
-    ''' CR (frmSearch.2 UpdateBaseUnit, frmSearch.3 UpdateBaseUnit_Mobile_Collect).</summary>
+    ''' CR (frmSearch.MenusAndButtons UpdateBaseUnit, frmSearch.BaseUnitAndAssociation
+    ''' UpdateBaseUnit_Mobile_Collect).</summary>
     Public Function SettingsReply() As String
         Dim L As New List(Of String)
-        If B.Kind = "gageway" Then
-            ' UpdateBaseUnit (frmSearch.2): text must contain "GageWay Wireless" (frmSearch.3 F2 scan,
-            ' frmSearch.SerialPortCOMControl); fields 3 model, 4 version, 5 date, 6 serial, 8 mode,
-            ' 10 description, 14 base ID, 15 network ID, 16 PAN ID, 17 RF channel; at least 18 lines.
+        If Base.Kind = "gageway" Then
+            ' UpdateBaseUnit (frmSearch.MenusAndButtons): text must contain "GageWay Wireless"
+            ' (frmSearch.BaseUnitAndAssociation F2 scan, frmSearch.SerialPortCOMControl); fields 3 model,
+            ' 4 version, 5 date, 6 serial, 8 mode, 10 description, 14 base ID, 15 network ID, 16 PAN ID,
+            ' 17 RF channel; at least 18 lines.
             L.Add("GageWay Wireless Base Station")           '0
             L.Add("------------------------------")          '1
             L.Add("Settings Review")                         '2
-            L.Add(Fld("Model Number", B.Model))              '3
-            L.Add(Fld("Firmware Version", B.FwVer))          '4
-            L.Add(Fld("Firmware Date", B.FwDate))            '5
-            L.Add(Fld("Serial Number", B.Serial))            '6
+            L.Add(Fld("Model Number", Base.Model))           '3
+            L.Add(Fld("Firmware Version", Base.FwVer))       '4
+            L.Add(Fld("Firmware Date", Base.FwDate))         '5
+            L.Add(Fld("Serial Number", Base.Serial))         '6
             L.Add(Fld("Hardware Revision", "C"))             '7
-            L.Add(Fld("Operation Mode", If(B.Setup, "Setup", "Normal")))  '8
-            L.Add(Fld("Output Format", B.Format))            '9
-            L.Add(Fld("Description", B.Description))         '10
-            L.Add(Fld("Active PAN ID", B.ActivePan))         '11
-            L.Add(Fld("Active RF Channel", B.ActiveChannel.ToString(Inv)))  '12
+            L.Add(Fld("Operation Mode", If(Base.Setup, "Setup", "Normal")))  '8
+            L.Add(Fld("Output Format", Base.Format))         '9
+            L.Add(Fld("Description", Base.Description))      '10
+            L.Add(Fld("Active PAN ID", Base.ActivePan))      '11
+            L.Add(Fld("Active RF Channel", Base.ActiveChannel.ToString(Inv)))  '12
             L.Add(Fld("Associated Gauges", AssociatedCount().ToString(Inv))) '13
-            L.Add(Fld("Base ID", B.Id))                      '14
-            L.Add(Fld("Network ID", B.NetId))                '15
-            L.Add(Fld("PAN ID", B.Pan))                      '16
-            L.Add(Fld("RF Channel", B.HomeChannel.ToString(Inv)))  '17
-            L.Add(Fld("Settings Saved", B.SavedCount.ToString(Inv))) '18
+            L.Add(Fld("Base ID", Base.Id))                   '14
+            L.Add(Fld("Network ID", Base.NetId))             '15
+            L.Add(Fld("PAN ID", Base.Pan))                   '16
+            L.Add(Fld("RF Channel", Base.HomeChannel.ToString(Inv)))  '17
+            L.Add(Fld("Settings Saved", Base.SavedCount.ToString(Inv))) '18
             L.Add("End of Settings")                         '19
         Else
-            ' UpdateBaseUnit_Mobile_Collect (frmSearch.3): text must contain "MobileCollect USB Base" or
-            ' "MobileCollect USB MicroBase"; 26 lines: IDs at 20..23, 27 lines: one more line before
-            ' them, IDs at 21..24; fields 3 model, 4 version, 5 date, 6 serial (MC-USB/MC-MIB picks the
-            ' USB association path, frmSearch.3/.4), 8 mode, 10 description (StartsWith
+            ' UpdateBaseUnit_Mobile_Collect (frmSearch.BaseUnitAndAssociation): text must contain
+            ' "MobileCollect USB Base" or "MobileCollect USB MicroBase"; 26 lines: IDs at 20..23,
+            ' 27 lines: one more line before them, IDs at 21..24; fields 3 model, 4 version, 5 date,
+            ' 6 serial (MC-USB/MC-MIB picks the USB association path,
+            ' frmSearch.BaseUnitAndAssociation/.RemoveAssociation), 8 mode, 10 description (StartsWith
             ' "MobileCollect USB Base" is tested in UpdateGrid). The same indices feed
             ' MC_USB_WirelessArray_Parse (Send_Paramaters_To_Mobile_Device), so the channel is decimal.
             L.Add("EVDARIA Wireless Base Station")           '0
             L.Add("------------------------------")          '1
             L.Add("Settings Review")                         '2
-            L.Add(Fld("Model Number", B.Model))              '3
-            L.Add(Fld("Firmware Version", B.FwVer))          '4
-            L.Add(Fld("Firmware Date", B.FwDate))            '5
-            L.Add(Fld("Serial Number", B.Serial))            '6
+            L.Add(Fld("Model Number", Base.Model))           '3
+            L.Add(Fld("Firmware Version", Base.FwVer))       '4
+            L.Add(Fld("Firmware Date", Base.FwDate))         '5
+            L.Add(Fld("Serial Number", Base.Serial))         '6
             L.Add(Fld("Hardware Revision", "C"))             '7
-            L.Add(Fld("Operation Mode", If(B.Setup, "Setup", "Normal")))  '8
+            L.Add(Fld("Operation Mode", If(Base.Setup, "Setup", "Normal")))  '8
             L.Add(Fld("Radio", "802.15.4 2.4GHz"))           '9
-            L.Add(Fld("Description", B.Description))         '10
-            L.Add(Fld("Output Format", B.Format))            '11
-            L.Add(Fld("Active PAN ID", B.ActivePan))         '12
-            L.Add(Fld("Verbose", If(B.Verbose, "ON", "OFF")))  '13
-            L.Add(Fld("Pass Through", B.PassThru))           '14
+            L.Add(Fld("Description", Base.Description))      '10
+            L.Add(Fld("Output Format", Base.Format))         '11
+            L.Add(Fld("Active PAN ID", Base.ActivePan))      '12
+            L.Add(Fld("Verbose", If(Base.Verbose, "ON", "OFF")))  '13
+            L.Add(Fld("Pass Through", Base.PassThru))        '14
             L.Add(Fld("Baud Rate", "9600"))                  '15
             L.Add(Fld("Data Format", "8N1"))                 '16
             L.Add(Fld("Handshake", "None"))                  '17
-            L.Add(Fld("Settings Saved", B.SavedCount.ToString(Inv)))  '18
-            L.Add(Fld("Active RF Channel", B.ActiveChannel.ToString(Inv))) '19
-            If B.Kind = "micro" Then L.Add(Fld("Max Gauges", "16"))       '20 (27-line form only)
-            L.Add(Fld("Base ID", B.Id))                      '20 / 21
-            L.Add(Fld("Network ID", B.NetId))                '21 / 22
-            L.Add(Fld("PAN ID", B.Pan))                      '22 / 23
-            L.Add(Fld("RF Channel", B.HomeChannel.ToString(Inv)))  '23 / 24
+            L.Add(Fld("Settings Saved", Base.SavedCount.ToString(Inv)))  '18
+            L.Add(Fld("Active RF Channel", Base.ActiveChannel.ToString(Inv))) '19
+            If Base.Kind = "micro" Then L.Add(Fld("Max Gauges", "16"))    '20 (27-line form only)
+            L.Add(Fld("Base ID", Base.Id))                   '20 / 21
+            L.Add(Fld("Network ID", Base.NetId))             '21 / 22
+            L.Add(Fld("PAN ID", Base.Pan))                   '22 / 23
+            L.Add(Fld("RF Channel", Base.HomeChannel.ToString(Inv)))  '23 / 24
             L.Add(Fld("Associated Gauges", AssociatedCount().ToString(Inv))) '24 / 25
             L.Add("End of Settings")                         '25 / 26
         End If
@@ -129,17 +134,18 @@ Partial Public Class Device
     End Function
 
     Private Function AssociatedCount() As Integer
-        Return Gauges.Where(Function(g) g.BaseId = B.Id).Count()
+        Return Gauges.Where(Function(g) g.BaseId = Base.Id).Count()
     End Function
 
-    ''' <summary>"&lt;#C n": the radio goes to channel n, silently. UpdateWirelessUnit (frmSearch.3)
-    ''' writes "&lt;#C" + the base channel, then INFO, and UpdateGrid (frmSearch.5, its last Else)
-    ''' reads the reply 500 ms later and decodes it at unshifted indices, so nothing may come before
-    ''' the INFO lines; the double-click read (GridSpread_CellDoubleClick) is the same. The change
-    ''' shows in the settings reply ("Active RF Channel") and in which gauges the base hears.</summary>
+    ''' <summary>"&lt;#C n": the radio goes to channel n, silently. UpdateWirelessUnit
+    ''' (frmSearch.BaseUnitAndAssociation) writes "&lt;#C" + the base channel, then INFO, and
+    ''' UpdateGrid (frmSearch.UpdateGrid, its last Else) reads the reply 500 ms later and decodes it
+    ''' at unshifted indices, so nothing may come before the INFO lines; the double-click read
+    ''' (GridSpread_CellDoubleClick) is the same. The change shows in the settings reply ("Active RF
+    ''' Channel") and in which gauges the base hears.</summary>
     Private Sub SetActiveChannel(ch As Integer)
-        Log("SET", "active channel " & B.ActiveChannel & " -> " & ch & " (no reply)")
-        B.ActiveChannel = ch
+        Log("SET", "active channel " & Base.ActiveChannel & " -> " & ch & " (no reply)")
+        Base.ActiveChannel = ch
     End Sub
 #End Region
 
@@ -191,7 +197,8 @@ Partial Public Class Device
 
     Private Function IsMcBlockAt(k As Integer) As Boolean
         ' Build_Configuration_Message_Structure_MC_USB: "a", header, description, PAN (2), network ID
-        ' (8), four zeros, "m" at offset 17; 86 bytes written at once (frmSearch.3 / .4).
+        ' (8), four zeros, "m" at offset 17; 86 bytes written at once
+        ' (frmSearch.BaseUnitAndAssociation / .RemoveAssociation).
         Return At(k) = &H61 AndAlso At(k + 17) = &H6D AndAlso k + 86 <= Buf.Count
     End Function
 
@@ -236,7 +243,7 @@ Partial Public Class Device
                 Case "W"c, "*"c, "V"c
                     Return 2
                 Case "P"c
-                    ' "<PT" pass-through on, "<PTX>" off (the lead's Send_Pass_Thru / Remove_Pass_Thru)
+                    ' "<PT" pass-through on, "<PTX>" off (Module1's Send_Pass_Thru / Remove_Pass_Thru)
                     If At(2) = AscW("T"c) Then
                         If At(3) < 0 AndAlso Not final Then Return 0
                         If At(3) = AscW("X"c) Then
@@ -272,9 +279,9 @@ Partial Public Class Device
                         Return k
                     End If
                     If At(2) = AscW(":"c) Then
-                        ' "<@:L" + address + length digits + "<" + body + ">" (EditGages*, frmSearch.2),
-                        ' or "<@:" + module ID + ">" with no inner "<": the indicator message of the
-                        ' association paths (StartID, module ID, FinishID).
+                        ' "<@:L" + address + length digits + "<" + body + ">" (EditGages*,
+                        ' frmSearch.MenusAndButtons), or "<@:" + module ID + ">" with no inner "<": the
+                        ' indicator message of the association paths (StartID, module ID, FinishID).
                         Dim inner = -1, close = -1
                         For k = 3 To Buf.Count - 1
                             If inner < 0 AndAlso Buf(k) = AscW(">"c) Then close = k : Exit For
@@ -287,13 +294,13 @@ Partial Public Class Device
             End Select
             ' Some other "<..." text: up to the next "<", block, line end, or quiet line.
             kind = TokKind.Unknown
-            Dim e2 = NextBoundary(1, True)
-            If e2 > 0 Then Return e2
+            Dim textEnd = NextBoundary(1, True)
+            If textEnd > 0 Then Return textEnd
             Return If(final, Buf.Count, 0)
         End If
         kind = TokKind.Unknown
-        Dim e3 = NextBoundary(1, False)
-        If e3 > 0 Then Return e3
+        Dim bytesEnd = NextBoundary(1, False)
+        If bytesEnd > 0 Then Return bytesEnd
         Return If(final, Buf.Count, 0)
     End Function
 #End Region
@@ -339,33 +346,34 @@ Partial Public Class Device
 
     Private Sub BaseCommand(s As String)
         If s = "<RS" Then
-            B.Setup = True : Log("SET", "base in setup mode (no reply)")
+            Base.Setup = True : Log("SET", "base in setup mode (no reply)")
         ElseIf s = "<RN" Then
-            B.Setup = False : Log("SET", "base in normal mode (no reply)")
+            Base.Setup = False : Log("SET", "base in normal mode (no reply)")
         ElseIf s = "<V" Then
-            B.Verbose = True : Log("SET", "base verbose (no reply)")
+            Base.Verbose = True : Log("SET", "base verbose (no reply)")
         ElseIf s = "<PT" OrElse s = "<33333" Then
-            B.PassThru = If(s = "<PT", "ON", "MC-USB") : Log("SET", "pass-through " & B.PassThru & " (no reply)")
+            Base.PassThru = If(s = "<PT", "ON", "MC-USB") : Log("SET", "pass-through " & Base.PassThru & " (no reply)")
         ElseIf s.StartsWith("<PTX", StringComparison.Ordinal) Then
-            B.PassThru = "OFF" : Log("SET", "pass-through off (no reply)")
+            Base.PassThru = "OFF" : Log("SET", "pass-through off (no reply)")
         ElseIf s.StartsWith("<#P", StringComparison.Ordinal) Then
             If s.Length < 5 Then Log("SET", "PAN change without two bytes: ignored") : Return
             Dim pan = (AscW(s(3)) And &HFF).ToString("X2", Inv) & (AscW(s(4)) And &HFF).ToString("X2", Inv)
-            Log("SET", "active PAN ID " & B.ActivePan & " -> " & pan & " (no reply)")
-            B.ActivePan = pan
+            Log("SET", "active PAN ID " & Base.ActivePan & " -> " & pan & " (no reply)")
+            Base.ActivePan = pan
         ElseIf s = "<W" Then
-            B.SavedCount += 1 : Log("SET", "settings written (" & B.SavedCount & "), no reply")
+            Base.SavedCount += 1 : Log("SET", "settings written (" & Base.SavedCount & "), no reply")
         ElseIf s = "<*" Then
-            Reply(SettingsReply(), "settings (" & If(B.Kind = "gageway", 20, If(B.Kind = "micro", 27, 26)) & " lines)")
+            Reply(SettingsReply(), "settings (" & If(Base.Kind = "gageway", 20, If(Base.Kind = "micro", 27, 26)) & " lines)")
         ElseIf s.StartsWith("<#C", StringComparison.Ordinal) OrElse s.StartsWith("<#B", StringComparison.Ordinal) Then
             Dim digits = s.Substring(3)
             If digits = "" Then Log("SET", "channel command without a number: ignored") : Return
             Dim ch = Integer.Parse(digits, Inv)
             If s(2) = "B"c Then
-                ' " <#B" & RF_Selected (frmSearch.3 F2 scan after a channel change): the stored channel.
-                ' Silent: the scan then sends "<RS" "<*" and needs exactly the settings lines.
-                Log("SET", "stored channel " & B.HomeChannel & " -> " & ch & ", active " & B.ActiveChannel & " -> " & ch & " (no reply)")
-                B.HomeChannel = ch : B.ActiveChannel = ch
+                ' " <#B" & RF_Selected (frmSearch.BaseUnitAndAssociation F2 scan after a channel change):
+                ' the stored channel. Silent: the scan then sends "<RS" "<*" and needs exactly the
+                ' settings lines.
+                Log("SET", "stored channel " & Base.HomeChannel & " -> " & ch & ", active " & Base.ActiveChannel & " -> " & ch & " (no reply)")
+                Base.HomeChannel = ch : Base.ActiveChannel = ch
             Else
                 SetActiveChannel(ch)
             End If
@@ -373,9 +381,9 @@ Partial Public Class Device
             ' btnChangeOutputFormat_Click: "<@F00", "<@F05", "<@F06". One line back: UpdateGrid's
             ' 1-line branch ("<ACK>").
             Dim f = "F" & s.Substring(3)
-            Log("SET", "output format " & B.Format & " -> " & f)
-            B.Format = f
-            Reply(ChrW(6) & vbCr, "ack")
+            Log("SET", "output format " & Base.Format & " -> " & f)
+            Base.Format = f
+            Reply(AckCr, "ack")
         ElseIf s.StartsWith("<@:", StringComparison.Ordinal) Then
             GaugeCommand(s)
         End If
@@ -428,13 +436,13 @@ Partial Public Class Device
         Dim what = w(1).ToLowerInvariant()
         Dim v = If(w.Length > 2, String.Join(" ", w.Skip(2)), "")
         Select Case what
-            Case "channel" : B.HomeChannel = Integer.Parse(v, Inv) : B.ActiveChannel = B.HomeChannel
-            Case "active" : B.ActiveChannel = Integer.Parse(v, Inv)
-            Case "format" : B.Format = v.ToUpperInvariant()
-            Case "pan" : B.Pan = v.ToUpperInvariant()
-            Case "id" : B.Id = v
-            Case "netid" : B.NetId = v.ToUpperInvariant()
-            Case "mode" : B.Setup = v.ToLowerInvariant().StartsWith("s", StringComparison.Ordinal)
+            Case "channel" : Base.HomeChannel = Integer.Parse(v, Inv) : Base.ActiveChannel = Base.HomeChannel
+            Case "active" : Base.ActiveChannel = Integer.Parse(v, Inv)
+            Case "format" : Base.Format = v.ToUpperInvariant()
+            Case "pan" : Base.Pan = v.ToUpperInvariant()
+            Case "id" : Base.Id = v
+            Case "netid" : Base.NetId = v.ToUpperInvariant()
+            Case "mode" : Base.Setup = v.ToLowerInvariant().StartsWith("s", StringComparison.Ordinal)
             Case Else
                 Dim g = FindGauge(w(1))
                 If g Is Nothing Then Log("ERR", "no base field or gauge " & w(1)) : Return
@@ -445,9 +453,9 @@ Partial Public Class Device
     End Sub
 
     Public Sub ShowState()
-        Log("STAT", "base kind=" & B.Kind & " model=" & B.Model & " serial=" & B.Serial & " id=" & B.Id & " net=" & B.NetId &
-            " pan=" & B.Pan & " channel=" & B.HomeChannel & " active=" & B.ActiveChannel & " format=" & B.Format &
-            " mode=" & If(B.Setup, "setup", "normal"))
+        Log("STAT", "base kind=" & Base.Kind & " model=" & Base.Model & " serial=" & Base.Serial & " id=" & Base.Id & " net=" & Base.NetId &
+            " pan=" & Base.Pan & " channel=" & Base.HomeChannel & " active=" & Base.ActiveChannel & " format=" & Base.Format &
+            " mode=" & If(Base.Setup, "setup", "normal"))
         For Each g In Gauges
             Log("STAT", g.Describe())
         Next

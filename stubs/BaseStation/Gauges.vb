@@ -81,13 +81,11 @@ Public Class Gauge
 End Class
 
 Partial Public Class Device
-    Private Shared ReadOnly I As CultureInfo = CultureInfo.InvariantCulture
-
     Private Sub MakeGauges()
         ' Associated gauges carry this base's ID, network ID, PAN ID and stored channel.
         Dim add = Function(id As String, kind As String, model As String, label As String, net As String) As Gauge
                       Dim g As New Gauge With {.Id = id, .Kind = kind, .Model = model, .Label = label, .NetSN = net,
-                          .Serial = "SN" & id.Substring(2), .BaseId = B.Id, .BaseNet = B.NetId, .Pan = B.Pan, .Channel = B.HomeChannel}
+                          .Serial = "SN" & id.Substring(2), .BaseId = Base.Id, .BaseNet = Base.NetId, .Pan = Base.Pan, .Channel = Base.HomeChannel}
                       g.SetDefaults() : g.Calibrated = True
                       Gauges.Add(g)
                       Return g
@@ -114,14 +112,14 @@ Partial Public Class Device
     ''' <summary>The base hears a gauge when both use one channel and PAN ID, or when it listens on
     ''' the detection channel 14; 900 MHz gauges are on their own radio.</summary>
     Private Function Heard(g As Gauge) As Boolean
-        Return g.Awake AndAlso (g.Radio900 OrElse B.ActiveChannel = DetectionChannel OrElse
-                                (g.Channel = B.ActiveChannel AndAlso g.Pan = B.ActivePan))
+        Return g.Awake AndAlso (g.Radio900 OrElse Base.ActiveChannel = DetectionChannel OrElse
+                                (g.Channel = Base.ActiveChannel AndAlso g.Pan = Base.ActivePan))
     End Function
 
     Private Function WhyNotHeard(g As Gauge) As String
         If Not g.Awake Then Return "gauge " & g.Id & " is not awake"
-        Return "gauge " & g.Id & " is on channel " & g.Channel & " PAN " & g.Pan & ", base radio on channel " & B.ActiveChannel &
-               " PAN " & B.ActivePan & " (on the detection channel " & DetectionChannel & " it hears every gauge)"
+        Return "gauge " & g.Id & " is on channel " & g.Channel & " PAN " & g.Pan & ", base radio on channel " & Base.ActiveChannel &
+               " PAN " & Base.ActivePan & " (on the detection channel " & DetectionChannel & " it hears every gauge)"
     End Function
 
 #Region "Button report and readings"
@@ -142,7 +140,7 @@ Partial Public Class Device
             Fld("Firmware Date", "2017-11-02"),                '5
             Fld("Serial Number", g.Serial),                    '6
             Fld("Hardware Revision", "B"),                     '7
-            Fld("Battery", g.Battery.ToString("0.00", I)),     '8
+            Fld("Battery", g.Battery.ToString("0.00", Inv)),   '8
             Fld("Module Label", g.Description),                '9
             Fld("Mode", "Setup"),                              '10
             Fld("Gauge Type", g.Kind),                         '11
@@ -153,7 +151,7 @@ Partial Public Class Device
             Fld("Base ID", g.BaseId),                          '16
             Fld("Base Network SN", g.BaseNet),                 '17
             Fld("PAN ID", g.Pan),                              '18
-            Fld("RF Channel", g.Channel.ToString(I))}          '19
+            Fld("RF Channel", g.Channel.ToString(Inv))}        '19
         Return String.Join(vbCr, L) & vbCr
     End Function
 
@@ -163,7 +161,7 @@ Partial Public Class Device
         If Not g.Calibrated Then Return "9999.99"
         Dim v = raw - zero / 100.0 + offset / 100.0
         If (g.Config And 1) = 0 Then v /= 25.4
-        Return v.ToString("0.000", I)
+        Return v.ToString("0.000", Inv)
     End Function
 
     ''' <summary>Reply to READ (trmReadings_Tick, EditGages.Readings): text with a comma, under 30
@@ -174,10 +172,10 @@ Partial Public Class Device
         If g.Fault Then Return "BAD READING"
         Dim a = Shown(g, g.ReadA, g.ZeroA, g.OffsetA), bv = Shown(g, g.ReadB, g.ZeroB, g.OffsetB)
         Select Case g.Kind
-            Case "200", "SG" : Return a & "," & g.Battery.ToString("0.00", I) & vbCr
+            Case "200", "SG" : Return a & "," & g.Battery.ToString("0.00", Inv) & vbCr
             Case "TP"
                 If (g.Config And 32) <> 0 Then
-                    Return If(g.Calibrated, (g.ReadA - g.ReadB).ToString("0.000", I), "9999.99") & vbCr
+                    Return If(g.Calibrated, (g.ReadA - g.ReadB).ToString("0.000", Inv), "9999.99") & vbCr
                 End If
                 Return a & "," & bv & vbCr
             Case Else : Return a & "," & bv & vbCr
@@ -188,7 +186,7 @@ Partial Public Class Device
     ''' F00 reading; F05 reading, gauge ID, units, signal strength; F06 reading, gauge ID.</summary>
     Private Function OutputLine(g As Gauge) As String
         Dim a = Shown(g, g.ReadA, g.ZeroA, g.OffsetA)
-        Select Case B.Format
+        Select Case Base.Format
             Case "F00" : Return a & vbCr
             Case "F06" : Return a & "," & g.Id & vbCr
             Case Else : Return a & "," & g.Id & "," & If((g.Config And 1) <> 0, "MM", "IN") & ",-45" & vbCr
@@ -198,15 +196,15 @@ Partial Public Class Device
     Private Sub Press(g As Gauge, how As String)
         If how = "press" Then
             If Not Heard(g) Then Log("RF", "button press not heard: " & WhyNotHeard(g)) : Return
-            how = If(B.Setup, "report", "reading")
+            how = If(Base.Setup, "report", "reading")
         End If
-        If how = "report" Then Reply(Report(g), "report of " & g.Id & " (20 lines)") Else Reply(OutputLine(g), "reading of " & g.Id & " in " & B.Format)
+        If how = "report" Then Reply(Report(g), "report of " & g.Id & " (20 lines)") Else Reply(OutputLine(g), "reading of " & g.Id & " in " & Base.Format)
     End Sub
 #End Region
 
 #Region "INFO, STRUCT, curves"
     Private Shared Function N4(v As Integer) As String
-        Return v.ToString("0000", I)
+        Return v.ToString("0000", Inv)
     End Function
 
     ''' <summary>INFO of a standard gauge: 20 lines ending in CR, raw values. UpdateGrid's 20-line
@@ -223,9 +221,9 @@ Partial Public Class Device
             ChrW(&H40 Or (g.Config And &H3F)).ToString(),
             If(g.PushNormal, "TRUE", "FALSE"),
             N4(g.SpanA), N4(g.OffsetA), N4(g.ZeroA), N4(g.CalA), N4(g.RawZeroA),
-            If(g.Kind = "SG" OrElse g.Kind = "200", g.Timeout.ToString(I), N4(g.SpanB)),
+            If(g.Kind = "SG" OrElse g.Kind = "200", g.Timeout.ToString(Inv), N4(g.SpanB)),
             N4(g.OffsetB), N4(g.ZeroB), N4(g.CalB), N4(g.RawZeroB),
-            g.Timeout.ToString(I), g.Battery.ToString("0.00", I)}
+            g.Timeout.ToString(Inv), g.Battery.ToString("0.00", Inv)}
         Return String.Join(vbCr, L) & vbCr
     End Function
 
@@ -238,10 +236,10 @@ Partial Public Class Device
         Dim L As New List(Of String) From {
             "GWZ 4.12", "2020-02-20", g.Serial, g.Model, g.Id, g.Label,
             g.ForceUnit, g.VelUnit, g.Param, g.Desc,
-            "0", "10", "5", g.Battery.ToString("0.00", I),
-            g.ReadA.ToString("0.000", I), (g.ReadA * 7.5).ToString("0.00", I), (g.ReadA * g.ReadA * 1.6).ToString("0.00", I),
-            g.ModelNames(0).Trim(), g.Channel.ToString(I), g.Pan, g.BaseId,
-            g.Timeout.ToString(I), "0", "0", g.DisplayFlags, g.SendFlags}
+            "0", "10", "5", g.Battery.ToString("0.00", Inv),
+            g.ReadA.ToString("0.000", Inv), (g.ReadA * 7.5).ToString("0.00", Inv), (g.ReadA * g.ReadA * 1.6).ToString("0.00", Inv),
+            g.ModelNames(0).Trim(), g.Channel.ToString(Inv), g.Pan, g.BaseId,
+            g.Timeout.ToString(Inv), "0", "0", g.DisplayFlags, g.SendFlags}
         Return String.Join(vbCr, L) & vbCr
     End Function
 
@@ -265,7 +263,7 @@ Partial Public Class Device
         Dim L As New List(Of String) From {"DL_CURVES," & what & "," & g.Id & ",256"}
         For p = 1 To 256
             Dim v = g.ReadA * Math.Sin(Math.PI * (p - 1) / 255.0)
-            L.Add(v.ToString("0.0000", I))
+            L.Add(v.ToString("0.0000", Inv))
         Next
         L.Add("END")
         Return String.Join(vbCrLf, L) & vbCrLf
@@ -301,8 +299,9 @@ Partial Public Class Device
         If g.IsGwhiz Then GwhizCommand(g, cmd, p, body) Else StandardCommand(g, cmd, arg, p)
     End Sub
 
-    ''' <summary>"&lt;@:" + module ID + "&gt;" + CR LF / CR NUL (the lead's indicator StartID and
-    ''' FinishIDs): "simulate Gauge Button press" in the association and removal paths (frmSearch.BaseUnitAndAssociation,
+    ''' <summary>"&lt;@:" + module ID + "&gt;" + CR LF / CR NUL (Module1's
+    ''' MC_EVDARIA_Wireless_Indicator_StartID and FinishID1/FinishID2): "simulate Gauge Button press"
+    ''' in the association and removal paths (frmSearch.BaseUnitAndAssociation,
     ''' frmSearch.RemoveAssociation). In normal mode the base outputs the gauge's reading line in the output format;
     ''' in setup mode (where both paths send it) nothing, since the legacy path discards its input
     ''' right after and the USB path reads INFO next (Update_Grid_After_Association).</summary>
@@ -311,8 +310,8 @@ Partial Public Class Device
         If g Is Nothing AndAlso id.Length > 1 Then g = FindGauge(id.Substring(1))
         If g Is Nothing Then Log("RF", "indicator message for '" & id & "': no such gauge") : Return
         If Not Heard(g) Then Log("RF", "simulated button press not heard: " & WhyNotHeard(g)) : Return
-        If B.Setup Then Log("RF", "simulated button press of " & g.Id & " heard; the base is in setup mode, so it outputs no reading") : Return
-        Reply(OutputLine(g), "simulated button press: reading of " & g.Id & " in " & B.Format)
+        If Base.Setup Then Log("RF", "simulated button press of " & g.Id & " heard; the base is in setup mode, so it outputs no reading") : Return
+        Reply(OutputLine(g), "simulated button press: reading of " & g.Id & " in " & Base.Format)
     End Sub
 
     Private Sub Changed(g As Gauge, what As String)
@@ -327,7 +326,7 @@ Partial Public Class Device
                 Reply(ReadReply(g), "READ " & g.Id)
             Case "BATT"
                 ' BATT: the voltage alone; the DualSG keeps it whole for CSng (EditGages.LoadGaugeInformation/.Readings).
-                Reply(g.Battery.ToString("0.00", I), "BATT " & g.Id)
+                Reply(g.Battery.ToString("0.00", Inv), "BATT " & g.Id)
             Case "EXIT"
                 g.CalAxis = "" : Changed(g, "leaves setup mode (no reply)")
             Case "BREAK"
@@ -340,7 +339,7 @@ Partial Public Class Device
             Case "GL"
                 g.Label = arg : Changed(g, "label = " & arg)
             Case "OFFSET", "SPAN"
-                Dim v = Integer.Parse(If(p.Length > 2, p(2), "0"), I)
+                Dim v = Integer.Parse(If(p.Length > 2, p(2), "0"), Inv)
                 Dim axisB = (arg = "G" OrElse arg = "Y")
                 If cmd = "OFFSET" Then
                     If axisB Then g.OffsetB = v Else g.OffsetA = v
@@ -351,19 +350,19 @@ Partial Public Class Device
             Case "GAGE"
                 ' One switch per command, toggled (EditGages.SGProbeUpdate/.TPFlushGapUpdateAndCalibration send it when the user flips it):
                 ' 1 units, 2 buzzer, 4 sign (A), 8 sign B / invert B, P TP calculation.
-                Dim bit = If(arg = "P", 32, Integer.Parse(arg, I))
+                Dim bit = If(arg = "P", 32, Integer.Parse(arg, Inv))
                 g.Config = g.Config Xor bit
                 Changed(g, "option " & arg & " toggled, config = " & g.Config)
             Case "PB"
                 g.PushNormal = (arg <> "I") : Changed(g, "push button " & If(g.PushNormal, "normal", "reversed"))
             Case "TIMEOUT"
-                g.Timeout = Integer.Parse(arg, I) : Changed(g, "timeout = " & g.Timeout)
+                g.Timeout = Integer.Parse(arg, Inv) : Changed(g, "timeout = " & g.Timeout)
             Case "CAL"
                 g.CalAxis = If(arg = "", "A", arg) : g.CalLowA = Double.NaN : g.CalLowB = Double.NaN
                 Changed(g, "calibration mode " & g.CalAxis & " (no reply)")
             Case "LOW"
                 g.CalLowA = g.ReadA : g.CalLowB = g.ReadB
-                Changed(g, "low master " & g.ReadA.ToString(I) & "/" & g.ReadB.ToString(I) & " (no reply)")
+                Changed(g, "low master " & g.ReadA.ToString(Inv) & "/" & g.ReadB.ToString(Inv) & " (no reply)")
             Case "HIGH"
                 HighCommand(g)
             Case "ZERO"
@@ -376,7 +375,7 @@ Partial Public Class Device
                 g.ZeroA = CInt(Math.Round(g.ReadA * 100)) : g.RawZeroA = CInt(Math.Round(g.ReadA * 1000))
                 g.ZeroB = CInt(Math.Round(g.ReadB * 100)) : g.RawZeroB = CInt(Math.Round(g.ReadB * 1000))
                 g.Calibrated = True : g.CalAxis = ""
-                Changed(g, "zeroed at " & g.ReadA.ToString(I) & "/" & g.ReadB.ToString(I) & ", calibrated (no reply)")
+                Changed(g, "zeroed at " & g.ReadA.ToString(Inv) & "/" & g.ReadB.ToString(Inv) & ", calibrated (no reply)")
             Case Else
                 Log("NOTE", "gauge " & g.Id & " does not know <" & String.Join(",", p) & ">; no reply")
         End Select
@@ -407,18 +406,18 @@ Partial Public Class Device
             Case "INFO"
                 Reply(InfoGwhiz(g), "INFO of " & g.Id & " (26 lines)")
             Case "STRUCT"
-                Reply(Struct(g, Integer.Parse(arg, I)), "STRUCT," & arg & " of " & g.Id & " (46 lines)")
+                Reply(Struct(g, Integer.Parse(arg, Inv)), "STRUCT," & arg & " of " & g.Id & " (46 lines)")
             Case "TIMEOUT", "F_UNITS", "V_UNITS", "PARAMETER", "DESC", "SEND", "DISPLAY", "MOD_NAME"
                 ' btnUpdateGWHIZParameters_2_Click (EditGages.GWHIZParameters) waits for exactly ACK + CR after each.
                 Select Case cmd
-                    Case "TIMEOUT" : g.Timeout = Integer.Parse(arg, I)
+                    Case "TIMEOUT" : g.Timeout = Integer.Parse(arg, Inv)
                     Case "F_UNITS" : g.ForceUnit = arg
                     Case "V_UNITS" : g.VelUnit = arg
                     Case "PARAMETER" : g.Param = arg
                     Case "DESC" : g.Desc = arg
                     Case "SEND" : g.SendFlags = String.Concat(p.Skip(1))
                     Case "DISPLAY" : g.DisplayFlags = String.Concat(p.Skip(1))
-                    Case "MOD_NAME" : g.ModelNames(Integer.Parse(arg, I)) = body.Substring(body.IndexOf(","c, 9) + 1)
+                    Case "MOD_NAME" : g.ModelNames(Integer.Parse(arg, Inv)) = body.Substring(body.IndexOf(","c, 9) + 1)
                 End Select
                 Changed(g, body)
                 Reply(AckCr, "ack")
@@ -427,7 +426,7 @@ Partial Public Class Device
                 ' constant. UploadMessage (EditGages.GWHIZUpload) wants the name somewhere in the reply,
                 ' UploadDefault_GWHIZParameters (EditGages.GWHIZModelTable) wants the reply to be the name exactly.
                 If p.Length < 11 Then Log("NOTE", "DOOR with " & p.Length & " fields; no reply") : Return
-                Dim idx = Integer.Parse(p(1), I) * 5 + Integer.Parse(p(4), I) - 1
+                Dim idx = Integer.Parse(p(1), Inv) * 5 + Integer.Parse(p(4), Inv) - 1
                 g.Doors(idx) = New Door With {.Name = p(2), .Code = p(3), .Rank = p(4), .Usl = p(5), .Lsl = p(6),
                                               .Mass = p(7), .CofM = p(8), .Kill = p(9), .Tc = p(10)}
                 Changed(g, "door " & idx & " = " & body)
@@ -439,7 +438,7 @@ Partial Public Class Device
             Case "BREAK", "EXIT"
                 Changed(g, cmd.ToLowerInvariant() & " (no reply)")
             Case "BATT"
-                Reply(g.Battery.ToString("0.00", I), "BATT " & g.Id)
+                Reply(g.Battery.ToString("0.00", Inv), "BATT " & g.Id)
             Case Else
                 Log("NOTE", "G-WHIZ " & g.Id & " does not know <" & body & ">; no reply")
         End Select
@@ -448,7 +447,7 @@ Partial Public Class Device
 
 #Region "Byte blocks"
     Private Shared Function HexId(b() As Byte, start As Integer, count As Integer, reverse As Boolean) As String
-        Dim parts = Enumerable.Range(start, count).Select(Function(k) b(k).ToString("X2", I)).ToList()
+        Dim parts = Enumerable.Range(start, count).Select(Function(k) b(k).ToString("X2", Inv)).ToList()
         If reverse Then parts.Reverse()
         Return String.Join("-", parts)
     End Function
@@ -474,7 +473,7 @@ Partial Public Class Device
     Private Sub ApplyMcBlock(b() As Byte)
         Dim id = Ascii(b, 18, 6)
         Dim g = FindGauge(id)
-        Log("BLK", "MC-USB block: header " & b(1).ToString("X2", I) & " desc " & b(2).ToString("X2", I) & ", gauge PAN " & HexId(b, 3, 2, True).Replace("-", "") &
+        Log("BLK", "MC-USB block: header " & b(1).ToString("X2", Inv) & " desc " & b(2).ToString("X2", Inv) & ", gauge PAN " & HexId(b, 3, 2, True).Replace("-", "") &
             ", gauge network " & HexId(b, 5, 8, True) & ", gauge " & id & ", label '" & Ascii(b, 25, 8) & "', base " & Ascii(b, 33, 6) &
             ", base network " & HexId(b, 39, 8, False) & ", base PAN " & HexId(b, 47, 2, False).Replace("-", "") & ", channel " & b(49))
         If g IsNot Nothing AndAlso g.NetSN <> HexId(b, 5, 8, True) Then Log("NOTE", "gauge network ID in the block differs from " & g.Id & "'s " & g.NetSN)
@@ -519,8 +518,8 @@ Partial Public Class Device
     Private Sub UnknownBytes(d() As Byte)
         Dim s = Encoding.ASCII.GetString(d)
         If d.Length >= 2 Then
-            Dim last = d(d.Length - 2).ToString("X2", I) & d(d.Length - 1).ToString("X2", I)
-            If last = B.Pan OrElse Gauges.Any(Function(x) x.Pan = last) Then Log("NOTE", "ends with the bytes of PAN ID " & last)
+            Dim last = d(d.Length - 2).ToString("X2", Inv) & d(d.Length - 1).ToString("X2", Inv)
+            If last = Base.Pan OrElse Gauges.Any(Function(x) x.Pan = last) Then Log("NOTE", "ends with the bytes of PAN ID " & last)
         End If
         For Each g In Gauges
             If s.Contains(g.Id) Then IndicatorMessage(g.Id)
@@ -533,10 +532,10 @@ Partial Public Class Device
         Select Case field
             Case "reading"
                 Dim parts = v.Split(","c)
-                g.ReadA = Double.Parse(parts(0), I)
-                If parts.Length > 1 Then g.ReadB = Double.Parse(parts(1), I)
-            Case "battery" : g.Battery = Double.Parse(v, I)
-            Case "channel" : g.Channel = Integer.Parse(v, I)
+                g.ReadA = Double.Parse(parts(0), Inv)
+                If parts.Length > 1 Then g.ReadB = Double.Parse(parts(1), Inv)
+            Case "battery" : g.Battery = Double.Parse(v, Inv)
+            Case "channel" : g.Channel = Integer.Parse(v, Inv)
             Case "pan" : g.Pan = v.ToUpperInvariant()
             Case "baseid" : g.BaseId = v
             Case "basenet" : g.BaseNet = v.ToUpperInvariant()
@@ -544,11 +543,11 @@ Partial Public Class Device
             Case "awake" : g.Awake = (v = "1" OrElse v.ToLowerInvariant() = "true")
             Case "fault" : g.Fault = (v = "1" OrElse v.ToLowerInvariant() = "true")
             Case "calibrated" : g.Calibrated = (v = "1" OrElse v.ToLowerInvariant() = "true")
-            Case "config" : g.Config = Integer.Parse(v, I)
-            Case "timeout" : g.Timeout = Integer.Parse(v, I)
+            Case "config" : g.Config = Integer.Parse(v, Inv)
+            Case "timeout" : g.Timeout = Integer.Parse(v, Inv)
             Case "door"   ' door N FIELD [VALUE]: one field of a G-WHIZ door as STRUCT sends it (no VALUE: empty)
                 Dim d = v.Split(New Char() {" "c}, 3)
-                GetType(Door).GetField(d(1), Reflection.BindingFlags.IgnoreCase Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance).SetValue(g.Doors(Integer.Parse(d(0), I)), If(d.Length > 2, d(2), ""))
+                GetType(Door).GetField(d(1), Reflection.BindingFlags.IgnoreCase Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance).SetValue(g.Doors(Integer.Parse(d(0), Inv)), If(d.Length > 2, d(2), ""))
             Case Else : Log("ERR", "unknown gauge field " & field) : Return
         End Select
         Changed(g, field & " = " & v & " (operator)")

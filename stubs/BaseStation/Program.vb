@@ -1,6 +1,6 @@
 ' Stand-in for the wireless base station and its wireless gauges (a device), written from the
 ' program's own code (src/frmSearch*.vb, EditGages*.vb, Send_Paramaters_To_Mobile_Device.vb,
-' Programming_Choices.vb), which is the only spec of the protocol. It sits on the far end of a socat
+' Programing_Choices.vb), which is the only spec of the protocol. It sits on the far end of a socat
 ' pty pair whose other end the program opens as COMn.
 '
 ' Usage: mono BaseStation.exe --port PTY [--kind usb|micro|legacy|mclegacy] [--log FILE]
