@@ -25,31 +25,26 @@ Public Class Send_Paramaters_To_Mobile_Device
             ' text, so the list holds "126" for &H7E. The Byte.Parse calls in convert_To_Byte rely
             ' on this decimal form.
             szBuf1 = Asc(szBuf1)
-            szBuf1 = CInt(szBuf1)
             MM_Configuration_Data_Array.Add(szBuf1)
 
 
             szBuf1 = Chr(&H0)
             szBuf1 = Asc(szBuf1)
-            szBuf1 = CInt(szBuf1)
             MM_Configuration_Data_Array.Add(szBuf1) ' Sync BYTE ONLY USED IN INTERFACE BOARD
 
             'Message Type command
             szBuf1 = Chr(&H4B)
             szBuf1 = Asc(szBuf1)
-            szBuf1 = CInt(szBuf1)
             MM_Configuration_Data_Array.Add(szBuf1)
 
 
             'Length of command
             szBuf1 = Chr(&H0)
             szBuf1 = Asc(szBuf1)
-            szBuf1 = CInt(szBuf1)
             MM_Configuration_Data_Array.Add(szBuf1)
 
             szBuf1 = Chr(&H6D)
             szBuf1 = Asc(szBuf1)
-            szBuf1 = CInt(szBuf1)
             MM_Configuration_Data_Array.Add(szBuf1)
 
             'Begin Configuration Message
@@ -375,7 +370,7 @@ Public Class Send_Paramaters_To_Mobile_Device
     Public Sub Convert_MM_UC_Read_cmd()
         intloop = 0
         ' This is a fixed five-entry field that holds the same MM_UC_Read_cmd value five times.
-        ' intloop is a class field shared with other fill loops in this class.
+        ' intloop is the program-wide counter from Module1, shared with other loops.
         While intloop <= 4
 
             MM_Configuration_Data_Array.Add(MM_UC_Read_cmd)
@@ -401,7 +396,6 @@ Public Class Send_Paramaters_To_Mobile_Device
     Private Sub convert_UC_FuturesData()
         ' This writes one entry from UC_Futures_Data followed by five zero entries, six in all.
         ' Convert_MC_FuturesData reads the same UC_Futures_Data for the MC_USB message.
-        UC_Futures_Data = CInt(UC_Futures_Data)
         MM_Configuration_Data_Array.Add(UC_Futures_Data)
 
 
@@ -425,15 +419,15 @@ Public Class Send_Paramaters_To_Mobile_Device
 #End Region 'Wireless Gauge Info
 
     Public Sub Convert_CheckSUM_Values()
-        Const MM_UC_Configuration_Value As Integer = 3
+        Const MM_UC_Checksum_Start_Index As Integer = 3
         Dim y As Integer
-        Dim dblvalues As Long
+        Dim lngsum As Long
         Dim values As String
         Dim strvalues As String
         ' The checksum starts at index 3, so the two sync entries and the message type (indices 0
         ' to 2) are left out. Everything from the first "Length of command" entry through the
         ' futures data is summed.
-        For y = MM_UC_Configuration_Value To MM_Configuration_Data_Array.Count - 1
+        For y = MM_UC_Checksum_Start_Index To MM_Configuration_Data_Array.Count - 1
 
             strvalues = MM_Configuration_Data_Array(y)
             ' Hex turns the entry's decimal text or Byte into hex text, and the "&H" prefix below
@@ -442,11 +436,11 @@ Public Class Send_Paramaters_To_Mobile_Device
             values = Hex(strvalues)
 
             'Convert each Byte value of the message to Hex values and add them together this will be used for CHecksum
-            dblvalues += CDbl("&H" + values)   ' This Converts all the values to HEX values in the Array 
+            lngsum += CDbl("&H" + values)   ' This Converts all the values to HEX values in the Array 
         Next
 
-        dblvalues = &HFF - dblvalues
-        strvalues = dblvalues.ToString("X")
+        lngsum = &HFF - lngsum
+        strvalues = lngsum.ToString("X")
         ' A negative Long formats as 16 hex digits in two's complement, so dropping the first 14
         ' leaves only the low byte. Example: a sum of 0x1234 gives 0xFF - 0x1234 = -0x1135, which
         ' formats as FFFFFFFFFFFFEECB and leaves CB. A sum of 0xFF or less stays non-negative and
@@ -505,18 +499,16 @@ Public Class Send_Paramaters_To_Mobile_Device
         MM_900MHz_configuration_Data_Array.Clear()
         Dim UC_Msg_Sync_1 As String
         Dim UC_SOH As String
-        Dim UC_option As String
-        Dim UC_Escape_Byte As String
+        Dim UC_Length_Low As String
+        Dim UC_Length_High As String
 
         UC_Msg_Sync_1 = Chr(&H7E)
         UC_Msg_Sync_1 = Asc(UC_Msg_Sync_1)
-        UC_Msg_Sync_1 = CInt(UC_Msg_Sync_1)
         MM_Configuration_Data_Array.Add(UC_Msg_Sync_1)
         MM_900MHz_configuration_Data_Array.Add(UC_Msg_Sync_1)
 
         UC_SOH = Chr(&H6D)
         UC_SOH = Asc(UC_SOH)
-        UC_SOH = CInt(UC_SOH)
         MM_Configuration_Data_Array.Add(UC_SOH)
 
         Convert_UC_SZMobile_ID()
@@ -564,27 +556,23 @@ Public Class Send_Paramaters_To_Mobile_Device
 
         'Below is the code for the 900Mhz addtional items.
 
-        UC_Escape_Byte = Chr(&H0)
-        UC_Escape_Byte = Asc(UC_Escape_Byte)
-        UC_Escape_Byte = CInt(UC_Escape_Byte)
+        UC_Length_High = Chr(&H0)
+        UC_Length_High = Asc(UC_Length_High)
         ' From here on, entries go only to the 900 MHz list. The checksum at the end is computed
         ' over both lists.
-        MM_900MHz_configuration_Data_Array.Add(UC_Escape_Byte)
+        MM_900MHz_configuration_Data_Array.Add(UC_Length_High)
 
 
-        UC_option = Chr(&H4E)
-        UC_option = Asc(UC_option)
-        UC_option = CInt(UC_option)
-        MM_900MHz_configuration_Data_Array.Add(UC_option)
+        UC_Length_Low = Chr(&H4E)
+        UC_Length_Low = Asc(UC_Length_Low)
+        MM_900MHz_configuration_Data_Array.Add(UC_Length_Low)
 
         'Message Type command
         UC_SOH = Chr(&H10)
         UC_SOH = Asc(UC_SOH)
-        UC_SOH = CInt(UC_SOH)
         MM_900MHz_configuration_Data_Array.Add(UC_SOH)
         UC_SOH = Chr(&H6D)
         UC_SOH = Asc(UC_SOH)
-        UC_SOH = CInt(UC_SOH)
         MM_900MHz_configuration_Data_Array.Add(UC_SOH)
 
         Convert_UC_Des_addr_900Mhz()
@@ -609,9 +597,7 @@ Public Class Send_Paramaters_To_Mobile_Device
         s1 = Chr(&HFF)
         s2 = Chr(&HFE)
         s1 = Asc(s1)
-        s1 = CInt(s1)
         s2 = Asc(s2)
-        s2 = CInt(s2)
         ' Two fixed entries, 0xFF then 0xFE, follow the eight-entry gauge address in the 900 MHz
         ' list. The Chr/Asc round trip leaves them as decimal text, like the other entries.
         MM_UC_Des_addr_900Mhz(0) = s1
@@ -658,34 +644,34 @@ Public Class Send_Paramaters_To_Mobile_Device
 
 
     Public Sub Convert_900MhzCheckSUM_Values_Configuration()
-        Const MM_UC_Configuration_Value As Integer = 3
+        Const MM_UC_Checksum_Start_Index As Integer = 3
         Dim y As Integer
         Dim z As Integer
-        Dim dblvalues As Long
+        Dim lngsum As Long
         Dim values As String
         Dim strvalues As String
         ' The 900 MHz checksum spans both lists. It covers the 900 MHz list from index 3, which is
         ' its 0x10 entry, and then the main list from index 1, which leaves out only the main
         ' list's leading 0x7E.
-        For y = MM_UC_Configuration_Value To MM_900MHz_configuration_Data_Array.Count - 1
+        For y = MM_UC_Checksum_Start_Index To MM_900MHz_configuration_Data_Array.Count - 1
             strvalues = MM_900MHz_configuration_Data_Array(y)
             values = Hex(strvalues)
             'Convert each Byte value of the message to Hex values and add them together this will be used for CHecksum
-            dblvalues += CDbl("&H" + values)   ' This Converts all the values to HEX values in the Array 
+            lngsum += CDbl("&H" + values)   ' This Converts all the values to HEX values in the Array 
         Next
 
         For z = 1 To MM_Configuration_Data_Array.Count - 1
             strvalues = MM_Configuration_Data_Array(z)
             values = Hex(strvalues)
             'Convert each Byte value of the message to Hex values and add them together this will be used for CHecksum
-            dblvalues += CDbl("&H" + values)   ' This Converts all the values to HEX values in the Array 
+            lngsum += CDbl("&H" + values)   ' This Converts all the values to HEX values in the Array 
         Next
 
 
         ' This uses the same low-byte extraction as Convert_CheckSUM_Values, so it also needs a
         ' sum above 0xFF.
-        dblvalues = &HFF - dblvalues
-        strvalues = dblvalues.ToString("X")
+        lngsum = &HFF - lngsum
+        strvalues = lngsum.ToString("X")
         strvalues = strvalues.Remove(0, 14)
         _UC_Data_checkSum = (Byte.Parse(strvalues.Substring(0, 2), System.Globalization.NumberStyles.HexNumber))
         ' The checksum is appended to the main list, not the 900 MHz list, so it becomes the last
@@ -758,10 +744,8 @@ Public Class Send_Paramaters_To_Mobile_Device
 
             UC_Msg_Sync_1 = "a"
             UC_Msg_Sync_1 = Asc(UC_Msg_Sync_1)
-            UC_Msg_Sync_1 = CInt(UC_Msg_Sync_1)
             MC_USB_Configuration_Data_Array.Add(UC_Msg_Sync_1)
 
-            MC_EVDARIA_Wireless_Header = CInt(MC_EVDARIA_Wireless_Header)
             MC_USB_Configuration_Data_Array.Add(MC_EVDARIA_Wireless_Header)
 
             EVDARIA_Wireless_desc = "e" 'Header for Wireless EVDARIA Gague
@@ -778,7 +762,7 @@ Public Class Send_Paramaters_To_Mobile_Device
 
             If WGageDesciption_Text = "EVDARIA Corp G-WHIZ" Or WGageDesciption_Text = "EVDARIA CORP G-WHIZ" Or WGageDesciption_Text = "EVDARIA Corporation G-WHIZ" Or WGageDesciption_Text = "EVDARIA CORPORATION G-WHIZ" Then
 
-                EVDARIA_Wireless_desc = CInt(MC_EVDARIA_WirelessGWHIZ_Header)
+                EVDARIA_Wireless_desc = MC_EVDARIA_WirelessGWHIZ_Header
                 MC_USB_Configuration_Data_Array.Add(EVDARIA_Wireless_desc)
             End If
 
@@ -831,7 +815,6 @@ Public Class Send_Paramaters_To_Mobile_Device
             Dim UC_SOH As String
             UC_SOH = "m"
             UC_SOH = Asc(UC_SOH)
-            UC_SOH = CInt(UC_SOH)
             MC_USB_Configuration_Data_Array.Add(UC_SOH)
 
             EVDARIA_Wireless_ID = MC_Remove_AssociationInformation(13)
@@ -916,7 +899,6 @@ Public Class Send_Paramaters_To_Mobile_Device
             Dim UC_SOH As String
             UC_SOH = "m"
             UC_SOH = Asc(UC_SOH)
-            UC_SOH = CInt(UC_SOH)
             MC_USB_Configuration_Data_Array.Add(UC_SOH)
 
             EVDARIA_Wireless_ID = wirelessArray(13)
@@ -1038,7 +1020,7 @@ Public Class Send_Paramaters_To_Mobile_Device
 
     Private Sub Convert_MC_EVDARIA_Gauge_Network_ID()
         Dim intloop As Integer
-        Dim reversechecksumarray As New ArrayList
+        Dim reversedbytes As New ArrayList
 
         EVDARIA_Wireless_Network_ID = EVDARIA_Wireless_Network_ID.Replace("-", "")
 
@@ -1053,17 +1035,17 @@ Public Class Send_Paramaters_To_Mobile_Device
 
 
         For intloop = 0 To 7
-            reversechecksumarray.Add(MC_USB_EVDARIA_Wireless_Network_ID(intloop))
+            reversedbytes.Add(MC_USB_EVDARIA_Wireless_Network_ID(intloop))
         Next
         ' The gauge network ID is sent least significant byte first. The base network ID in
         ' Convert_MC_USB_Base_Network_ID keeps text order instead. Example:
         ' 01-23-45-67-89-AB-CD-EF is written as EF CD AB 89 67 45 23 01.
-        reversechecksumarray.Reverse()
+        reversedbytes.Reverse()
 
 
         intloop = 0
         For intloop = 0 To 7
-            MC_USB_Configuration_Data_Array.Add(reversechecksumarray.Item(intloop))
+            MC_USB_Configuration_Data_Array.Add(reversedbytes.Item(intloop))
 
         Next
     End Sub
@@ -1096,7 +1078,7 @@ Public Class Send_Paramaters_To_Mobile_Device
 
     Private Sub Convert_MC_EVDARIA_Gauge_PanID()
         Dim intloop As Integer
-        Dim reversechecksumarray As New ArrayList
+        Dim reversedbytes As New ArrayList
         MC_USB_EVDARIA_Wireless_Pan_ID(0) = (Byte.Parse(old_PAN_ID.Substring(0, 2), System.Globalization.NumberStyles.HexNumber))
         MC_USB_EVDARIA_Wireless_Pan_ID(1) = (Byte.Parse(old_PAN_ID.Substring(2, 2), System.Globalization.NumberStyles.HexNumber))
 
@@ -1106,7 +1088,7 @@ Public Class Send_Paramaters_To_Mobile_Device
         If WGageDesciption_Text = "EVDARIA Mobile Module" Or WGageDesciption_Text = "EVDARIA CORP. DIGITAL INDICATOR" Then
 
             For intloop = 0 To 1
-                reversechecksumarray.Add(MC_USB_EVDARIA_Wireless_Pan_ID(intloop))
+                reversedbytes.Add(MC_USB_EVDARIA_Wireless_Pan_ID(intloop))
             Next
         End If
 
@@ -1114,22 +1096,22 @@ Public Class Send_Paramaters_To_Mobile_Device
 
             ' For these four spellings, the parsed PAN ID is discarded and two zero entries are
             ' sent instead.
-            MC_USB_EVDARIA_Wireless_Pan_ID(0) = "00"
-            MC_USB_EVDARIA_Wireless_Pan_ID(1) = "00"
+            MC_USB_EVDARIA_Wireless_Pan_ID(0) = 0
+            MC_USB_EVDARIA_Wireless_Pan_ID(1) = 0
             For intloop = 0 To 1
-                reversechecksumarray.Add(MC_USB_EVDARIA_Wireless_Pan_ID(intloop))
+                reversedbytes.Add(MC_USB_EVDARIA_Wireless_Pan_ID(intloop))
             Next
         End If
         ' Reversing sends the PAN ID low byte first: text "1A2B" parses to 0x1A, 0x2B and is
         ' written as 0x2B, 0x1A. If the description matches neither test above, the list stays
         ' empty and Item(0) throws. The caller's Try then shows its message and clears the message
         ' array.
-        reversechecksumarray.Reverse()
+        reversedbytes.Reverse()
 
 
         intloop = 0
         For intloop = 0 To 1
-            MC_USB_Configuration_Data_Array.Add(reversechecksumarray.Item(intloop))
+            MC_USB_Configuration_Data_Array.Add(reversedbytes.Item(intloop))
         Next
     End Sub
 
@@ -1217,11 +1199,12 @@ Public Class Send_Paramaters_To_Mobile_Device
 
         If _GaugeRemoved Then
 
-            ' This is keyed on the same label. A "DB" label sends two zero PAN entries; any other
-            ' label sends DefaultBasePANID as two hex bytes in text order.
+            ' Like Convert_MC_USB_Base_ID, this is keyed on EVDARIA_Wireless_Label. A "DB" label
+            ' sends two zero PAN entries; any other label sends DefaultBasePANID as two hex bytes in
+            ' text order.
             If EVDARIA_Wireless_Label.StartsWith("DB") Then
-                MC_USB_Wireless_BasePan_ID(0) = "0"
-                MC_USB_Wireless_BasePan_ID(1) = "0"
+                MC_USB_Wireless_BasePan_ID(0) = 0
+                MC_USB_Wireless_BasePan_ID(1) = 0
 
             Else
                 MC_USB_Wireless_BasePan_ID(0) = (Byte.Parse(DefaultBasePANID.Substring(0, 2), System.Globalization.NumberStyles.HexNumber))
@@ -1289,7 +1272,6 @@ Public Class Send_Paramaters_To_Mobile_Device
         HexValues.Clear()
 
         For b As Integer = 0 To MC_USB_Configuration_Data_Array.Count - 1
-            Dim element As String = MC_USB_Configuration_Data_Array.Item(b)
             ' Unlike convert_To_Byte, this method does no escaping, so an entry of 19 or 17 is
             ' sent as that single byte. It also refills HexValues, the same list the radio
             ' conversions fill.
