@@ -49,7 +49,7 @@ Partial Public Class EditGages
             serialCOMDiscover.DiscardInBuffer()                                                'Stops/clears the Serial Port  
             serialCOMDiscover.DiscardOutBuffer()
 
-            Dim varDa1 As String
+            Dim varReply As String
             ' varTimeOut begins as the raw text and is only reassigned after the digit check
             ' passes.
             Dim varTimeOut As String = txtTimeOutGWHIZ.Text
@@ -58,7 +58,7 @@ Partial Public Class EditGages
             Me.Cursor = Cursors.WaitCursor
 
             If txtTimeOutGWHIZ.Text <> String.Empty Then
-                varDa1 = ""
+                varReply = ""
                 ' Only a single character is accepted, so the timeout range is 0 to 9. An empty
                 ' box skips the timeout command entirely and the update carries on with the next
                 ' step. A character that is not a number goes to Case Else.
@@ -89,11 +89,11 @@ Partial Public Class EditGages
                     ' "<DISPLAY,1,0,1,0,0>" is 19.
                     serialCOMDiscover.WriteLine("<@:L" + WirelessArrayGWHIZ(4) + "11<TIMEOUT," + varTimeOut + ">")
                     System.Threading.Thread.Sleep(sleeptime)
-                    varDa1 = serialCOMDiscover.ReadExisting()
+                    varReply = serialCOMDiscover.ReadExisting()
                     ' The reply must be exactly ACK followed by CR. ReadExisting returns only what
                     ' arrived during the sleep, so a reply that is late, split, or carries extra
                     ' bytes fails this comparison and aborts the whole update.
-                    If varDa1 = vbAck & vbCr Then
+                    If varReply = vbAck & vbCr Then
                         System.Threading.Thread.Sleep(sleeptime) ' short time for response to gage
                     Else
                         ErrWarning.SetError(txtTimeOutGWHIZ, "Communication Error- No Response for the Timeout Command.")
@@ -151,11 +151,11 @@ Partial Public Class EditGages
             ' A force command is sent only when exactly one of the two force flags is set. If both
             ' or neither are set, nothing is sent, and progress still advances below.
             If GWHIZ_ForceNewtons = True And GWHIZForceLbf = False Then ' G-Whiz to change force in Newtons
-                varDa1 = ""
+                varReply = ""
                 serialCOMDiscover.WriteLine("<@:L" + WirelessArrayGWHIZ(4) + "11<F_UNITS,m>")  'These are the commands to send to Change force units to Newtons
                 System.Threading.Thread.Sleep(sleeptime)
-                varDa1 = serialCOMDiscover.ReadExisting()
-                If varDa1 = vbAck & vbCr Then
+                varReply = serialCOMDiscover.ReadExisting()
+                If varReply = vbAck & vbCr Then
                     System.Threading.Thread.Sleep(sleeptime) ' short time for response to gage
                 Else
                     ErrWarning.SetError(cmbForce, "Communication Error -No Response for the Units Command.")
@@ -168,11 +168,11 @@ Partial Public Class EditGages
                 serialCOMDiscover.DiscardInBuffer()                           'Clears/Flushes the Serial Port
                 serialCOMDiscover.DiscardOutBuffer()
             ElseIf GWHIZ_ForceNewtons = False And GWHIZForceLbf = True Then ' G-Whiz to change force in Lbs
-                varDa1 = ""
+                varReply = ""
                 serialCOMDiscover.WriteLine("<@:L" + WirelessArrayGWHIZ(4) + "11<F_UNITS,e>")  'These are the commands to send to Change force units to Lbs
                 System.Threading.Thread.Sleep(sleeptime)
-                varDa1 = serialCOMDiscover.ReadExisting()
-                If varDa1 = vbAck & vbCr Then
+                varReply = serialCOMDiscover.ReadExisting()
+                If varReply = vbAck & vbCr Then
                     System.Threading.Thread.Sleep(sleeptime) ' short time for response to gage
                 Else
                     ErrWarning.SetError(cmbForce, "Communication Error -No Response for the Units Command.")
@@ -195,11 +195,11 @@ Partial Public Class EditGages
             ' Same rule as force: the velocity command goes out only when exactly one of the
             ' meters or feet-per-second flags is set.
             If GWHIZ_VelMeters = True And GWHIZVelFps = False Then 'G-Whiz to change Velocity to meters 
-                varDa1 = ""
+                varReply = ""
                 serialCOMDiscover.WriteLine("<@:L" + WirelessArrayGWHIZ(4) + "11<V_UNITS,m>")  'These are the commands to send to Change Velocity units to meters
                 System.Threading.Thread.Sleep(sleeptime)
-                varDa1 = serialCOMDiscover.ReadExisting()
-                If varDa1 = vbAck & vbCr Then
+                varReply = serialCOMDiscover.ReadExisting()
+                If varReply = vbAck & vbCr Then
                     System.Threading.Thread.Sleep(sleeptime) ' short time for response to gage
                 Else
                     ErrWarning.SetError(cmbVelunits, "Communication Error- -No Response for the Units Command.")
@@ -212,11 +212,11 @@ Partial Public Class EditGages
                 serialCOMDiscover.DiscardInBuffer()                           'Clears/Flushes the Serial Port
                 serialCOMDiscover.DiscardOutBuffer()
             ElseIf GWHIZ_VelMeters = False And GWHIZVelFps = True Then 'G-Whiz to change velocity to feet  
-                varDa1 = ""
+                varReply = ""
                 serialCOMDiscover.WriteLine("<@:L" + WirelessArrayGWHIZ(4) + "11<V_UNITS,e>")  'These are the commands to send to Change Velocity units to feet
                 System.Threading.Thread.Sleep(sleeptime)
-                varDa1 = serialCOMDiscover.ReadExisting()
-                If varDa1 = vbAck & vbCr Then
+                varReply = serialCOMDiscover.ReadExisting()
+                If varReply = vbAck & vbCr Then
                     System.Threading.Thread.Sleep(sleeptime) ' short time for response to gage
                 Else
                     ErrWarning.SetError(cmbVelunits, "Communication Error- -No Response for the Units Command.")
@@ -239,11 +239,11 @@ Partial Public Class EditGages
             ' The parameter command is sent only when exactly one of the three parameter flags is
             ' set; any other combination sends nothing.
             If GWHIZ_ParametersVel = True And GWHIZParameterForce = False And GWHIZParametersWork = False Then 'G-Whiz to change parameter to Velocity
-                varDa1 = ""
+                varReply = ""
                 serialCOMDiscover.WriteLine("<@:L" + WirelessArrayGWHIZ(4) + "13<PARAMETER,v>")
                 System.Threading.Thread.Sleep(sleeptime)
-                varDa1 = serialCOMDiscover.ReadExisting()
-                If varDa1 = vbAck & vbCr Then
+                varReply = serialCOMDiscover.ReadExisting()
+                If varReply = vbAck & vbCr Then
                     System.Threading.Thread.Sleep(sleeptime) ' short time for response to gage
                 Else
                     ErrWarning.SetError(cmbParameters, "Communication Error -No Response for the Parameter Command.")
@@ -256,11 +256,11 @@ Partial Public Class EditGages
                 serialCOMDiscover.DiscardInBuffer()                           'Clears/Flushes the Serial Port
                 serialCOMDiscover.DiscardOutBuffer()
             ElseIf GWHIZ_ParametersVel = False And GWHIZParameterForce = True And GWHIZParametersWork = False Then  '' G-Whiz to change parameter to Force
-                varDa1 = ""
+                varReply = ""
                 serialCOMDiscover.WriteLine("<@:L" + WirelessArrayGWHIZ(4) + "13<PARAMETER,f>")  'These are the commands to send to Change parameter to Force
                 System.Threading.Thread.Sleep(sleeptime)
-                varDa1 = serialCOMDiscover.ReadExisting()
-                If varDa1 = vbAck & vbCr Then
+                varReply = serialCOMDiscover.ReadExisting()
+                If varReply = vbAck & vbCr Then
                     System.Threading.Thread.Sleep(sleeptime) ' short time for response to gage
                 Else
                     ErrWarning.SetError(cmbParameters, "Communication Error -No Response for the Parameter Command.")
@@ -273,11 +273,11 @@ Partial Public Class EditGages
                 serialCOMDiscover.DiscardInBuffer()                           'Clears/Flushes the Serial Port
                 serialCOMDiscover.DiscardOutBuffer()
             ElseIf GWHIZ_ParametersVel = False And GWHIZParameterForce = False And GWHIZParametersWork = True Then  '' G-Whiz to change parameter to Work
-                varDa1 = ""
+                varReply = ""
                 serialCOMDiscover.WriteLine("<@:L" + WirelessArrayGWHIZ(4) + "13<PARAMETER,w>")  'These are the commands to send to Change parameter to Work
                 System.Threading.Thread.Sleep(sleeptime)
-                varDa1 = serialCOMDiscover.ReadExisting()
-                If varDa1 = vbAck & vbCr Then
+                varReply = serialCOMDiscover.ReadExisting()
+                If varReply = vbAck & vbCr Then
                     System.Threading.Thread.Sleep(sleeptime) ' short time for response to gage
                 Else
                     ErrWarning.SetError(cmbParameters, "Communication Error -No Response for the Parameter Command.")
@@ -346,13 +346,13 @@ Partial Public Class EditGages
             ' gauge.
             If NumberSendChoices > 0 And NumberSendChoices <= 2 Then
 
-                varDa1 = ""
+                varReply = ""
                 'Send sent here to sent based on checkboxes checked for sending data up
                 serialCOMDiscover.WriteLine("<@:L" + WirelessArrayGWHIZ(4) + "16<SEND," + String_Send_Time + "," + String_Send_Power + "," + String_Send_Velocity + "," + String_Send_Force + "," + String_Send_Work + ">")
 
                 System.Threading.Thread.Sleep(sleeptime)
-                varDa1 = serialCOMDiscover.ReadExisting()
-                If varDa1 = vbAck & vbCr Then
+                varReply = serialCOMDiscover.ReadExisting()
+                If varReply = vbAck & vbCr Then
                     System.Threading.Thread.Sleep(sleeptime) ' short time for response to gage
                 Else
                     ErrWarning.SetError(chkSendGWHIZVel, "Communication Error -No Response for the Send Command.")
@@ -420,13 +420,13 @@ Partial Public Class EditGages
             ' Same one-or-two rule and field order as the send command, checked separately, so
             ' send and display selections may differ.
             If NumberDisplayChoices > 0 And NumberDisplayChoices <= 2 Then
-                varDa1 = ""
+                varReply = ""
                 'Display sent here to display based on checkboxes checked for displaying data
                 serialCOMDiscover.WriteLine("<@:L" + WirelessArrayGWHIZ(4) + "19<DISPLAY," + String_Display_Time + "," + String_Display_Power + "," + String_Display_Velocity + "," + String_Display_Force + "," + String_Display_Work + ">")
 
                 System.Threading.Thread.Sleep(sleeptime)
-                varDa1 = serialCOMDiscover.ReadExisting()
-                If varDa1 = vbAck & vbCr Then
+                varReply = serialCOMDiscover.ReadExisting()
+                If varReply = vbAck & vbCr Then
                     System.Threading.Thread.Sleep(sleeptime) ' short time for response to gage
                 Else
                     ErrWarning.SetError(chkDisplayGWHIZVel, "Communication Error -No Response for the Display Command.")
@@ -479,7 +479,6 @@ Partial Public Class EditGages
     ''' progress and grid errors are cleared after the prompt whichever button is pressed.
     ''' </summary>
     Private Sub btnUpdateGWHIZParameters_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnUpdateGWHIZParameters.Click
-        Dim STR_Response As String = String.Empty
         Dim response As MsgBoxResult = MessageBox.Show("Are you sure you want to update the G-WHIZ Program Structure?", "Wireless G-WHIZ Upload", MessageBoxButtons.OKCancel, MessageBoxIcon.Information)
         lblCALNotice.Text = ""
         Value = 0

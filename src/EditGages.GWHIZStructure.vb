@@ -18,12 +18,12 @@ Partial Public Class EditGages
     ''' caller passed.
     ''' </summary>
     Private Sub DetermineGWHIZStructure(ByRef gridGages As FpSpread)
-        Dim intChannel As Integer, gridLoop As Integer,
-            intZero As Integer, StrModel As String
+        Dim intEntry As Integer, intRowsPerChannel As Integer,
+            intChannelCount As Integer, StrModel As String
         Try
-            gridLoop = 5
-            intZero = 10
-            intChannel = 0
+            intRowsPerChannel = 5
+            intChannelCount = 10
+            intEntry = 0
             ' Drops stale bytes so they are not read as part of the first STRUCT reply.
             serialCOMDiscover.DiscardInBuffer() 'ensure buffers are clear
             serialCOMDiscover.DiscardOutBuffer()
@@ -43,10 +43,10 @@ Partial Public Class EditGages
             ' The loop starts from the current value of the form field intloop2, not from zero, so
             ' a recursive retry resumes at the channel that failed. A call starts from intloop2 0,
             ' which the end of this method puts back for the next Load Models.
-            For intloop2 = intloop2 To intZero - 1
+            For intloop2 = intloop2 To intChannelCount - 1
                 ' Each channel starts at its own five rows and its own share of the progress, so a
                 ' retried channel is written again in place and an unanswered one is skipped.
-                RowCounter = intloop2 * gridLoop
+                RowCounter = intloop2 * intRowsPerChannel
                 ColCounter = 0
                 value = RowCounter * 2
                 ' Per channel this waits 0.5 s before sending and 2 s for the reply, plus another
@@ -68,63 +68,63 @@ Partial Public Class EditGages
                     ' code, one unread entry, gain, radius, Vcal, Forf, SP span, FSO), so 1 + 5 ×
                     ' 9 = 46. Row 2 starts at index 10, row 5 at 37, and the last FSO is index 45.
                     If ArrayGWHIZModel.Length = 46 Then
-                        For intloop = 0 To gridLoop - 1
+                        For intloop = 0 To intRowsPerChannel - 1
                             '<@:LA10<STRUCT,0><STRUCT,0,0,57/57,1000,0,0,0,0,1657,1657,102,0x0Q0S0I016500,0,5>
                             strDataCOM1 = String.Empty
                             ' Every case does the same thing: write entry 0 into column 1 and step
-                            ' intChannel past it, so row r's fields start at entry 1 + 9 × r.
+                            ' intEntry past it, so row r's fields start at entry 1 + 9 × r.
                             Select Case intloop2
                                 Case Is = 0
                                     ColCounter += 1
                                     gridGages.ActiveSheet.Cells(RowCounter, ColCounter).Value = ArrayGWHIZModel(0)
-                                    intChannel += 1
+                                    intEntry += 1
                                 Case Is = 1
                                     ColCounter += 1
                                     gridGages.ActiveSheet.Cells(RowCounter, ColCounter).Value = ArrayGWHIZModel(0)
-                                    intChannel += 1
+                                    intEntry += 1
                                 Case Is = 2
                                     ColCounter += 1
                                     gridGages.ActiveSheet.Cells(RowCounter, ColCounter).Value = ArrayGWHIZModel(0)
-                                    intChannel += 1
+                                    intEntry += 1
                                 Case Is = 3
                                     ColCounter += 1
                                     gridGages.ActiveSheet.Cells(RowCounter, ColCounter).Value = ArrayGWHIZModel(0)
-                                    intChannel += 1
+                                    intEntry += 1
                                 Case Is = 4
                                     ColCounter += 1
                                     gridGages.ActiveSheet.Cells(RowCounter, ColCounter).Value = ArrayGWHIZModel(0)
-                                    intChannel += 1
+                                    intEntry += 1
                                 Case Is = 5
                                     ColCounter += 1
                                     gridGages.ActiveSheet.Cells(RowCounter, ColCounter).Value = ArrayGWHIZModel(0)
-                                    intChannel += 1
+                                    intEntry += 1
                                 Case Is = 6
                                     ColCounter += 1
                                     gridGages.ActiveSheet.Cells(RowCounter, ColCounter).Value = ArrayGWHIZModel(0)
-                                    intChannel += 1
+                                    intEntry += 1
                                 Case Is = 7
                                     ColCounter += 1
                                     gridGages.ActiveSheet.Cells(RowCounter, ColCounter).Value = ArrayGWHIZModel(0)
-                                    intChannel += 1
+                                    intEntry += 1
                                 Case Is = 8
                                     ColCounter += 1
                                     gridGages.ActiveSheet.Cells(RowCounter, ColCounter).Value = ArrayGWHIZModel(0)
-                                    intChannel += 1
+                                    intEntry += 1
                                 Case Is = 9
                                     ColCounter += 1
                                     gridGages.ActiveSheet.Cells(RowCounter, ColCounter).Value = ArrayGWHIZModel(0)
-                                    intChannel += 1
+                                    intEntry += 1
 
                             End Select
                             ' "57/57" is shown as "57LG57". ColCounter steps back one so the model
                             ' lands in column 0, left of the entry-0 value in column 1.
-                            StrModel = Replace(ArrayGWHIZModel(intChannel), "/", "LG")
+                            StrModel = Replace(ArrayGWHIZModel(intEntry), "/", "LG")
                             ColCounter -= 1
                             gridGages.ActiveSheet.SetText(RowCounter, ColCounter, StrModel)  ' model
                             ColCounter += 2 ' skip a cell
-                            intChannel += 1
+                            intEntry += 1
                             '<@:LA10<STRUCT,0><STRUCT,0,0,57/57,1000,0,0,0,0,1657,1657,102,0x0Q0S0I016500,0,5>
-                            If ArrayGWHIZModel(intChannel) = "0" Then
+                            If ArrayGWHIZModel(intEntry) = "0" Then
                                 ' Code "0" means no filter: column 2 False, column 3 "N/A", column
                                 ' 4 False.
                                 gridGages.ActiveSheet.Cells(RowCounter, ColCounter).Value = False
@@ -132,38 +132,38 @@ Partial Public Class EditGages
                                 gridGages.ActiveSheet.Cells(RowCounter, ColCounter).Value = "N/A"
                                 ColCounter += 1 ' next cell
                                 gridGages.ActiveSheet.Cells(RowCounter, ColCounter).Value = False
-                                intChannel += 1
+                                intEntry += 1
                             Else
-                                If ArrayGWHIZModel(intChannel) = "x" Then
+                                If ArrayGWHIZModel(intEntry) = "x" Then
                                     gridGages.ActiveSheet.Cells(RowCounter, ColCounter).Value = True
                                     ColCounter += 1 ' next cell
                                     gridGages.ActiveSheet.Cells(RowCounter, ColCounter).Value = "3200 Hz Vpeak"
                                     ColCounter += 1 ' next cell
-                                    intChannel += 1
-                                ElseIf ArrayGWHIZModel(intChannel) = "q" Then   'Vp 1.6K
+                                    intEntry += 1
+                                ElseIf ArrayGWHIZModel(intEntry) = "q" Then   'Vp 1.6K
                                     gridGages.ActiveSheet.Cells(RowCounter, ColCounter).Value = True
                                     ColCounter += 1 ' next cell
                                     gridGages.ActiveSheet.Cells(RowCounter, ColCounter).Value = "1600 Hz Vpeak"
                                     ColCounter += 1 ' next cell
-                                    intChannel += 1
-                                ElseIf ArrayGWHIZModel(intChannel) = "u" Then   'Vp 800
+                                    intEntry += 1
+                                ElseIf ArrayGWHIZModel(intEntry) = "u" Then   'Vp 800
                                     gridGages.ActiveSheet.Cells(RowCounter, ColCounter).Value = True
                                     ColCounter += 1 ' next cell
                                     gridGages.ActiveSheet.Cells(RowCounter, ColCounter).Value = "800 Hz Vpeak"
                                     ColCounter += 1 ' next cell
-                                    intChannel += 1
+                                    intEntry += 1
                                 End If
-                                ' These checks run one after another on whatever entry intChannel
+                                ' These checks run one after another on whatever entry intEntry
                                 ' now points at, and each match advances it. The nine-entry stride
                                 ' holds only when exactly one code matches per row; a code
                                 ' matching none is stepped past after the last check.
-                                If ArrayGWHIZModel(intChannel) = "A" Then  'Vp 400
+                                If ArrayGWHIZModel(intEntry) = "A" Then  'Vp 400
                                     gridGages.ActiveSheet.Cells(RowCounter, ColCounter).Value = True
                                     ColCounter += 1 ' next cell
                                     gridGages.ActiveSheet.Cells(RowCounter, ColCounter).Value = "400 Hz Vpeak"
                                     ColCounter += 1 ' next cell
-                                    intChannel += 1
-                                ElseIf ArrayGWHIZModel(intChannel) = "C" Then   'Vp open 400 Hz
+                                    intEntry += 1
+                                ElseIf ArrayGWHIZModel(intEntry) = "C" Then   'Vp open 400 Hz
                                     ' The open codes (C, S, K, "[", c, k) also set column 4 True;
                                     ' the other codes leave column 4 as it was.
                                     gridGages.ActiveSheet.Cells(RowCounter, ColCounter).Value = True
@@ -171,114 +171,114 @@ Partial Public Class EditGages
                                     gridGages.ActiveSheet.Cells(RowCounter, ColCounter).Value = "400 Hz Vpeak"
                                     ColCounter += 1 ' next cell
                                     gridGages.ActiveSheet.Cells(RowCounter, ColCounter).Value = True
-                                    intChannel += 1
+                                    intEntry += 1
                                 End If
 
-                                If ArrayGWHIZModel(intChannel) = "Q" Then  'Vc 400
+                                If ArrayGWHIZModel(intEntry) = "Q" Then  'Vc 400
                                     gridGages.ActiveSheet.Cells(RowCounter, ColCounter).Value = True
                                     ColCounter += 1 ' next cell
                                     gridGages.ActiveSheet.Cells(RowCounter, ColCounter).Value = "400 Hz Vclosing"
                                     ColCounter += 1 ' next cell
-                                    intChannel += 1
-                                ElseIf ArrayGWHIZModel(intChannel) = "S" Then   'Vc open 400 Hz
+                                    intEntry += 1
+                                ElseIf ArrayGWHIZModel(intEntry) = "S" Then   'Vc open 400 Hz
                                     gridGages.ActiveSheet.Cells(RowCounter, ColCounter).Value = True
                                     ColCounter += 1 ' next cell
                                     gridGages.ActiveSheet.Cells(RowCounter, ColCounter).Value = "400 Hz Vclosing"
                                     ColCounter += 1 ' next cell
                                     gridGages.ActiveSheet.Cells(RowCounter, ColCounter).Value = True
-                                    intChannel += 1
+                                    intEntry += 1
                                 End If
 
-                                If ArrayGWHIZModel(intChannel) = "I" Then  'Vp 200 Hz
+                                If ArrayGWHIZModel(intEntry) = "I" Then  'Vp 200 Hz
                                     gridGages.ActiveSheet.Cells(RowCounter, ColCounter).Value = True
                                     ColCounter += 1 ' next cell
                                     gridGages.ActiveSheet.Cells(RowCounter, ColCounter).Value = "200 Hz Vpeak"
                                     ColCounter += 1 ' next cell
-                                    intChannel += 1
-                                ElseIf ArrayGWHIZModel(intChannel) = "K" Then   'Vp open 200 Hz
+                                    intEntry += 1
+                                ElseIf ArrayGWHIZModel(intEntry) = "K" Then   'Vp open 200 Hz
                                     gridGages.ActiveSheet.Cells(RowCounter, ColCounter).Value = True
                                     ColCounter += 1 ' next cell
                                     gridGages.ActiveSheet.Cells(RowCounter, ColCounter).Value = "200 Hz Vpeak"
                                     ColCounter += 1 ' next cell
                                     gridGages.ActiveSheet.Cells(RowCounter, ColCounter).Value = True
-                                    intChannel += 1
+                                    intEntry += 1
                                 End If
 
-                                If ArrayGWHIZModel(intChannel) = "Y" Then   'Vc 200 Hz
+                                If ArrayGWHIZModel(intEntry) = "Y" Then   'Vc 200 Hz
                                     gridGages.ActiveSheet.Cells(RowCounter, ColCounter).Value = True
                                     ColCounter += 1 ' next cell
                                     gridGages.ActiveSheet.Cells(RowCounter, ColCounter).Value = "200 Hz Vclosing"
                                     ColCounter += 1 ' next cell
-                                    intChannel += 1
-                                ElseIf ArrayGWHIZModel(intChannel) = "[" Then   'Vc open 200 Hz
+                                    intEntry += 1
+                                ElseIf ArrayGWHIZModel(intEntry) = "[" Then   'Vc open 200 Hz
                                     gridGages.ActiveSheet.Cells(RowCounter, ColCounter).Value = True
                                     ColCounter += 1 ' next cell
                                     gridGages.ActiveSheet.Cells(RowCounter, ColCounter).Value = "200 Hz Vclosing"
                                     ColCounter += 1 ' next cell
                                     gridGages.ActiveSheet.Cells(RowCounter, ColCounter).Value = True
-                                    intChannel += 1
+                                    intEntry += 1
                                 End If
 
-                                If ArrayGWHIZModel(intChannel) = "a" Then   'Vp 100 Hz
+                                If ArrayGWHIZModel(intEntry) = "a" Then   'Vp 100 Hz
                                     gridGages.ActiveSheet.Cells(RowCounter, ColCounter).Value = True
                                     ColCounter += 1 ' next cell
                                     gridGages.ActiveSheet.Cells(RowCounter, ColCounter).Value = "100 Hz Vpeak"
                                     ColCounter += 1 ' next cell
-                                    intChannel += 1
-                                ElseIf ArrayGWHIZModel(intChannel) = "c" Then   'Vp open 100 Hz 
+                                    intEntry += 1
+                                ElseIf ArrayGWHIZModel(intEntry) = "c" Then   'Vp open 100 Hz 
                                     gridGages.ActiveSheet.Cells(RowCounter, ColCounter).Value = True
                                     ColCounter += 1 ' next cell
                                     gridGages.ActiveSheet.Cells(RowCounter, ColCounter).Value = "100 Hz Vpeak"
                                     ColCounter += 1 ' next cell
                                     gridGages.ActiveSheet.Cells(RowCounter, ColCounter).Value = True
-                                    intChannel += 1
+                                    intEntry += 1
                                 End If
 
-                                If ArrayGWHIZModel(intChannel) = "i" Then   'Vc 100 Hz
+                                If ArrayGWHIZModel(intEntry) = "i" Then   'Vc 100 Hz
                                     gridGages.ActiveSheet.Cells(RowCounter, ColCounter).Value = True
                                     ColCounter += 1 ' next cell
                                     gridGages.ActiveSheet.Cells(RowCounter, ColCounter).Value = "100 Hz Vclosing"
                                     ColCounter += 1 ' next cell
-                                    intChannel += 1
-                                ElseIf ArrayGWHIZModel(intChannel) = "k" Then   'Vc open 100 Hz
+                                    intEntry += 1
+                                ElseIf ArrayGWHIZModel(intEntry) = "k" Then   'Vc open 100 Hz
                                     gridGages.ActiveSheet.Cells(RowCounter, ColCounter).Value = True
                                     ColCounter += 1 ' next cell
                                     gridGages.ActiveSheet.Cells(RowCounter, ColCounter).Value = "100 Hz Vclosing"
                                     ColCounter += 1 ' next cell
                                     gridGages.ActiveSheet.Cells(RowCounter, ColCounter).Value = True
-                                    intChannel += 1
+                                    intEntry += 1
                                 End If
                                 If ColCounter = 2 Then ' no code matched: skip its entry and its two cells
                                     ColCounter += 2
-                                    intChannel += 1
+                                    intEntry += 1
                                 End If
                             End If
-                            ' intChannel skips one entry here on every path, so the entry after
+                            ' intEntry skips one entry here on every path, so the entry after
                             ' the filter code is never shown.
                             ColCounter += 1 ' next cell
-                            intChannel += 1
+                            intEntry += 1
                             ' Gain, radius and FSO arrive as hundredths: "1657" becomes 16.57.
                             ' CDbl and CStr use the current culture, so the stored text may carry
                             ' a comma as decimal separator.
-                            ArrayGWHIZModel(intChannel) = CStr(CDbl(ArrayGWHIZModel(intChannel)) / 100)
-                            gridGages.ActiveSheet.SetValue(RowCounter, ColCounter, ArrayGWHIZModel(intChannel))  ' Gain
+                            ArrayGWHIZModel(intEntry) = CStr(CDbl(ArrayGWHIZModel(intEntry)) / 100)
+                            gridGages.ActiveSheet.SetValue(RowCounter, ColCounter, ArrayGWHIZModel(intEntry))  ' Gain
                             ColCounter += 1 ' next cell
-                            intChannel += 1
-                            ArrayGWHIZModel(intChannel) = CStr(CDbl(ArrayGWHIZModel(intChannel)) / 100)
-                            gridGages.ActiveSheet.SetValue(RowCounter, ColCounter, ArrayGWHIZModel(intChannel))  ' Rad
+                            intEntry += 1
+                            ArrayGWHIZModel(intEntry) = CStr(CDbl(ArrayGWHIZModel(intEntry)) / 100)
+                            gridGages.ActiveSheet.SetValue(RowCounter, ColCounter, ArrayGWHIZModel(intEntry))  ' Rad
                             ColCounter += 1 ' next cell
-                            intChannel += 1
-                            gridGages.ActiveSheet.SetValue(RowCounter, ColCounter, ArrayGWHIZModel(intChannel))  '  Vcal
+                            intEntry += 1
+                            gridGages.ActiveSheet.SetValue(RowCounter, ColCounter, ArrayGWHIZModel(intEntry))  '  Vcal
                             ColCounter += 1 ' next cell
-                            intChannel += 1
-                            gridGages.ActiveSheet.SetValue(RowCounter, ColCounter, ArrayGWHIZModel(intChannel))  '  Forf
+                            intEntry += 1
+                            gridGages.ActiveSheet.SetValue(RowCounter, ColCounter, ArrayGWHIZModel(intEntry))  '  Forf
                             ColCounter += 1 ' next cell
-                            intChannel += 1
-                            gridGages.ActiveSheet.SetValue(RowCounter, ColCounter, ArrayGWHIZModel(intChannel))  '  SP Span
+                            intEntry += 1
+                            gridGages.ActiveSheet.SetValue(RowCounter, ColCounter, ArrayGWHIZModel(intEntry))  '  SP Span
                             ColCounter += 1 ' next cell
-                            intChannel += 1
-                            ArrayGWHIZModel(intChannel) = CStr(CDbl(ArrayGWHIZModel(intChannel)) / 100)
-                            gridGages.ActiveSheet.SetValue(RowCounter, ColCounter, ArrayGWHIZModel(intChannel))  '  FSO
+                            intEntry += 1
+                            ArrayGWHIZModel(intEntry) = CStr(CDbl(ArrayGWHIZModel(intEntry)) / 100)
+                            gridGages.ActiveSheet.SetValue(RowCounter, ColCounter, ArrayGWHIZModel(intEntry))  '  FSO
                             ColCounter += 1 ' next cell
                             RowCounter += 1
                             ColCounter = 0
@@ -287,21 +287,19 @@ Partial Public Class EditGages
                             ProgressBarGWHIZUPload.Value = value
                         Next intloop
                     Else  ' another problem 
-                        intloop2 = intloop2
                         intloop = 0
                         ' A wrong-length reply counts toward the two-failure limit like an
                         ' exception: the Catch retries the same channel once, then closes.
                         Throw New Exception("The STRUCT reply has " & ArrayGWHIZModel.Length & " entries, not 46.")
                     End If
                 End If
-                intChannel = 0
+                intEntry = 0
                 ' If no reply has been split yet, ArrayGWHIZModel is Nothing and Array.Clear
                 ' throws, which lands in the Catch retry. After the first parsed reply, a channel
                 ' with two empty reads writes no rows; the next channel still starts at its own row.
                 Array.Clear(ArrayGWHIZModel, 0, ArrayGWHIZModel.Length)
             Next intloop2
         Catch ex As Exception  'problem 
-            intloop2 = intloop2
             intloop = 0
             ' Only the second exception counted here ends the read; the first retries the current
             ' channel by recursion.

@@ -10,21 +10,19 @@ Partial Public Class EditGages
     Dim WirelessBATT_DualSG As String
 
     Private Sub trmReadings_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles trmReadings.Tick
-        Dim st241, sg_tp, BatteryLevelConverted As String
-        Dim BatteryLevel_DualSG As Single
-        Dim DelimitingChar As String
-        Dim SplitChar As String
+        Dim st200, sg_tp, BatteryLevelConverted As String
+        Dim BatteryLevel As Single
+        Dim DecimalSeparator As String
         Dim Retrylimit As Integer
         Dim Count As Integer
-        Dim StopInvalidMessaging As Boolean
 
-        st241 = String.Empty
+        st200 = String.Empty
         sg_tp = String.Empty
         BatteryLevelConverted = String.Empty
 
         ' The current culture's decimal separator picks the parsing branch used for every gauge
         ' type on this tick.
-        DelimitingChar = System.Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator
+        DecimalSeparator = System.Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator
 
         Retrylimit = 10
         Count = 0
@@ -44,7 +42,7 @@ Partial Public Class EditGages
                 ' ReadExisting returns only bytes that have already arrived. The pause gives the
                 ' gauge time to answer, and a shorter wait risks an empty or partial reply.
                 Thread.Sleep(300)
-                st241 = serialCOMDiscover.ReadExisting
+                st200 = serialCOMDiscover.ReadExisting
                 Thread.Sleep(150)
 
                 ' The notice is cleared on every 200-type tick, so it stays up only while the
@@ -57,32 +55,30 @@ Partial Public Class EditGages
                 ' the later passes going through the Else branch without sending anything.
                 For Count = 0 To Retrylimit
 
-                    If (st241 = "BAD READING") Or (st241 = String.Empty) Then
+                    If (st200 = "BAD READING") Or (st200 = String.Empty) Then
                         serialCOMDiscover.Write("<@:L" & GageID & "06<READ>")
                         Thread.Sleep(300)
-                        st241 = serialCOMDiscover.ReadExisting
+                        st200 = serialCOMDiscover.ReadExisting
                         Thread.Sleep(150)
                         ' On passes 0 to 9 a failed read just tries again. Only the pass with
                         ' Count = 10 marks the gauge as not in setup mode and ends the tick.
                         If Count <= 9 Then
                             Continue For
                         End If
-                        StopInvalidMessaging = True
                         ConnectionStatus.BackColor = Color.Red
                         WirelessGageSetupMode.Text = "The Wireless Gage is not in Setup Mode." & _
                                                      "Please place the Wireless Gauge in Setup Mode"
                         lblLiveProbeReadings.Text = "N/A"
                         Exit Sub
                     Else
-                        StopInvalidMessaging = False
                         WirelessGageSetupMode.Text = ""
                         ConnectionStatus.BackColor = Color.Beige
                     End If
                 Next
 
-                If st241.Length > 0 Then
+                If st200.Length > 0 Then
 
-                    If st241.Contains("9999.99") Then
+                    If st200.Contains("9999.99") Then
                         lblCALNotice.Text = "Gauge must be calibrated before initial use!!!!"
                     End If
 
@@ -90,19 +86,17 @@ Partial Public Class EditGages
                     ' separated. The culture only changes how the battery number is parsed. If the
                     ' decimal separator is neither "." nor ",", nothing is parsed and the labels
                     ' stay as they were.
-                    If DelimitingChar = "." Then
-                        SplitChar = ","
-                        ' vbCrLf is turned into a tab before Chr(13) is stripped. If Chr(13) went
+                    If DecimalSeparator = "." Then
+                        ' vbCrLf is turned into a tab before vbCr is stripped. If vbCr went
                         ' first, the CR LF pair would no longer match and a bare line feed would
                         ' stay in the text. The letters M and E and spaces are removed so only the
                         ' comma-separated fields remain.
-                        st241 = st241.Replace(vbCrLf, Chr(9)).Replace(Chr(26), "").Replace(Chr(12), "").Replace(Chr(13), "").Replace("M", "").Replace(" ", "").Replace("E", "")
-                        tempArray = st241.Split(",")
+                        st200 = st200.Replace(vbCrLf, vbTab).Replace(Chr(26), "").Replace(vbFormFeed, "").Replace(vbCr, "").Replace("M", "").Replace(" ", "").Replace("E", "")
+                        tempArray = st200.Split(",")
                         lblLiveProbeReadings.Text = tempArray(0)
-                    ElseIf DelimitingChar = "," Then
-                        SplitChar = "."
-                        st241 = st241.Replace(vbCrLf, Chr(9)).Replace(Chr(26), "").Replace(Chr(12), "").Replace(Chr(13), "").Replace("M", "").Replace(" ", "").Replace("E", "")
-                        tempArray = st241.Split(",")
+                    ElseIf DecimalSeparator = "," Then
+                        st200 = st200.Replace(vbCrLf, vbTab).Replace(Chr(26), "").Replace(vbFormFeed, "").Replace(vbCr, "").Replace("M", "").Replace(" ", "").Replace("E", "")
+                        tempArray = st200.Split(",")
                         lblLiveProbeReadings.Text = tempArray(0)
 
                     End If
@@ -127,7 +121,6 @@ Partial Public Class EditGages
                         If Count <= 9 Then
                             Continue For
                         End If
-                        StopInvalidMessaging = True
                         ConnectionStatus.BackColor = Color.Red
                         WirelessGageSetupMode.Text = "The Wireless Gage is not in Setup Mode." & _
                                                      "Please place the Wireless Gauge in Setup Mode"
@@ -135,7 +128,6 @@ Partial Public Class EditGages
 
                         Exit Sub
                     Else
-                        StopInvalidMessaging = False
                         WirelessGageSetupMode.Text = ""
                         ConnectionStatus.BackColor = Color.Beige
                     End If
@@ -153,27 +145,25 @@ Partial Public Class EditGages
                         lblCALNotice.Text = "Gauge must be calibrated before initial use!!!!"
                         Exit Sub
                     Else
-                        If DelimitingChar = "." Then
-                            SplitChar = ","
-                            sg_tp = sg_tp.Replace(vbCrLf, Chr(9)).Replace(Chr(26), "").Replace(Chr(12), "").Replace(Chr(13), "").Replace("M", "").Replace(" ", "").Replace("E", "")
+                        If DecimalSeparator = "." Then
+                            sg_tp = sg_tp.Replace(vbCrLf, vbTab).Replace(Chr(26), "").Replace(vbFormFeed, "").Replace(vbCr, "").Replace("M", "").Replace(" ", "").Replace("E", "")
                             tempArray = sg_tp.Split(",")
                             Me.lblLiveReadings.Text = tempArray(0)
                             Me.lblLiveReadings2.Text = tempArray(1)
                             ' The dual seal gap battery value comes from WirelessBATT_DualSG, not
                             ' from this reply. An empty or non-numeric value there makes CSng
                             ' throw and sends the tick to the link-lost dialog.
-                            BatteryLevel_DualSG = CSng(WirelessBATT_DualSG)
+                            BatteryLevel = CSng(WirelessBATT_DualSG)
 
-                        ElseIf DelimitingChar = "," Then
-                            SplitChar = "."
-                            sg_tp = sg_tp.Replace(vbCrLf, Chr(9)).Replace(Chr(26), "").Replace(Chr(12), "").Replace(Chr(13), "").Replace("M", "").Replace(" ", "").Replace("E", "")
+                        ElseIf DecimalSeparator = "," Then
+                            sg_tp = sg_tp.Replace(vbCrLf, vbTab).Replace(Chr(26), "").Replace(vbFormFeed, "").Replace(vbCr, "").Replace("M", "").Replace(" ", "").Replace("E", "")
                             tempArray = sg_tp.Split(",")
                             Me.lblLiveReadings.Text = tempArray(0)
                             Me.lblLiveReadings2.Text = tempArray(1)
                             ' The battery text is parsed with en-US, so a dot is read as the
                             ' decimal point even when the current culture uses a comma. For
                             ' example, "3.85" becomes 3.85 instead of failing or becoming 385.
-                            BatteryLevel_DualSG = CSng(Double.Parse(WirelessBATT_DualSG, New CultureInfo("en-US")))
+                            BatteryLevel = CSng(Double.Parse(WirelessBATT_DualSG, New CultureInfo("en-US")))
 
                         End If
 
@@ -181,7 +171,7 @@ Partial Public Class EditGages
                         ' the higher band. For example, 3.9 shows 100% and 3.75 shows 75%. Values
                         ' below 2 or above 4.5 match no case, so the label, image and notice keep
                         ' what they showed before.
-                        Select Case BatteryLevel_DualSG
+                        Select Case BatteryLevel
                             Case 3.9 To 4.5
                                 lblBatteryLevel_SealGap.Text = "100%"
                                 picBatteryLevels_SG.Image = My.Resources.Battery_Full_75
@@ -227,14 +217,12 @@ Partial Public Class EditGages
                         If Count <= 9 Then
                             Continue For
                         End If
-                        StopInvalidMessaging = True
                         ConnectionStatus.BackColor = Color.Red
                         WirelessGageSetupMode.Text = "The Wireless Gage is not in Setup Mode." & _
                                                      "Please place the Wireless Gauge in Setup Mode"
                         lblLiveProbeReadings.Text = "N/A"
                         Exit Sub
                     Else
-                        StopInvalidMessaging = False
                         WirelessGageSetupMode.Text = ""
                         ConnectionStatus.BackColor = Color.Beige
                     End If
@@ -246,23 +234,21 @@ Partial Public Class EditGages
                         lblCALNotice.Text = "Gauge must be calibrated before initial use!!!!"
                         Exit Sub
                     Else
-                        If DelimitingChar = "." Then
-                            SplitChar = ","
-                            sg_tp = sg_tp.Replace(vbCrLf, Chr(9)).Replace(Chr(26), "").Replace(Chr(12), "").Replace(Chr(13), "").Replace("M", "").Replace(" ", "").Replace("E", "")
+                        If DecimalSeparator = "." Then
+                            sg_tp = sg_tp.Replace(vbCrLf, vbTab).Replace(Chr(26), "").Replace(vbFormFeed, "").Replace(vbCr, "").Replace("M", "").Replace(" ", "").Replace("E", "")
                             tempArray = sg_tp.Split(",")
                             Me.lblLiveReadings.Text = tempArray(0)
-                            BatteryLevel_DualSG = CSng(tempArray(1))
+                            BatteryLevel = CSng(tempArray(1))
 
-                        ElseIf DelimitingChar = "," Then
-                            SplitChar = "."
-                            sg_tp = sg_tp.Replace(vbCrLf, Chr(9)).Replace(Chr(26), "").Replace(Chr(12), "").Replace(Chr(13), "").Replace("M", "").Replace(" ", "").Replace("E", "")
+                        ElseIf DecimalSeparator = "," Then
+                            sg_tp = sg_tp.Replace(vbCrLf, vbTab).Replace(Chr(26), "").Replace(vbFormFeed, "").Replace(vbCr, "").Replace("M", "").Replace(" ", "").Replace("E", "")
                             tempArray = sg_tp.Split(",")
                             Me.lblLiveReadings.Text = tempArray(0)
-                            BatteryLevel_DualSG = CSng(Double.Parse(tempArray(1), New CultureInfo("en-US")))
+                            BatteryLevel = CSng(Double.Parse(tempArray(1), New CultureInfo("en-US")))
 
                         End If
 
-                        Select Case BatteryLevel_DualSG
+                        Select Case BatteryLevel
                             Case 3.9 To 4.5
                                 lblBatteryLevel_SealGap.Text = "100%"
                                 picBatteryLevels_SG.Image = My.Resources.Battery_Full_75
@@ -319,7 +305,6 @@ Partial Public Class EditGages
                         If Count <= 9 Then
                             Continue For
                         End If
-                        StopInvalidMessaging = True
                         ConnectionStatus.BackColor = Color.Red
                         WirelessGageSetupMode.Text = "The Wireless Gage is not in Setup Mode." & _
                                                      "Please place the Wireless Gauge in Setup Mode"
@@ -327,7 +312,6 @@ Partial Public Class EditGages
                         lblLiveReadingsB.Text = "N/A"
                         Exit Sub
                     Else
-                        StopInvalidMessaging = False
                         WirelessGageSetupMode.Text = ""
                         ConnectionStatus.BackColor = Color.Beige
                     End If
@@ -335,19 +319,16 @@ Partial Public Class EditGages
 
                 If sg_tp.Length > 0 And sg_tp.Length < 30 Then
 
-                    If DelimitingChar = "." Then
-                        SplitChar = ","
-                        sg_tp = sg_tp.Replace(vbCrLf, Chr(9)).Replace(Chr(26), "").Replace(Chr(12), "").Replace(Chr(13), "").Replace("M", "").Replace(" ", "").Replace("E", "")
+                    If DecimalSeparator = "." Then
+                        sg_tp = sg_tp.Replace(vbCrLf, vbTab).Replace(Chr(26), "").Replace(vbFormFeed, "").Replace(vbCr, "").Replace("M", "").Replace(" ", "").Replace("E", "")
                         tempArray = sg_tp.Split(",")
                         Me.lblLiveReadings.Text = tempArray(0)
-                    ElseIf DelimitingChar = "," Then
-                        SplitChar = "."
-                        sg_tp = sg_tp.Replace(vbCrLf, Chr(9)).Replace(Chr(26), "").Replace(Chr(12), "").Replace(Chr(13), "").Replace("M", "").Replace(" ", "").Replace("E", "")
+                    ElseIf DecimalSeparator = "," Then
+                        sg_tp = sg_tp.Replace(vbCrLf, vbTab).Replace(Chr(26), "").Replace(vbFormFeed, "").Replace(vbCr, "").Replace("M", "").Replace(" ", "").Replace("E", "")
                         tempArray = sg_tp.Split(",")
                         Me.lblLiveReadings.Text = tempArray(0)
-                    ElseIf DelimitingChar = "," Then
-                        SplitChar = "."
-                        sg_tp = sg_tp.Replace(vbCrLf, Chr(9)).Replace(Chr(26), "").Replace(Chr(12), "").Replace(Chr(13), "").Replace("M", "").Replace(" ", "").Replace("E", "")
+                    ElseIf DecimalSeparator = "," Then
+                        sg_tp = sg_tp.Replace(vbCrLf, vbTab).Replace(Chr(26), "").Replace(vbFormFeed, "").Replace(vbCr, "").Replace("M", "").Replace(" ", "").Replace("E", "")
                         tempArray = sg_tp.Split(",")
                         Me.lblLiveReadings.Text = tempArray(0)
                     End If
@@ -376,24 +357,22 @@ Partial Public Class EditGages
                     ' and image stay on screen.
                     If BatteryLevelConverted.Length > 0 Then
 
-                        If DelimitingChar = "." Then
-                            SplitChar = ","
-                            BatteryLevelConverted = BatteryLevelConverted.Replace(vbCrLf, Chr(9)).Replace(Chr(26), "").Replace(Chr(12), "").Replace(Chr(13), "").Replace("M", "").Replace("TP", "").Replace(" ", "").Replace("E", "")
+                        If DecimalSeparator = "." Then
+                            BatteryLevelConverted = BatteryLevelConverted.Replace(vbCrLf, vbTab).Replace(Chr(26), "").Replace(vbFormFeed, "").Replace(vbCr, "").Replace("M", "").Replace("TP", "").Replace(" ", "").Replace("E", "")
                             tempArray_BATT = BatteryLevelConverted.Split(",")
-                            BatteryLevel_DualSG = CSng(tempArray_BATT(0))
+                            BatteryLevel = CSng(tempArray_BATT(0))
 
-                        ElseIf DelimitingChar = "," Then
-                            SplitChar = "."
-                            BatteryLevelConverted = BatteryLevelConverted.Replace(vbCrLf, Chr(9)).Replace(Chr(26), "").Replace(Chr(12), "").Replace(Chr(13), "").Replace("M", "").Replace("TP", "").Replace(" ", "").Replace("E", "")
+                        ElseIf DecimalSeparator = "," Then
+                            BatteryLevelConverted = BatteryLevelConverted.Replace(vbCrLf, vbTab).Replace(Chr(26), "").Replace(vbFormFeed, "").Replace(vbCr, "").Replace("M", "").Replace("TP", "").Replace(" ", "").Replace("E", "")
                             tempArray_BATT = BatteryLevelConverted.Split(",")
-                            BatteryLevel_DualSG = CSng(tempArray_BATT(0))
-                            BatteryLevel_DualSG = CSng(Double.Parse(tempArray_BATT(0), New CultureInfo("en-US")))
+                            BatteryLevel = CSng(tempArray_BATT(0))
+                            BatteryLevel = CSng(Double.Parse(tempArray_BATT(0), New CultureInfo("en-US")))
                         End If
 
                         ' This range tops out at 4.2 instead of 4.5. Any value outside 3.2 to 4.2
                         ' falls to Case Else, shows 0% with the empty image and raises the
                         ' recharge notice.
-                        Select Case BatteryLevel_DualSG
+                        Select Case BatteryLevel
                             Case 3.9 To 4.2
                                 lblBatteryLevel_TP.Text = "100%"
                                 picBatteryLevels_TP.Image = My.Resources.Battery_Full_75
@@ -448,7 +427,6 @@ Partial Public Class EditGages
                         If Count <= 9 Then
                             Continue For
                         End If
-                        StopInvalidMessaging = True
                         ConnectionStatus.BackColor = Color.Red
                         WirelessGageSetupMode.Text = "The Wireless Gage is not in Setup Mode." & _
                                                      "Please place the Wireless Gauge in Setup Mode"
@@ -456,7 +434,6 @@ Partial Public Class EditGages
                         lblLiveReadingsGap.Text = "N/A"
                         Exit Sub
                     Else
-                        StopInvalidMessaging = False
                         WirelessGageSetupMode.Text = ""
                         ConnectionStatus.BackColor = Color.Beige
                     End If
@@ -464,14 +441,12 @@ Partial Public Class EditGages
 
                 If sg_tp.Length > 0 And sg_tp.Length < 30 And sg_tp.Contains(",") Then
 
-                    If DelimitingChar = "." Then
-                        SplitChar = ","
-                        sg_tp = sg_tp.Replace(vbCrLf, Chr(9)).Replace(Chr(26), "").Replace(Chr(12), "").Replace(Chr(13), "").Replace("M", "").Replace(" ", "").Replace("E", "")
+                    If DecimalSeparator = "." Then
+                        sg_tp = sg_tp.Replace(vbCrLf, vbTab).Replace(Chr(26), "").Replace(vbFormFeed, "").Replace(vbCr, "").Replace("M", "").Replace(" ", "").Replace("E", "")
                         tempArray = sg_tp.Split(",")
                         Me.lblLiveReadings.Text = tempArray(0)
-                    ElseIf DelimitingChar = "," Then
-                        SplitChar = "."
-                        sg_tp = sg_tp.Replace(vbCrLf, Chr(9)).Replace(Chr(26), "").Replace(Chr(12), "").Replace(Chr(13), "").Replace("M", "").Replace(" ", "").Replace("E", "")
+                    ElseIf DecimalSeparator = "," Then
+                        sg_tp = sg_tp.Replace(vbCrLf, vbTab).Replace(Chr(26), "").Replace(vbFormFeed, "").Replace(vbCr, "").Replace("M", "").Replace(" ", "").Replace("E", "")
                         tempArray = sg_tp.Split(",")
                         Me.lblLiveReadings.Text = tempArray(0)
                     End If
@@ -485,20 +460,18 @@ Partial Public Class EditGages
 
                     If BatteryLevelConverted.Length > 0 Then
 
-                        If DelimitingChar = "." Then
-                            SplitChar = ","
-                            BatteryLevelConverted = BatteryLevelConverted.Replace(vbCrLf, Chr(9)).Replace(Chr(26), "").Replace(Chr(12), "").Replace(Chr(13), "").Replace("M", "").Replace("TP", "").Replace(" ", "").Replace("E", "")
+                        If DecimalSeparator = "." Then
+                            BatteryLevelConverted = BatteryLevelConverted.Replace(vbCrLf, vbTab).Replace(Chr(26), "").Replace(vbFormFeed, "").Replace(vbCr, "").Replace("M", "").Replace("TP", "").Replace(" ", "").Replace("E", "")
                             tempArray_BATT = BatteryLevelConverted.Split(",")
-                            BatteryLevel_DualSG = CSng(tempArray_BATT(0))
-                        ElseIf DelimitingChar = "," Then
-                            SplitChar = "."
-                            BatteryLevelConverted = BatteryLevelConverted.Replace(vbCrLf, Chr(9)).Replace(Chr(26), "").Replace(Chr(12), "").Replace(Chr(13), "").Replace("M", "").Replace("TP", "").Replace(" ", "").Replace("E", "")
+                            BatteryLevel = CSng(tempArray_BATT(0))
+                        ElseIf DecimalSeparator = "," Then
+                            BatteryLevelConverted = BatteryLevelConverted.Replace(vbCrLf, vbTab).Replace(Chr(26), "").Replace(vbFormFeed, "").Replace(vbCr, "").Replace("M", "").Replace("TP", "").Replace(" ", "").Replace("E", "")
                             tempArray_BATT = BatteryLevelConverted.Split(",")
-                            BatteryLevel_DualSG = CSng(tempArray_BATT(0))
-                            BatteryLevel_DualSG = CSng(Double.Parse(tempArray_BATT(0), New CultureInfo("en-US")))
+                            BatteryLevel = CSng(tempArray_BATT(0))
+                            BatteryLevel = CSng(Double.Parse(tempArray_BATT(0), New CultureInfo("en-US")))
                         End If
 
-                        Select Case BatteryLevel_DualSG
+                        Select Case BatteryLevel
                             Case 3.9 To 4.2
                                 lblBatteryLevel_241.Text = "100%"
                                 picBatteryLevels_241.Image = My.Resources.Battery_Full_75

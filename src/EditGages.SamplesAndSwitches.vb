@@ -6,7 +6,7 @@ Partial Public Class EditGages
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Chooses which axis the TP sample steps drive. Nothing in this file sets it.
+    ''' Chooses which axis the TP sample steps drive. grpTPAxisMaster_Enter sets it False and grpTPBXisMaster_Enter sets it True.
     ''' </summary>
     Private Cal_B_Axis As Boolean
     ''' <summary>
