@@ -17,8 +17,8 @@ Partial Public Class EditGages
     ''' </summary>
     Private Sub LoadGaugeInformation()
         ' Load menu based on gauge type selected
-        Dim count, binaryToDecimalConversion As Integer
-        Dim loop1 As Byte, loop2 As Integer
+        Dim bitIndex As Integer
+        Dim configByte As Byte, bitMask As Integer
         Dim cnvrtBin2Dec As String
         Try
 
@@ -49,37 +49,35 @@ Partial Public Class EditGages
                     ' makes Asc throw, and a code above 255 makes CByte throw; both go to the
                     ' Catch.
                     Module1.wirelessArray(6) = "&H" & Hex(Asc(Module1.wirelessArray(6)))
-                    count = 0
-                    loop1 = CByte(Module1.wirelessArray(6))
-                    loop2 = 1
+                    bitIndex = 0
+                    configByte = CByte(Module1.wirelessArray(6))
+                    bitMask = 1
                     cnvrtBin2Dec = ""
-                    ' Each pass tests one bit with the mask in loop2 (1, 2, 4, ...) and stores 0
+                    ' Each pass tests one bit with the mask in bitMask (1, 2, 4, ...) and stores 0
                     ' or 1 at the same index. For 65 (binary 01000001), indexes 0 and 6 get 1 and
                     ' the rest get 0.
-                    While loop2 <= 128
+                    While bitMask <= 128
                         ' Determine Binary Value for the 8 bits.
                         'reset the string (for the next byte ie iByte2)
                         cnvrtBin2Dec = String.Empty
                         'if first bit set to 1 then add 1 to the string
-                        If (loop1 And loop2) Then
+                        If (configByte And bitMask) Then
                             ' The string is cleared at the top of every pass, so CInt here only
                             ' ever sees "1" or "0".
                             cnvrtBin2Dec = "1" & cnvrtBin2Dec
-                            binaryToDecimalConversion = CInt(cnvrtBin2Dec)
-                            ConfigurationByteArray(count) = binaryToDecimalConversion
+                            ConfigurationByteArray(bitIndex) = CInt(cnvrtBin2Dec)
                         Else
                             'if first bit not set to 1 then add 0 to the string
                             cnvrtBin2Dec = "0" & cnvrtBin2Dec
-                            binaryToDecimalConversion = CInt(cnvrtBin2Dec)
-                            ConfigurationByteArray(count) = binaryToDecimalConversion
+                            ConfigurationByteArray(bitIndex) = CInt(cnvrtBin2Dec)
                         End If
                         ' Doubling moves the mask to the next bit; the loop ends after the mask 128,
                         ' so the eight bits are read.
-                        loop2 = loop2 + loop2
-                        count = count + 1
+                        bitMask = bitMask + bitMask
+                        bitIndex = bitIndex + 1
                     End While
 
-                    If loop1 And 32768 Then
+                    If configByte And 32768 Then
                         cnvrtBin2Dec = "1" & cnvrtBin2Dec
                     Else
                         cnvrtBin2Dec = "0" & cnvrtBin2Dec
@@ -177,32 +175,30 @@ Partial Public Class EditGages
                     Module1.wirelessArray(6) = "&H" & Hex(Asc(Module1.wirelessArray(6)))
 
 
-                    count = 0
+                    bitIndex = 0
 
-                    loop1 = CByte(Module1.wirelessArray(6))
+                    configByte = CByte(Module1.wirelessArray(6))
 
-                    loop2 = 1
+                    bitMask = 1
                     cnvrtBin2Dec = ""
-                    While loop2 <= 128
+                    While bitMask <= 128
                         ' Determine Binary Value for the 8 bits.
                         'reset the string (for the next byte ie iByte2)
                         cnvrtBin2Dec = String.Empty
                         'if first bit set to 1 then add 1 to the string
-                        If (loop1 And loop2) Then
+                        If (configByte And bitMask) Then
                             cnvrtBin2Dec = "1" & cnvrtBin2Dec
-                            binaryToDecimalConversion = CInt(cnvrtBin2Dec)
-                            ConfigurationByteArray(count) = binaryToDecimalConversion
+                            ConfigurationByteArray(bitIndex) = CInt(cnvrtBin2Dec)
                         Else
                             'if first bit not set to 1 then add 0 to the string
                             cnvrtBin2Dec = "0" & cnvrtBin2Dec
-                            binaryToDecimalConversion = CInt(cnvrtBin2Dec)
-                            ConfigurationByteArray(count) = binaryToDecimalConversion
+                            ConfigurationByteArray(bitIndex) = CInt(cnvrtBin2Dec)
                         End If
-                        loop2 = loop2 + loop2
-                        count = count + 1
+                        bitMask = bitMask + bitMask
+                        bitIndex = bitIndex + 1
                     End While
 
-                    If loop1 And 32768 Then
+                    If configByte And 32768 Then
                         cnvrtBin2Dec = "1" & cnvrtBin2Dec
                     Else
                         cnvrtBin2Dec = "0" & cnvrtBin2Dec
@@ -257,32 +253,30 @@ Partial Public Class EditGages
                     ' The configuration character is decoded the same way as in the SG branches.
                     Module1.wirelessArray(6) = "&H" & Hex(Asc(Module1.wirelessArray(6)))
 
-                    count = 0
+                    bitIndex = 0
 
-                    loop1 = CByte(Module1.wirelessArray(6))
+                    configByte = CByte(Module1.wirelessArray(6))
 
-                    loop2 = 1
+                    bitMask = 1
                     cnvrtBin2Dec = ""
-                    While loop2 <= 128
+                    While bitMask <= 128
                         ' Determine Binary Value for the 8 bits.
                         'reset the string (for the next byte ie iByte2)
                         cnvrtBin2Dec = String.Empty
                         'if first bit set to 1 then add 1 to the string
-                        If (loop1 And loop2) Then
+                        If (configByte And bitMask) Then
                             cnvrtBin2Dec = "1" & cnvrtBin2Dec
-                            binaryToDecimalConversion = CInt(cnvrtBin2Dec)
-                            ConfigurationByteArray(count) = binaryToDecimalConversion
+                            ConfigurationByteArray(bitIndex) = CInt(cnvrtBin2Dec)
                         Else
                             'if first bit not set to 1 then add 0 to the string
                             cnvrtBin2Dec = "0" & cnvrtBin2Dec
-                            binaryToDecimalConversion = CInt(cnvrtBin2Dec)
-                            ConfigurationByteArray(count) = binaryToDecimalConversion
+                            ConfigurationByteArray(bitIndex) = CInt(cnvrtBin2Dec)
                         End If
-                        loop2 = loop2 + loop2
-                        count = count + 1
+                        bitMask = bitMask + bitMask
+                        bitIndex = bitIndex + 1
                     End While
 
-                    If loop1 And 32768 Then
+                    If configByte And 32768 Then
                         cnvrtBin2Dec = "1" & cnvrtBin2Dec
                     Else
                         cnvrtBin2Dec = "0" & cnvrtBin2Dec
@@ -344,32 +338,30 @@ Partial Public Class EditGages
                     Module1.wirelessArray(6) = "&H" & Hex(Asc(Module1.wirelessArray(6)))
 
 
-                    count = 0
+                    bitIndex = 0
 
-                    loop1 = CByte(Module1.wirelessArray(6))
+                    configByte = CByte(Module1.wirelessArray(6))
 
-                    loop2 = 1
+                    bitMask = 1
                     cnvrtBin2Dec = ""
-                    While loop2 <= 128
+                    While bitMask <= 128
                         ' Determine Binary Value for the 8 bits.
                         'reset the string (for the next byte ie iByte2)
                         cnvrtBin2Dec = String.Empty
                         'if first bit set to 1 then add 1 to the string
-                        If (loop1 And loop2) Then
+                        If (configByte And bitMask) Then
                             cnvrtBin2Dec = "1" & cnvrtBin2Dec
-                            binaryToDecimalConversion = CInt(cnvrtBin2Dec)
-                            ConfigurationByteArray(count) = binaryToDecimalConversion
+                            ConfigurationByteArray(bitIndex) = CInt(cnvrtBin2Dec)
                         Else
                             'if first bit not set to 1 then add 0 to the string
                             cnvrtBin2Dec = "0" & cnvrtBin2Dec
-                            binaryToDecimalConversion = CInt(cnvrtBin2Dec)
-                            ConfigurationByteArray(count) = binaryToDecimalConversion
+                            ConfigurationByteArray(bitIndex) = CInt(cnvrtBin2Dec)
                         End If
-                        loop2 = loop2 + loop2
-                        count = count + 1
+                        bitMask = bitMask + bitMask
+                        bitIndex = bitIndex + 1
                     End While
 
-                    If loop1 And 32768 Then
+                    If configByte And 32768 Then
                         cnvrtBin2Dec = "1" & cnvrtBin2Dec
                     Else
                         cnvrtBin2Dec = "0" & cnvrtBin2Dec
@@ -458,30 +450,28 @@ Partial Public Class EditGages
 
                     ' Bits 2 and 3 give the flush and gap signs.
                     Module1.wirelessArray(6) = "&H" & Hex(Asc(Module1.wirelessArray(6)))
-                    count = 0
-                    loop1 = CByte(Module1.wirelessArray(6))
-                    loop2 = 1
+                    bitIndex = 0
+                    configByte = CByte(Module1.wirelessArray(6))
+                    bitMask = 1
                     cnvrtBin2Dec = ""
-                    While loop2 <= 128
+                    While bitMask <= 128
                         ' Determine Binary Value for the 8 bits.
                         'reset the string (for the next byte ie iByte2)
                         cnvrtBin2Dec = String.Empty
                         'if first bit set to 1 then add 1 to the string
-                        If (loop1 And loop2) Then
+                        If (configByte And bitMask) Then
                             cnvrtBin2Dec = "1" & cnvrtBin2Dec
-                            binaryToDecimalConversion = CInt(cnvrtBin2Dec)
-                            ConfigurationByteArray(count) = binaryToDecimalConversion
+                            ConfigurationByteArray(bitIndex) = CInt(cnvrtBin2Dec)
                         Else
                             'if first bit not set to 1 then add 0 to the string
                             cnvrtBin2Dec = "0" & cnvrtBin2Dec
-                            binaryToDecimalConversion = CInt(cnvrtBin2Dec)
-                            ConfigurationByteArray(count) = binaryToDecimalConversion
+                            ConfigurationByteArray(bitIndex) = CInt(cnvrtBin2Dec)
                         End If
-                        loop2 = loop2 + loop2
-                        count = count + 1
+                        bitMask = bitMask + bitMask
+                        bitIndex = bitIndex + 1
                     End While
 
-                    If loop1 And 32768 Then
+                    If configByte And 32768 Then
                         cnvrtBin2Dec = "1" & cnvrtBin2Dec
                     Else
                         cnvrtBin2Dec = "0" & cnvrtBin2Dec
@@ -545,7 +535,7 @@ Partial Public Class EditGages
                 ' This branch is chosen by index 9 of wirelessArray, but every value below comes
                 ' from WirelessArrayGWHIZ. It is reached only when none of the model tests before
                 ' it match.
-                count = 0
+                bitIndex = 0
 
                 txtGageModelGWHIZ.Text = Module1.WirelessArrayGWHIZ(3)
                 txtIDGWHIZ.Text = Module1.WirelessArrayGWHIZ(4)
@@ -589,13 +579,13 @@ Partial Public Class EditGages
                 ' Index 24 holds the display flags and index 25 the send flags. Characters 0, 2, 3
                 ' and 4 are read from each, and character 1 is skipped. A string shorter than five
                 ' characters throws into the Catch.
-                Dim CurrentGWHIZTransmitPeriod() As Char = Module1.WirelessArrayGWHIZ(24).ToCharArray()    'Get current and send transmit period back
-                Dim CurrentGWHIZSendPeriod() As Char = Module1.WirelessArrayGWHIZ(25).ToCharArray()       ' Get current and send transmit period back
+                Dim DisplayParameters() As Char = Module1.WirelessArrayGWHIZ(24).ToCharArray()
+                Dim SendParameters() As Char = Module1.WirelessArrayGWHIZ(25).ToCharArray()
 
                 Thread.Sleep(500)
 
                 'Time
-                If CurrentGWHIZTransmitPeriod(0) = "0" Then
+                If DisplayParameters(0) = "0" Then
                     chkDisplayGWHIZTime.Checked = False
                     Thread.Sleep(500)
                 Else
@@ -604,7 +594,7 @@ Partial Public Class EditGages
                 End If
 
                 'Velocity
-                If CurrentGWHIZTransmitPeriod(2) = "0" Then
+                If DisplayParameters(2) = "0" Then
                     chkDisplayGWHIZVel.Checked = False
                     Thread.Sleep(500)
                 Else
@@ -613,7 +603,7 @@ Partial Public Class EditGages
                 End If
 
                 'Force
-                If CurrentGWHIZTransmitPeriod(3) = "0" Then
+                If DisplayParameters(3) = "0" Then
                     chkDisplayGWHIZForce.Checked = False
                     Thread.Sleep(500)
                 Else
@@ -622,7 +612,7 @@ Partial Public Class EditGages
                 End If
 
                 'Work
-                If CurrentGWHIZTransmitPeriod(4) = "0" Then
+                If DisplayParameters(4) = "0" Then
                     chkDisplayGWHIZWork.Checked = False
                     Thread.Sleep(500)
                 Else
@@ -634,7 +624,7 @@ Partial Public Class EditGages
 
                 'Send data out of G-whiz gauge
                 'Time
-                If CurrentGWHIZSendPeriod(0) = "0" Then
+                If SendParameters(0) = "0" Then
                     chkSendGWHIZTime.Checked = False
                     Thread.Sleep(500)
                 Else
@@ -643,7 +633,7 @@ Partial Public Class EditGages
                     chkSendGWHIZTime.Checked = True
                 End If
 
-                If CurrentGWHIZSendPeriod(2) = "0" Then
+                If SendParameters(2) = "0" Then
                     chkSendGWHIZVel.Checked = False
                     Thread.Sleep(500)
                 Else
@@ -652,7 +642,7 @@ Partial Public Class EditGages
                 End If
 
                 'Force
-                If CurrentGWHIZSendPeriod(3) = "0" Then
+                If SendParameters(3) = "0" Then
                     chkSendGWHIZForce.Checked = False
                     Thread.Sleep(500)
                 Else
@@ -661,7 +651,7 @@ Partial Public Class EditGages
                 End If
 
                 'Work
-                If CurrentGWHIZSendPeriod(4) = "0" Then
+                If SendParameters(4) = "0" Then
                     chkSendGWHIZWork.Checked = False
                     Thread.Sleep(500)
                 Else

@@ -22,7 +22,7 @@ Partial Public Class EditGages
         Try
 
             Dim PB_State As String
-            Dim unitstate As String
+            Dim GageCommand As String
             Dim TimeString As String
             ' "DualSG" is tested before "SG" because any type text containing "DualSG" also
             ' contains "SG". The Exit Sub after the timeout block is what stops the SG
@@ -35,7 +35,6 @@ Partial Public Class EditGages
                 ' device. An empty label box is skipped and nothing is sent for it.
                 If txtGaugeLabel.Text <> String.Empty Then
                     If txtGaugeLabel.Text.Length = 7 Then
-                        Dim GageLabel As String = txtGaugeLabel.Text
                         Dim GLString As String
 
                         ' The two digits after GageID equal the character count of the bracketed
@@ -43,7 +42,7 @@ Partial Public Class EditGages
                         ' ">" is 12. That is why the label must be exactly 7 characters. Every
                         ' command here follows the same count: OFFSET 15, SPAN 13, GAGE 8, PB 6,
                         ' TIMEOUT 11.
-                        GLString = "<@:L" & GageID & "12<GL," & GageLabel & ">"
+                        GLString = "<@:L" & GageID & "12<GL," & txtGaugeLabel.Text & ">"
                         serialCOMDiscover.WriteLine(GLString)
                         ErrWarning.Clear()
                     Else
@@ -160,25 +159,25 @@ Partial Public Class EditGages
                 ' cleared right after. A second click does not resend it. The values 1, 2, 4 and 8
                 ' are separate powers of two, one per switch.
                 If Unit_State_Switch = True Then
-                    unitstate = "<@:L" & GageID & "08<GAGE,1>"
-                    serialCOMDiscover.WriteLine(unitstate)
+                    GageCommand = "<@:L" & GageID & "08<GAGE,1>"
+                    serialCOMDiscover.WriteLine(GageCommand)
                     Unit_State_Switch = False
                 End If
 
                 If Buzzer_State_Switch = True Then
-                    unitstate = "<@:L" & GageID & "08<GAGE,2>"
-                    serialCOMDiscover.WriteLine(unitstate)
+                    GageCommand = "<@:L" & GageID & "08<GAGE,2>"
+                    serialCOMDiscover.WriteLine(GageCommand)
                     Buzzer_State_Switch = False
                 End If
 
                 If Signs_State_Switch = True Then
-                    unitstate = "<@:L" & GageID & "08<GAGE,4>"
-                    serialCOMDiscover.WriteLine(unitstate)
+                    GageCommand = "<@:L" & GageID & "08<GAGE,4>"
+                    serialCOMDiscover.WriteLine(GageCommand)
                     Signs_State_Switch = False
                 End If
                 If Signs_State_SwitchSG_B_Axis = True Then
-                    unitstate = "<@:L" & GageID & "08<GAGE,8>"
-                    serialCOMDiscover.WriteLine(unitstate)
+                    GageCommand = "<@:L" & GageID & "08<GAGE,8>"
+                    serialCOMDiscover.WriteLine(GageCommand)
                     Signs_State_SwitchSG_B_Axis = False
                 End If
                 ' Accepts a single digit or text starting with "0", such as "3" or "05". "12" and
@@ -212,10 +211,9 @@ Partial Public Class EditGages
 
                 If txtGaugeLabel.Text <> String.Empty Then
                     If txtGaugeLabel.Text.Length = 7 Then
-                        Dim GageLabel As String = txtGaugeLabel.Text
                         Dim GLString As String
 
-                        GLString = "<@:L" & GageID & "12<GL," & GageLabel & ">"
+                        GLString = "<@:L" & GageID & "12<GL," & txtGaugeLabel.Text & ">"
                         serialCOMDiscover.WriteLine(GLString)
                         ErrWarning.Clear()
                     Else
@@ -305,20 +303,20 @@ Partial Public Class EditGages
                 End If
 
                 If Unit_State_Switch = True Then
-                    unitstate = "<@:L" & GageID & "08<GAGE,1>"
-                    serialCOMDiscover.WriteLine(unitstate)
+                    GageCommand = "<@:L" & GageID & "08<GAGE,1>"
+                    serialCOMDiscover.WriteLine(GageCommand)
                     Unit_State_Switch = False
                 End If
 
                 If Buzzer_State_Switch = True Then
-                    unitstate = "<@:L" & GageID & "08<GAGE,2>"
-                    serialCOMDiscover.WriteLine(unitstate)
+                    GageCommand = "<@:L" & GageID & "08<GAGE,2>"
+                    serialCOMDiscover.WriteLine(GageCommand)
                     Buzzer_State_Switch = False
                 End If
 
                 If Signs_State_Switch = True Then
-                    unitstate = "<@:L" & GageID & "08<GAGE,4>"
-                    serialCOMDiscover.WriteLine(unitstate)
+                    GageCommand = "<@:L" & GageID & "08<GAGE,4>"
+                    serialCOMDiscover.WriteLine(GageCommand)
                     Signs_State_Switch = False
                 End If
                 If chkPushReverse.Checked = True Then
@@ -379,14 +377,13 @@ Partial Public Class EditGages
             Dim OffsetFString As String
             Dim SpanFString As String
             Dim ProbeTimeString As String
-            Dim unitstate As String
+            Dim GageCommand As String
 
             If txtProbeLabel.Text <> String.Empty Then
                 If txtProbeLabel.Text.Length = 7 Then
-                    Dim GageLabel As String = txtProbeLabel.Text
                     Dim GLString As String
 
-                    GLString = "<@:L" & GageID & "12<GL," & GageLabel & ">"
+                    GLString = "<@:L" & GageID & "12<GL," & txtProbeLabel.Text & ">"
                     serialCOMDiscover.WriteLine(GLString)
                     ErrWarning.Clear()
                 Else
@@ -460,20 +457,20 @@ Partial Public Class EditGages
             ErrWarning.Clear()
 
             If Unit_State_Switch = True Then
-                unitstate = "<@:L" & GageID & "08<GAGE,1>"
-                serialCOMDiscover.WriteLine(unitstate)
+                GageCommand = "<@:L" & GageID & "08<GAGE,1>"
+                serialCOMDiscover.WriteLine(GageCommand)
                 Unit_State_Switch = False
             End If
 
             If Buzzer_State_Switch = True Then
-                unitstate = "<@:L" & GageID & "08<GAGE,2>"
-                serialCOMDiscover.WriteLine(unitstate)
+                GageCommand = "<@:L" & GageID & "08<GAGE,2>"
+                serialCOMDiscover.WriteLine(GageCommand)
                 Buzzer_State_Switch = False
             End If
 
             If Signs_State_Switch = True Then
-                unitstate = "<@:L" & GageID & "08<GAGE,4>"
-                serialCOMDiscover.WriteLine(unitstate)
+                GageCommand = "<@:L" & GageID & "08<GAGE,4>"
+                serialCOMDiscover.WriteLine(GageCommand)
                 Signs_State_Switch = False
             End If
 

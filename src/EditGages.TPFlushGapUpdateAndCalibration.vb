@@ -11,14 +11,13 @@ Partial Public Class EditGages
         ' command is "<@:L" + GageID + two digits + payload, and the two digits equal the payload
         ' length. For example, "<GL," plus 7 characters plus ">" is 12.
         Dim PrintOut As String
-        Dim Gagetimeout As String
-        Dim Time_Out_Width As Integer
+        Dim ZeroCommand As String
+        Dim TimeOutMinutes As Integer
 
-        Dim Label As String
         Dim TPOffsetA As String
         Dim TPOffsetB As String
         Dim Span As String
-        Dim UnitChange As String
+        Dim GageCommand As String
         Dim TimeOutWrite As String
 
         Dim OffsetXValue As Integer
@@ -31,8 +30,7 @@ Partial Public Class EditGages
             ' handler, which keeps the payload at the 12 characters the prefix announces.
             If Not txtTPLabel.Text = String.Empty Then
                 If txtTPLabel.Text.Length = 7 Then
-                    Label = txtTPLabel.Text
-                    TimeOutWrite = "<@:L" + GageID + "12<GL," + Label + ">"
+                    TimeOutWrite = "<@:L" + GageID + "12<GL," + txtTPLabel.Text + ">"
                     serialCOMDiscover.WriteLine(TimeOutWrite)
                     ErrWarning.Clear()
                 Else
@@ -186,16 +184,16 @@ Partial Public Class EditGages
 
         'Set Unit State of Measure
         If Unit_State_Switch = True Then
-            UnitChange = "<@:L" + GageID + "08<GAGE,1>"
-            serialCOMDiscover.WriteLine(UnitChange)
+            GageCommand = "<@:L" + GageID + "08<GAGE,1>"
+            serialCOMDiscover.WriteLine(GageCommand)
             Unit_State_Switch = False
         End If
 
         'Finished Setting Unit State of Measure
         'Activate Calculations State
         If ActivateTPCalculation <> (ConfigurationByteArray(5) = 1) Then
-            UnitChange = "<@:L" + GageID + "08<GAGE,P>"
-            serialCOMDiscover.WriteLine(UnitChange)
+            GageCommand = "<@:L" + GageID + "08<GAGE,P>"
+            serialCOMDiscover.WriteLine(GageCommand)
             ConfigurationByteArray(5) = ConfigurationByteArray(5) Xor 1
         End If
 
@@ -203,22 +201,22 @@ Partial Public Class EditGages
         If Buzzer_State_Switch = True Then
             ' The buzzer and sign flags are one-shot. Each is cleared after its command goes out,
             ' so a later Update click does not resend it until the flag is set again.
-            UnitChange = "<@:L" + GageID + "08<GAGE,2>"
-            serialCOMDiscover.WriteLine(UnitChange)
+            GageCommand = "<@:L" + GageID + "08<GAGE,2>"
+            serialCOMDiscover.WriteLine(GageCommand)
             Buzzer_State_Switch = False
         End If
 
         'Set Enable Sign Setting Flag
         If Signs_State_Switch_A_Axis = True Then
-            UnitChange = "<@:L" + GageID + "08<GAGE,4>"
-            serialCOMDiscover.WriteLine(UnitChange)
+            GageCommand = "<@:L" + GageID + "08<GAGE,4>"
+            serialCOMDiscover.WriteLine(GageCommand)
             Signs_State_Switch_A_Axis = False
         End If
 
         'Set Enable Sign Setting Flag
         If Signs_State_Switch_B_Axis = True Then
-            UnitChange = "<@:L" + GageID + "08<GAGE,8>"
-            serialCOMDiscover.WriteLine(UnitChange)
+            GageCommand = "<@:L" + GageID + "08<GAGE,8>"
+            serialCOMDiscover.WriteLine(GageCommand)
             Signs_State_Switch_B_Axis = False
         End If
 
@@ -228,8 +226,8 @@ Partial Public Class EditGages
             ' with "0". The integer is sent, so "03" goes out as "<TIMEOUT,3>", which is the 11
             ' characters the prefix expects.
             If (txtTPTimeOut.Text.Length = 1 Or txtTPTimeOut.Text.StartsWith("0") = True) And IsNumeric(txtTPTimeOut.Text) AndAlso CInt(txtTPTimeOut.Text) <= 9 Then
-                Time_Out_Width = CInt(txtTPTimeOut.Text)
-                TimeOutWrite = "<@:L" + GageID + "11<TIMEOUT," & Time_Out_Width & ">"
+                TimeOutMinutes = CInt(txtTPTimeOut.Text)
+                TimeOutWrite = "<@:L" + GageID + "11<TIMEOUT," & TimeOutMinutes & ">"
                 serialCOMDiscover.WriteLine(TimeOutWrite)
                 ErrWarning.Clear()
                 'Clear error if out of range
@@ -246,8 +244,8 @@ Partial Public Class EditGages
         If Zero_Gauge = True Then
             ' Zeroing is sent last, after every other setting has been accepted. The flag is
             ' cleared so the next Update does not zero again.
-            Gagetimeout = "<@:L" + GageID + "06<ZERO>"
-            serialCOMDiscover.WriteLine(Gagetimeout)
+            ZeroCommand = "<@:L" + GageID + "06<ZERO>"
+            serialCOMDiscover.WriteLine(ZeroCommand)
             Zero_Gauge = False
             rdoTPNormal.Checked = True
         End If
@@ -268,14 +266,13 @@ Partial Public Class EditGages
         ' and Y axes and the same four-digit formatting. The values go into the same wirelessArray
         ' slots: 9, 14, 8 and 13.
         Dim PrintOut As String
-        Dim Gagetimeout As String
-        Dim Time_Out_Width As Integer
+        Dim ZeroCommand As String
+        Dim TimeOutMinutes As Integer
 
-        Dim Label As String
         Dim OffsetFlush As String
         Dim OffsetGap As String
         Dim Span As String
-        Dim UnitChange As String
+        Dim GageCommand As String
         Dim TimeOutWrite As String
 
         Dim OffsetFlushValue As Integer
@@ -288,8 +285,7 @@ Partial Public Class EditGages
             ' buzzer, sign, timeout and zero steps below run for any gauge type.
             If Not txtFGLabel.Text = String.Empty Then
                 If txtFGLabel.Text.Length = 7 Then
-                    Label = txtFGLabel.Text
-                    TimeOutWrite = "<@:L" + GageID + "12<GL," + Label + ">"
+                    TimeOutWrite = "<@:L" + GageID + "12<GL," + txtFGLabel.Text + ">"
                     serialCOMDiscover.WriteLine(TimeOutWrite)
                     ErrWarning.Clear()
                 Else
@@ -434,30 +430,30 @@ Partial Public Class EditGages
         If Unit_State_Switch = True Then
             ' Here the unit command depends on Unit_State_Switch, which is cleared once the
             ' command is sent.
-            UnitChange = "<@:L" + GageID + "08<GAGE,1>"
-            serialCOMDiscover.WriteLine(UnitChange)
+            GageCommand = "<@:L" + GageID + "08<GAGE,1>"
+            serialCOMDiscover.WriteLine(GageCommand)
             Unit_State_Switch = False
         End If
 
 
         'Set Enable Maual Buzzer
         If Buzzer_State_Switch = True Then
-            UnitChange = "<@:L" + GageID + "08<GAGE,2>"
-            serialCOMDiscover.WriteLine(UnitChange)
+            GageCommand = "<@:L" + GageID + "08<GAGE,2>"
+            serialCOMDiscover.WriteLine(GageCommand)
             Buzzer_State_Switch = False
         End If
 
         'Set Enable Sign Setting Flag
         If Signs_State_Switch_Flush = True Then
-            UnitChange = "<@:L" + GageID + "08<GAGE,4>"
-            serialCOMDiscover.WriteLine(UnitChange)
+            GageCommand = "<@:L" + GageID + "08<GAGE,4>"
+            serialCOMDiscover.WriteLine(GageCommand)
             Signs_State_Switch_Flush = False
         End If
 
         'Set Enable Sign Setting Flag
         If Signs_State_Switch_Gap = True Then
-            UnitChange = "<@:L" + GageID + "08<GAGE,8>"
-            serialCOMDiscover.WriteLine(UnitChange)
+            GageCommand = "<@:L" + GageID + "08<GAGE,8>"
+            serialCOMDiscover.WriteLine(GageCommand)
             Signs_State_Switch_Gap = False
         End If
 
@@ -465,8 +461,8 @@ Partial Public Class EditGages
         'Change Time Out
         If Not txtFGTimeOut.Text = String.Empty Then
             If (txtFGTimeOut.Text.Length = 1 Or txtFGTimeOut.Text.StartsWith("0") = True) And IsNumeric(txtFGTimeOut.Text) AndAlso CInt(txtFGTimeOut.Text) <= 9 Then
-                Time_Out_Width = CInt(txtFGTimeOut.Text)
-                TimeOutWrite = "<@:L" + GageID + "11<TIMEOUT," & Time_Out_Width & ">"
+                TimeOutMinutes = CInt(txtFGTimeOut.Text)
+                TimeOutWrite = "<@:L" + GageID + "11<TIMEOUT," & TimeOutMinutes & ">"
                 serialCOMDiscover.WriteLine(TimeOutWrite)
                 ErrWarning.Clear()
                 'Clear error if out of range
@@ -481,8 +477,8 @@ Partial Public Class EditGages
 
         'Zero Position Command              
         If Zero_Gauge = True Then
-            Gagetimeout = "<@:L" + GageID + "06<ZERO>"
-            serialCOMDiscover.WriteLine(Gagetimeout)
+            ZeroCommand = "<@:L" + GageID + "06<ZERO>"
+            serialCOMDiscover.WriteLine(ZeroCommand)
             Zero_Gauge = False
             rdoFGNormal.Checked = True
         End If

@@ -94,7 +94,7 @@ Partial Public Class EditGages
         End Try
     End Sub
 
-    Private Sub Form1_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub EditGages_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' This pause blocks the UI thread before the gauge type is checked.
         System.Threading.Thread.Sleep(2000)
         Try
