@@ -264,7 +264,7 @@ Partial Public Class EditGages
 
     End Sub
 
-    Private Sub cmnuFill_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmnufill.Click
+    Private Sub cmnufill_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmnufill.Click
         ContextMenuFill(GridSpread)
 
     End Sub
@@ -288,7 +288,7 @@ Partial Public Class EditGages
         End Try
     End Sub
 
-    Private Sub btnDefaultLoad_Click(sender As System.Object, e As System.EventArgs) Handles btnLoadDefaults.Click
+    Private Sub btnLoadDefaults_Click(sender As System.Object, e As System.EventArgs) Handles btnLoadDefaults.Click
         Dim iDialog As MsgBoxResult
 
         ' MsgBoxResult and DialogResult both use 1 for OK, so the comparison with vbOK matches the
@@ -497,15 +497,9 @@ Partial Public Class EditGages
 
     Private Sub Load_Default_Models(ByRef gridGages As FarPoint.Win.Spread.FpSpread)
 
-        Dim retval As Integer = 0
-        Dim strInfo As String
+        Dim receivedata As String
         Dim PartNumVal As String = String.Empty
-        Dim modelVal As String = String.Empty
-        Dim RecInfo As String = String.Empty
-        Dim xCount As Integer = 0
-        Dim Success As Boolean = False
-        Dim countval As Integer = 0
-        Dim count As Integer = 38
+        Dim GridRow As Integer = 0
         Dim uploadMessageDlg, uploadMessageDlg1 As dlgUploadMessage
 
         ErrWarning.Clear()
@@ -522,14 +516,9 @@ Partial Public Class EditGages
                 Thread.Sleep(500)
 
 
-                countval = 0
-                count = 38
-                countval = countval + 1
-
-                ' xCount always equals the grid row index, so a model name is sent only on rows 0,
-                ' 5, ..., 45, the first row of each five-row part block. Rows past 49 send
-                ' nothing.
-                If xCount = 0 Then
+                ' GridRow follows the row index x, so a model name is sent only on rows 0, 5, ...,
+                ' 45, the first row of each five-row part block. Rows past 49 send nothing.
+                If GridRow = 0 Then
 
                     PartNumVal = "0"
 
@@ -538,89 +527,89 @@ Partial Public Class EditGages
                     ' without a check.
                     serialCOMDiscover.WriteLine("<@:L" & WirelessArrayGWHIZ(4) & "21<MOD_NAME," & PartNumVal & ",MD1 400 >")
                     Thread.Sleep(500)
-                    strInfo = serialCOMDiscover.ReadExisting
+                    receivedata = serialCOMDiscover.ReadExisting
 
-                ElseIf xCount = 5 Then
+                ElseIf GridRow = 5 Then
 
                     PartNumVal = "1"
 
                     serialCOMDiscover.WriteLine("<@:L" & WirelessArrayGWHIZ(4) & "21<MOD_NAME," & PartNumVal & ",MD2 400 >")
                     Thread.Sleep(500)
-                    strInfo = serialCOMDiscover.ReadExisting
+                    receivedata = serialCOMDiscover.ReadExisting
 
-                ElseIf xCount = 10 Then
+                ElseIf GridRow = 10 Then
 
                     PartNumVal = "2"
 
                     serialCOMDiscover.WriteLine("<@:L" & WirelessArrayGWHIZ(4) & "21<MOD_NAME," & PartNumVal & ",MD3 400 >")
                     Thread.Sleep(500)
-                    strInfo = serialCOMDiscover.ReadExisting
+                    receivedata = serialCOMDiscover.ReadExisting
 
-                ElseIf xCount = 15 Then
+                ElseIf GridRow = 15 Then
 
                     PartNumVal = "3"
 
                     serialCOMDiscover.WriteLine("<@:L" & WirelessArrayGWHIZ(4) & "21<MOD_NAME," & PartNumVal & ",MD4 400 >")
                     Thread.Sleep(500)
-                    strInfo = serialCOMDiscover.ReadExisting
+                    receivedata = serialCOMDiscover.ReadExisting
 
-                ElseIf xCount = 20 Then
+                ElseIf GridRow = 20 Then
 
                     PartNumVal = "4"
 
                     serialCOMDiscover.WriteLine("<@:L" & WirelessArrayGWHIZ(4) & "21<MOD_NAME," & PartNumVal & ",MD5 400 >")
                     Thread.Sleep(500)
-                    strInfo = serialCOMDiscover.ReadExisting
+                    receivedata = serialCOMDiscover.ReadExisting
 
 
-                ElseIf xCount = 25 Then
+                ElseIf GridRow = 25 Then
 
                     PartNumVal = "5"
 
                     serialCOMDiscover.WriteLine("<@:L" & WirelessArrayGWHIZ(4) & "21<MOD_NAME," & PartNumVal & ",MD6 400 >")
                     Thread.Sleep(500)
-                    strInfo = serialCOMDiscover.ReadExisting
+                    receivedata = serialCOMDiscover.ReadExisting
 
-                ElseIf xCount = 30 Then
+                ElseIf GridRow = 30 Then
 
                     PartNumVal = "6"
 
                     serialCOMDiscover.WriteLine("<@:L" & WirelessArrayGWHIZ(4) & "21<MOD_NAME," & PartNumVal & ",MD7 400 >")
                     Thread.Sleep(500)
-                    strInfo = serialCOMDiscover.ReadExisting
+                    receivedata = serialCOMDiscover.ReadExisting
 
-                ElseIf xCount = 35 Then
+                ElseIf GridRow = 35 Then
 
                     PartNumVal = "7"
 
                     serialCOMDiscover.WriteLine("<@:L" & WirelessArrayGWHIZ(4) & "21<MOD_NAME," & PartNumVal & ",MD8 200 >")
                     Thread.Sleep(500)
-                    strInfo = serialCOMDiscover.ReadExisting
+                    receivedata = serialCOMDiscover.ReadExisting
 
-                ElseIf xCount = 40 Then
+                ElseIf GridRow = 40 Then
 
                     PartNumVal = "8"
 
                     serialCOMDiscover.WriteLine("<@:L" & WirelessArrayGWHIZ(4) & "21<MOD_NAME," & PartNumVal & ",MD9 SLDR>")
                     Thread.Sleep(500)
-                    strInfo = serialCOMDiscover.ReadExisting
+                    receivedata = serialCOMDiscover.ReadExisting
 
-                ElseIf xCount = 45 Then
+                ElseIf GridRow = 45 Then
 
                     PartNumVal = "9"
 
                     serialCOMDiscover.WriteLine("<@:L" & WirelessArrayGWHIZ(4) & "21<MOD_NAME," & PartNumVal & ",MD10 100>")
                     Thread.Sleep(500)
-                    strInfo = serialCOMDiscover.ReadExisting
+                    receivedata = serialCOMDiscover.ReadExisting
 
 
                 End If
 
 
-                strInfo = ""
+                receivedata = ""
                 serialCOMDiscover.DiscardInBuffer()
                 serialCOMDiscover.DiscardOutBuffer()
-                xCount = xCount + 1 'increment the for loop thru the datarows in the gridview
+                GridRow = GridRow + 1 'increment the for loop thru the datarows in the gridview
 
                 ' Value must stay within the progress bar's Maximum. If it goes past, the
                 ' assignment throws and the Catch below resets the screen. At 2 per row, 50 rows
@@ -661,15 +650,14 @@ Partial Public Class EditGages
     ''' Strict Off lets the Integer result convert to the declared String.
     ''' </summary>
     Function Calculate_CRC16() As String
-        Dim Btoggle As Integer = 0
-        Dim vcNewVal As Integer
-        Dim i As Integer = 0
+        Dim HexPos As Integer = 0
+        Dim Crc As Integer = 0
         Dim PsCrcin As Integer
         Dim iCount As Integer = 0
         PsCrcin = 0
         Dim strInfoGWHIZConnect As String
 
-        Dim vCRCAdjust As Integer = &H8005
+        Dim CrcPolynomial As Integer = &H8005
 
         strInfoGWHIZConnect = strInfo
 
@@ -684,30 +672,29 @@ Partial Public Class EditGages
         If strInfoGWHIZConnect(0) = "q" Then
             Return 0
         End If
-        ' The text must hold an even number of hex digits; with an odd length, index Btoggle + 1
+        ' The text must hold an even number of hex digits; with an odd length, index HexPos + 1
         ' runs past the end.
-        Do Until Btoggle >= strInfoGWHIZConnect.Length
-            vcNewVal = CInt("&H" & strInfoGWHIZConnect(Btoggle) & strInfoGWHIZConnect(Btoggle + 1))
-            PsCrcin = vcNewVal
+        Do Until HexPos >= strInfoGWHIZConnect.Length
+            PsCrcin = CInt("&H" & strInfoGWHIZConnect(HexPos) & strInfoGWHIZConnect(HexPos + 1))
             ' The byte moves into the high eight bits so that each of the eight steps below can
             ' test bit 15 against the register.
             PsCrcin = PsCrcin << 8 And &HFFFF
             For iCount = 0 To 7
-                If (PsCrcin Xor i) >> 15 > 0 Then
-                    i = ((i << 1) Xor vCRCAdjust) And &HFFFF
+                If (PsCrcin Xor Crc) >> 15 > 0 Then
+                    Crc = ((Crc << 1) Xor CrcPolynomial) And &HFFFF
                 Else
-                    i = i << 1
-                    i = i And &HFFFF
+                    Crc = Crc << 1
+                    Crc = Crc And &HFFFF
                 End If
                 PsCrcin = PsCrcin << 1
                 PsCrcin = PsCrcin And &HFFFF
             Next
-            Btoggle = Btoggle + 2
+            HexPos = HexPos + 2
 
         Loop
         ' After eight shifts of a value masked to 16 bits, PsCrcin is always 0 here, so the result
-        ' equals i.
-        Calculate_CRC16 = (i Xor PsCrcin)
+        ' equals Crc.
+        Calculate_CRC16 = (Crc Xor PsCrcin)
 
     End Function
 

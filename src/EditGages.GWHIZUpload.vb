@@ -17,24 +17,21 @@ Partial Public Class EditGages
 
         Dim DataStringParam As String
         Dim j As Integer
-        Dim DataArrayRow As Integer = 10
-        Dim SerialNo As String
+        Dim Description As String
         Dim ModelString As String
-        Dim TypeInteger As String
-        Dim i As String = String.Empty
+        Dim LSLValue As String
         Dim WaveFormOrder As String
-        Dim RankInteger As String = String.Empty
+        Dim ModelIndex As String = String.Empty
         Dim DoorRank As String
         WaveFormOrder = String.Empty
         DoorRank = String.Empty
 
 
-        Dim ModelNum As Integer = 0
+        Dim GridRow As Integer = 0
         Dim RankNum As Integer = 0
-        Dim TypeRow As Integer = 0
+        Dim GridCol As Integer = 0
         Dim ProgWriteFailCount As Integer = 0
-        Dim IsSpike As Boolean = False
-        Dim ParameterNumber As Integer = 38
+        Dim CommandLength As Integer = 38
 
         ErrWarning.Clear() 'Clear old errors
 
@@ -55,58 +52,54 @@ Partial Public Class EditGages
                 ' 2.5 s of sleeps, so 50 rows take over two minutes.
                 Sleep(500)
 
-                ' TypeRow is the column index and walks the row left to right. Each step that
+                ' GridCol is the column index and walks the row left to right. Each step that
                 ' reads a cell advances it past the columns that step consumed.
-                TypeRow = 0
-                ' ParameterNumber is rebuilt for each row from the digit counts of the mass,
+                GridCol = 0
+                ' CommandLength is rebuilt for each row from the digit counts of the mass,
                 ' centre of mass, kill points and time fields. The base of 38 fits a one-digit
                 ' mass and two-digit values in the other three. For example, mass "250", centre
                 ' "50", kill points "5" and time 0.75 give 38 + 2 + 0 - 1 + 0 = 39.
-                ParameterNumber = 38
+                CommandLength = 38
 
                 'START TYPE ARRAY FOR HEADER INFORMATION ***********************************
-                SerialNo = Replace(gridGages.ActiveSheet.GetText(ModelNum, TypeRow), "/", "LG")
-                If SerialNo.Length > 4 Then
-                    Dim ser As Integer = 0
-                    ser = 4 - SerialNo.Length
-                    SerialNo = SerialNo.Substring(0, 4)
-                ElseIf SerialNo.Length < 4 Then
-                    SerialNo = SerialNo.PadRight(4, " ")
+                Description = Replace(gridGages.ActiveSheet.GetText(GridRow, GridCol), "/", "LG")
+                If Description.Length > 4 Then
+                    Description = Description.Substring(0, 4)
+                ElseIf Description.Length < 4 Then
+                    Description = Description.PadRight(4, " ")
                 End If
 
-                TypeRow += 1
+                GridCol += 1
 
-                ModelString = Replace(gridGages.ActiveSheet.GetText(ModelNum, TypeRow), "", "")
+                ModelString = Replace(gridGages.ActiveSheet.GetText(GridRow, GridCol), "", "")
                 If ModelString.Length > 8 Then
-                    Dim mod2 As Integer = 0
-                    mod2 = 8 - ModelString.Length
                 ElseIf ModelString.Length < 8 Then
                     ModelString = ModelString.PadRight(8, " ")
                 End If
 
-                TypeRow += 1
+                GridCol += 1
                 ' Rows are grouped five per model: rows 0-4 give model "0" and rows 45-49 give
                 ' "9".
-                If ModelNum < 5 Then
-                    RankInteger = "0"
-                ElseIf ModelNum < 10 Then
-                    RankInteger = "1"
-                ElseIf ModelNum < 15 Then
-                    RankInteger = "2"
-                ElseIf ModelNum < 20 Then
-                    RankInteger = "3"
-                ElseIf ModelNum < 25 Then
-                    RankInteger = "4"
-                ElseIf ModelNum < 30 Then
-                    RankInteger = "5"
-                ElseIf ModelNum < 35 Then
-                    RankInteger = "6"
-                ElseIf ModelNum < 40 Then
-                    RankInteger = "7"
-                ElseIf ModelNum < 45 Then
-                    RankInteger = "8"
-                ElseIf ModelNum < 50 Then
-                    RankInteger = "9"
+                If GridRow < 5 Then
+                    ModelIndex = "0"
+                ElseIf GridRow < 10 Then
+                    ModelIndex = "1"
+                ElseIf GridRow < 15 Then
+                    ModelIndex = "2"
+                ElseIf GridRow < 20 Then
+                    ModelIndex = "3"
+                ElseIf GridRow < 25 Then
+                    ModelIndex = "4"
+                ElseIf GridRow < 30 Then
+                    ModelIndex = "5"
+                ElseIf GridRow < 35 Then
+                    ModelIndex = "6"
+                ElseIf GridRow < 40 Then
+                    ModelIndex = "7"
+                ElseIf GridRow < 45 Then
+                    ModelIndex = "8"
+                ElseIf GridRow < 50 Then
+                    ModelIndex = "9"
                 End If
 
                 Dim Gl1600 As Boolean = False
@@ -117,107 +110,107 @@ Partial Public Class EditGages
                 Dim GVpeak As Boolean = False
 
                 'CHECK SPIKES  *****************************************************************
-                If gridGages.ActiveSheet.Cells(ModelNum, TypeRow).Value = True Then
-                    TypeRow += 1
-                    If gridGages.ActiveSheet.Cells(ModelNum, TypeRow).Text = "3200 Hz Vpeak" Then
+                If gridGages.ActiveSheet.Cells(GridRow, GridCol).Value = True Then
+                    GridCol += 1
+                    If gridGages.ActiveSheet.Cells(GridRow, GridCol).Text = "3200 Hz Vpeak" Then
                         WaveFormOrder = "x"
                         Gl1600 = True
-                        TypeRow = TypeRow + 1
+                        GridCol = GridCol + 1
 
-                    ElseIf gridGages.ActiveSheet.Cells(ModelNum, TypeRow).Text = "1600 Hz Vpeak" Then
+                    ElseIf gridGages.ActiveSheet.Cells(GridRow, GridCol).Text = "1600 Hz Vpeak" Then
                         WaveFormOrder = "q"
                         Gq400 = True
-                        TypeRow = TypeRow + 1
+                        GridCol = GridCol + 1
 
-                    ElseIf gridGages.ActiveSheet.Cells(ModelNum, TypeRow).Text = "800 Hz Vpeak" Then
+                    ElseIf gridGages.ActiveSheet.Cells(GridRow, GridCol).Text = "800 Hz Vpeak" Then
                         WaveFormOrder = "u"
                         Gq400 = True
-                        TypeRow = TypeRow + 1
+                        GridCol = GridCol + 1
                     End If
 
-                    If gridGages.ActiveSheet.Cells(ModelNum, TypeRow).Text = "400 Hz Vpeak" Then
+                    If gridGages.ActiveSheet.Cells(GridRow, GridCol).Text = "400 Hz Vpeak" Then
                         WaveFormOrder = "A"
                         Gl1600 = True
-                        TypeRow = TypeRow + 1
+                        GridCol = GridCol + 1
 
-                    ElseIf gridGages.ActiveSheet.Cells(ModelNum, TypeRow).Text = "400 Hz Vclosing" Then
+                    ElseIf gridGages.ActiveSheet.Cells(GridRow, GridCol).Text = "400 Hz Vclosing" Then
                         WaveFormOrder = "Q"
                         Gq400 = True
-                        TypeRow = TypeRow + 1
+                        GridCol = GridCol + 1
                     End If
 
-                    If gridGages.ActiveSheet.Cells(ModelNum, TypeRow).Text = "200 Hz Vpeak" Then
+                    If gridGages.ActiveSheet.Cells(GridRow, GridCol).Text = "200 Hz Vpeak" Then
                         WaveFormOrder = "I"
                         Gy200 = True
-                        TypeRow = TypeRow + 1
+                        GridCol = GridCol + 1
 
-                    ElseIf gridGages.ActiveSheet.Cells(ModelNum, TypeRow).Text = "200 Hz Vclosing" Then
+                    ElseIf gridGages.ActiveSheet.Cells(GridRow, GridCol).Text = "200 Hz Vclosing" Then
                         WaveFormOrder = "Y"
                         GVclose = True
-                        TypeRow = TypeRow + 1
+                        GridCol = GridCol + 1
                     End If
 
-                    If gridGages.ActiveSheet.Cells(ModelNum, TypeRow).Text = "200 Hz Vpeak" Then
+                    If gridGages.ActiveSheet.Cells(GridRow, GridCol).Text = "200 Hz Vpeak" Then
                         WaveFormOrder = "I"
                         Gy200 = True
-                        TypeRow = TypeRow + 1
+                        GridCol = GridCol + 1
 
-                    ElseIf gridGages.ActiveSheet.Cells(ModelNum, TypeRow).Text = "200 Hz Vclosing" Then
+                    ElseIf gridGages.ActiveSheet.Cells(GridRow, GridCol).Text = "200 Hz Vclosing" Then
                         WaveFormOrder = "Y"
                         GVclose = True
-                        TypeRow = TypeRow + 1
+                        GridCol = GridCol + 1
                     End If
 
-                    If gridGages.ActiveSheet.Cells(ModelNum, TypeRow).Text = "100 Hz Vpeak" Then
+                    If gridGages.ActiveSheet.Cells(GridRow, GridCol).Text = "100 Hz Vpeak" Then
                         WaveFormOrder = "a"
                         Gi100 = True
-                        TypeRow = TypeRow + 1
+                        GridCol = GridCol + 1
 
-                    ElseIf gridGages.ActiveSheet.Cells(ModelNum, TypeRow).Text = "100 Hz Vclosing" Then
+                    ElseIf gridGages.ActiveSheet.Cells(GridRow, GridCol).Text = "100 Hz Vclosing" Then
                         WaveFormOrder = "i"
                         GVpeak = True
-                        TypeRow = TypeRow + 1
+                        GridCol = GridCol + 1
                     End If
 
 
-                ElseIf gridGages.ActiveSheet.Cells(ModelNum, TypeRow).Value = False Then
+                ElseIf gridGages.ActiveSheet.Cells(GridRow, GridCol).Value = False Then
                     ' An unchecked column 2 sends waveform "0" and skips the waveform choice in
                     ' column 3, landing on the column 4 checkbox.
                     WaveFormOrder = "0"
-                    TypeRow = TypeRow + 2
+                    GridCol = GridCol + 2
 
                 End If
 
 
                 ' A checked column 4 replaces the code chosen above with one picked from those
                 ' flags, and later matches overwrite earlier ones.
-                If gridGages.ActiveSheet.Cells(ModelNum, TypeRow).Value = True Then
+                If gridGages.ActiveSheet.Cells(GridRow, GridCol).Value = True Then
                     If Gl1600 = True Then
                         WaveFormOrder = "C"
-                        TypeRow += 1
+                        GridCol += 1
                     ElseIf Gq400 = True Then
                         WaveFormOrder = "S"
-                        TypeRow += 1
+                        GridCol += 1
                     End If
 
                     If Gy200 = True Then
                         WaveFormOrder = "K"
-                        TypeRow += 1
+                        GridCol += 1
                     ElseIf GVclose = True Then
                         WaveFormOrder = "["
-                        TypeRow += 1
+                        GridCol += 1
                     End If
 
                     If Gi100 = True Then
                         WaveFormOrder = "c"
-                        TypeRow += 1
+                        GridCol += 1
                     ElseIf GVpeak = True Then
                         WaveFormOrder = "k"
-                        TypeRow += 1
+                        GridCol += 1
                     End If
 
-                ElseIf gridGages.ActiveSheet.Cells(ModelNum, TypeRow).Value = False Then
-                    TypeRow += 1
+                ElseIf gridGages.ActiveSheet.Cells(GridRow, GridCol).Value = False Then
+                    GridCol += 1
                 End If
 
                 ' DoorRank is the 1-5 position of the row within its model's five rows. RankNum
@@ -236,83 +229,83 @@ Partial Public Class EditGages
 
 
                 'BREAK VALUES COLUMNS AND SCALE  ***********************************************
-                TypeInteger = gridGages.ActiveSheet.GetText(ModelNum, TypeRow)
+                LSLValue = gridGages.ActiveSheet.GetText(GridRow, GridCol)
                 ' Limits are sent as hundredths without a decimal point, zero-padded to four
                 ' digits with the sign kept in front. For example, 2.5 becomes "0250" and -1.5
                 ' becomes "-0150". Non-numeric text throws here and ends in the Catch.
-                TypeInteger = CStr(TypeInteger * 100)
+                LSLValue = CStr(LSLValue * 100)
 
-                If TypeInteger.Contains("-") Then
-                    TypeInteger = TypeInteger.Replace("-", "")
-                    TypeInteger = TypeInteger.Replace(".", "")
-                    TypeInteger = TypeInteger.PadLeft(4, "0")
-                    TypeInteger = "-" & TypeInteger
+                If LSLValue.Contains("-") Then
+                    LSLValue = LSLValue.Replace("-", "")
+                    LSLValue = LSLValue.Replace(".", "")
+                    LSLValue = LSLValue.PadLeft(4, "0")
+                    LSLValue = "-" & LSLValue
                 Else
-                    TypeInteger = TypeInteger.Replace(".", "")
-                    TypeInteger = TypeInteger.PadLeft(4, "0")
+                    LSLValue = LSLValue.Replace(".", "")
+                    LSLValue = LSLValue.PadLeft(4, "0")
                 End If
-                TypeRow += 1
+                GridCol += 1
 
-                Dim RankInt2 As String
-                RankInt2 = gridGages.ActiveSheet.GetText(ModelNum, TypeRow)
-                RankInt2 = CStr(RankInt2 * 100)
+                Dim USLValue As String
+                USLValue = gridGages.ActiveSheet.GetText(GridRow, GridCol)
+                USLValue = CStr(USLValue * 100)
 
-                If RankInt2.Contains("-") Then
-                    RankInt2 = RankInt2.Replace("-", "")
-                    RankInt2 = RankInt2.Replace(".", "")
-                    RankInt2 = RankInt2.PadLeft(4, "0")
-                    RankInt2 = "-" & RankInt2
+                If USLValue.Contains("-") Then
+                    USLValue = USLValue.Replace("-", "")
+                    USLValue = USLValue.Replace(".", "")
+                    USLValue = USLValue.PadLeft(4, "0")
+                    USLValue = "-" & USLValue
                 Else
-                    RankInt2 = RankInt2.Replace(".", "")
-                    RankInt2 = RankInt2.PadLeft(4, "0")
+                    USLValue = USLValue.Replace(".", "")
+                    USLValue = USLValue.PadLeft(4, "0")
                 End If
-                TypeRow += 1
+                GridCol += 1
 
-                Dim compData As String
-                compData = gridGages.ActiveSheet.GetText(ModelNum, TypeRow)
-                ' Mass accepts one to three characters, and its length adjusts ParameterNumber by
+                Dim Mass As String
+                Mass = gridGages.ActiveSheet.GetText(GridRow, GridCol)
+                ' Mass accepts one to three characters, and its length adjusts CommandLength by
                 ' 0, +1 or +2.
-                If compData.Length = 1 Then
-                ElseIf compData.Length = 2 Then
-                    ParameterNumber = ParameterNumber + 1
-                ElseIf compData.Length = 3 Then
-                    ParameterNumber += 2
+                If Mass.Length = 1 Then
+                ElseIf Mass.Length = 2 Then
+                    CommandLength = CommandLength + 1
+                ElseIf Mass.Length = 3 Then
+                    CommandLength += 2
                 End If
 
                 ' Checks run inside the send loop, so rows before the one rejected here have
                 ' already been sent to the device.
-                If compData.Length > 3 Then
+                If Mass.Length > 3 Then
                     ErrWarning.SetError(btnUpdateGWHIZParameters, "Mass Value entered must be 1-999.")
                     Exit Sub
                 Else
                     ErrWarning.Clear() 'Clear old errors
                 End If
 
-                TypeRow = TypeRow + 1
+                GridCol = GridCol + 1
 
-                Dim centermass2 As String
-                centermass2 = gridGages.ActiveSheet.GetText(ModelNum, TypeRow)
-                If centermass2.Length = 1 Then
-                    ParameterNumber = ParameterNumber - 1
-                ElseIf centermass2.Length = 2 Then
-                ElseIf centermass2.Length = 3 Then
-                    ParameterNumber += 1
+                Dim CofMass As String
+                CofMass = gridGages.ActiveSheet.GetText(GridRow, GridCol)
+                If CofMass.Length = 1 Then
+                    CommandLength = CommandLength - 1
+                ElseIf CofMass.Length = 2 Then
+                ElseIf CofMass.Length = 3 Then
+                    CommandLength += 1
                 End If
 
-                If centermass2.Length < 2 Then
+                If CofMass.Length < 2 Then
                     ErrWarning.SetError(btnUpdateGWHIZParameters, "Center Of Mass Value entered must be 10-99.")
                     Exit Sub
                 Else
                     ErrWarning.Clear() 'Clear old errors
                 End If
 
-                TypeRow = TypeRow + 1
+                GridCol = GridCol + 1
                 '************************************************************************************
                 Dim Killpoints As String
-                Killpoints = gridGages.ActiveSheet.GetText(ModelNum, TypeRow)
+                Killpoints = gridGages.ActiveSheet.GetText(GridRow, GridCol)
 
                 If Killpoints.Length = 1 Then
-                    ParameterNumber -= 1
+                    CommandLength -= 1
                 ElseIf Killpoints.Length = 2 Then
                 End If
 
@@ -323,19 +316,19 @@ Partial Public Class EditGages
                 Else
                     ErrWarning.Clear() 'Clear old errors
                 End If
-                TypeRow = TypeRow + 1
+                GridCol = GridCol + 1
                 '************************************************************************************
                 Dim TimeC As String
-                TimeC = gridGages.ActiveSheet.GetText(ModelNum, TypeRow)
+                TimeC = gridGages.ActiveSheet.GetText(GridRow, GridCol)
                 ' The time constant goes in hundredths. For example, 1.28 becomes "128" (three
-                ' digits, +1 to ParameterNumber) and 0.05 becomes "5" (-1).
+                ' digits, +1 to CommandLength) and 0.05 becomes "5" (-1).
                 TimeC = CStr(TimeC * 100)
 
                 If TimeC.Length = 1 Then
-                    ParameterNumber -= 1
+                    CommandLength -= 1
                 ElseIf TimeC.Length = 2 Then
                 ElseIf TimeC.Length = 3 Then
-                    ParameterNumber += 1
+                    CommandLength += 1
                 End If
 
                 If TimeC.Length > 3 Then
@@ -344,15 +337,15 @@ Partial Public Class EditGages
                 Else
                     ErrWarning.Clear() 'Clear old errors
                 End If
-                TypeRow = TypeRow + 1
+                GridCol = GridCol + 1
                 '************************************************************************************
                 DataStringParam = ""
                 serialCOMDiscover.DiscardInBuffer()
                 serialCOMDiscover.DiscardOutBuffer()
 
                 '*********************************************
-                serialCOMDiscover.WriteLine("<@:L" & WirelessArrayGWHIZ(4) & CStr(ParameterNumber) & "<DOOR," & RankInteger & "," & SerialNo & "," & WaveFormOrder & "," & DoorRank & "," & _
-                                            TypeInteger & "," & RankInt2 & "," & compData & "," & centermass2 & "," & Killpoints & "," & TimeC & ">")
+                serialCOMDiscover.WriteLine("<@:L" & WirelessArrayGWHIZ(4) & CStr(CommandLength) & "<DOOR," & ModelIndex & "," & Description & "," & WaveFormOrder & "," & DoorRank & "," & _
+                                            LSLValue & "," & USLValue & "," & Mass & "," & CofMass & "," & Killpoints & "," & TimeC & ">")
                 ' ReadExisting takes only what has arrived by now, so this wait is the whole reply
                 ' window. Bytes arriving later are dropped by the buffer discards before the next
                 ' send.
@@ -360,22 +353,22 @@ Partial Public Class EditGages
 
                 DataStringParam = serialCOMDiscover.ReadExisting()
 
-                ' A reply counts as an acknowledgment only if it contains the padded SerialNo,
+                ' A reply counts as an acknowledgment only if it contains the padded Description,
                 ' trailing spaces included. An empty or late reply is a failure and the row is
                 ' sent again.
-                If DataStringParam.Contains(SerialNo) Then
+                If DataStringParam.Contains(Description) Then
 
                     Sleep(500)
 
                     DataStringParam = ""
-                    ModelNum += 1
+                    GridRow += 1
                     RankNum += 1
                     Me.value += 2
                     Me.ProgressBarGWHIZUPload.Value = Me.value
 
                 Else
 
-                    ' Stepping j back makes the For loop repeat this row, because ModelNum and
+                    ' Stepping j back makes the For loop repeat this row, because GridRow and
                     ' RankNum advance only on an acknowledged send. The loop therefore ends only
                     ' after RowCount rows are acknowledged or the abort below fires.
                     j = j - 1
@@ -435,21 +428,12 @@ Partial Public Class EditGages
     Private Sub Change_Models(ByRef gridGages As FarPoint.Win.Spread.FpSpread)
 
         Dim DataStringParam As String
-        Dim WaveForm As String
         Dim j As Integer
-        Dim DataArrayRow As Integer = 10
         Dim ModelString As String
         Dim i As String = String.Empty
-        Dim WaveFormOrder As String = String.Empty
-        Dim RankInteger As String
-        WaveForm = String.Empty
-        RankInteger = String.Empty
 
-        Dim ModelNum As Integer = 0
-        Dim RankNum As Integer = 0
-        Dim TypeRow As Integer = 0
-        Dim IsSpike As Boolean = False
-        Dim ParameterNumber As Integer = 38
+        Dim GridRow As Integer = 0
+        Dim GridCol As Integer = 0
 
         ErrWarning.Clear() 'Clear old errors
 
@@ -466,16 +450,13 @@ Partial Public Class EditGages
 
                 Sleep(500)
 
-                TypeRow = 0
-                ParameterNumber = 38
+                GridCol = 0
 
                 'START TYPE ARRAY FOR HEADER INFORMATION ***********************************
-                TypeRow += 1
+                GridCol += 1
 
-                ModelString = Replace(gridGages.ActiveSheet.GetText(ModelNum, TypeRow), "", "")
+                ModelString = Replace(gridGages.ActiveSheet.GetText(GridRow, GridCol), "", "")
                 If ModelString.Length > 8 Then
-                    Dim mod2 As Integer = 0
-                    mod2 = 8 - ModelString.Length
                 ElseIf ModelString.Length < 8 Then
                     ' Names shorter than eight characters are padded with trailing spaces.
                     ModelString = ModelString.PadRight(8, " ")
@@ -483,7 +464,7 @@ Partial Public Class EditGages
 
                 ' Only the first row of each five-row model sends its name, with i as the model
                 ' index 0-9. The other rows only advance progress.
-                If ModelNum = 0 Then
+                If GridRow = 0 Then
 
                     i = "0"
                     serialCOMDiscover.WriteLine("<@:L" & WirelessArrayGWHIZ(4) & "21<MOD_NAME," & i & "," & ModelString & ">")
@@ -492,63 +473,63 @@ Partial Public Class EditGages
                     ' acknowledgment and retries nothing.
                     DataStringParam = serialCOMDiscover.ReadExisting()
 
-                ElseIf ModelNum = 5 Then
+                ElseIf GridRow = 5 Then
 
                     i = "1"
                     serialCOMDiscover.WriteLine("<@:L" & WirelessArrayGWHIZ(4) & "21<MOD_NAME," & i & "," & ModelString & ">")
                     Sleep(500)
                     DataStringParam = serialCOMDiscover.ReadExisting()
 
-                ElseIf ModelNum = 10 Then
+                ElseIf GridRow = 10 Then
 
                     i = "2"
                     serialCOMDiscover.WriteLine("<@:L" & WirelessArrayGWHIZ(4) & "21<MOD_NAME," & i & "," & ModelString & ">")
                     Sleep(500)
                     DataStringParam = serialCOMDiscover.ReadExisting()
 
-                ElseIf ModelNum = 15 Then
+                ElseIf GridRow = 15 Then
 
                     i = "3"
                     serialCOMDiscover.WriteLine("<@:L" & WirelessArrayGWHIZ(4) & "21<MOD_NAME," & i & "," & ModelString & ">")
                     Sleep(500)
                     DataStringParam = serialCOMDiscover.ReadExisting()
 
-                ElseIf ModelNum = 20 Then
+                ElseIf GridRow = 20 Then
 
                     i = "4"
                     serialCOMDiscover.WriteLine("<@:L" & WirelessArrayGWHIZ(4) & "21<MOD_NAME," & i & "," & ModelString & ">")
                     Sleep(500)
                     DataStringParam = serialCOMDiscover.ReadExisting()
 
-                ElseIf ModelNum = 25 Then
+                ElseIf GridRow = 25 Then
 
                     i = "5"
                     serialCOMDiscover.WriteLine("<@:L" & WirelessArrayGWHIZ(4) & "21<MOD_NAME," & i & "," & ModelString & ">")
                     Sleep(500)
                     DataStringParam = serialCOMDiscover.ReadExisting()
 
-                ElseIf ModelNum = 30 Then
+                ElseIf GridRow = 30 Then
 
                     i = "6"
                     serialCOMDiscover.WriteLine("<@:L" & WirelessArrayGWHIZ(4) & "21<MOD_NAME," & i & "," & ModelString & ">")
                     Sleep(500)
                     DataStringParam = serialCOMDiscover.ReadExisting()
 
-                ElseIf ModelNum = 35 Then
+                ElseIf GridRow = 35 Then
 
                     i = "7"
                     serialCOMDiscover.WriteLine("<@:L" & WirelessArrayGWHIZ(4) & "21<MOD_NAME," & i & "," & ModelString & ">")
                     Sleep(500)
                     DataStringParam = serialCOMDiscover.ReadExisting()
 
-                ElseIf ModelNum = 40 Then
+                ElseIf GridRow = 40 Then
 
                     i = "8"
                     serialCOMDiscover.WriteLine("<@:L" & WirelessArrayGWHIZ(4) & "21<MOD_NAME," & i & "," & ModelString & ">")
                     Sleep(500)
                     DataStringParam = serialCOMDiscover.ReadExisting()
 
-                ElseIf ModelNum = 45 Then
+                ElseIf GridRow = 45 Then
 
                     i = "9"
                     serialCOMDiscover.WriteLine("<@:L" & WirelessArrayGWHIZ(4) & "21<MOD_NAME," & i & "," & ModelString & ">")
@@ -559,7 +540,7 @@ Partial Public Class EditGages
                 serialCOMDiscover.DiscardInBuffer()
                 serialCOMDiscover.DiscardOutBuffer()
 
-                ModelNum += 1
+                GridRow += 1
                 Me.value += 2
                 Me.ProgressBarGWHIZUPload.Value = Me.value
 
@@ -640,11 +621,10 @@ Partial Public Class EditGages
     Function MissingCharacteristics(ByRef gridGages As FarPoint.Win.Spread.FpSpread, ByRef err As String, ByVal charCol As Integer) As Boolean
 
         Try
-            Dim CharRowStart As Integer = 0
             Dim errFound As Boolean = False
             Dim i As Integer
 
-            For i = CharRowStart To gridGages.ActiveSheet.Rows.Count - 1
+            For i = 0 To gridGages.ActiveSheet.Rows.Count - 1
                 If gridGages.ActiveSheet.GetText(i, charCol) = String.Empty Then
                     If InStr(err, "There are missing Characteristic Values in rows", CompareMethod.Binary) > 0 Then
                         err = err & ", " & CStr(i + 1)
@@ -668,11 +648,10 @@ Partial Public Class EditGages
     Function MissingType(ByRef gridGages As FarPoint.Win.Spread.FpSpread, ByRef err As String, ByVal TypeCol As Integer) As Boolean
 
         Try
-            Dim CharRowStart As Integer = 0
             Dim errFound As Boolean = False
             Dim i As Integer
 
-            For i = CharRowStart To gridGages.ActiveSheet.Rows.Count - 1
+            For i = 0 To gridGages.ActiveSheet.Rows.Count - 1
                 If gridGages.ActiveSheet.GetText(i, TypeCol) = String.Empty Then
                     If InStr(err, "There are missing Door Type Values in rows", CompareMethod.Binary) > 0 Then
                         err = err & ", " & CStr(i + 1)
@@ -696,11 +675,10 @@ Partial Public Class EditGages
     Function MissingModels(ByRef gridGages As FarPoint.Win.Spread.FpSpread, ByRef err As String, ByVal ModelCol As Integer) As Boolean
 
         Try
-            Dim CharRowStart As Integer = 0
             Dim errFound As Boolean = False
             Dim i As Integer
 
-            For i = CharRowStart To gridGages.ActiveSheet.Rows.Count - 1
+            For i = 0 To gridGages.ActiveSheet.Rows.Count - 1
                 If gridGages.ActiveSheet.GetText(i, ModelCol) = String.Empty Then
                     If InStr(err, "There are missing Models Values in rows", CompareMethod.Binary) > 0 Then
                         err = err & ", " & CStr(i + 1)
@@ -721,13 +699,12 @@ Partial Public Class EditGages
     Function Missing1stActiveCheckbox(ByRef gridGages As FarPoint.Win.Spread.FpSpread, ByRef err As String, ByVal ActiveCol As Integer) As Boolean
 
         Try
-            Dim CharRowStart As Integer = 0
             Dim errFound As Boolean = False
             Dim i As Integer
             ' The first row of each five-row model after row 0.
             Dim ModelList = {5, 10, 15, 20, 25, 30, 35, 40, 45}
 
-            For i = CharRowStart To gridGages.ActiveSheet.Rows.Count - 1
+            For i = 0 To gridGages.ActiveSheet.Rows.Count - 1
                 ' The cell's value is read, so an empty cell counts as unchecked.
                 If Not CBool(gridGages.ActiveSheet.GetValue(i, ActiveCol)) AndAlso (Not CBool(gridGages.ActiveSheet.GetValue(i, ActiveCol)) And i = 0 Or Not CBool(gridGages.ActiveSheet.GetValue(i, ActiveCol)) And ModelList.Contains(i)) Then
                     err = "All First Models Doors mut be checked "
@@ -748,11 +725,10 @@ Partial Public Class EditGages
     Function MissingRank(ByRef gridGages As FarPoint.Win.Spread.FpSpread, ByRef err As String, ByVal RankCol As Integer) As Boolean
 
         Try
-            Dim CharRowStart As Integer = 0
             Dim errFound As Boolean = False
             Dim i As Integer
 
-            For i = CharRowStart To gridGages.ActiveSheet.Rows.Count - 1
+            For i = 0 To gridGages.ActiveSheet.Rows.Count - 1
                 If gridGages.ActiveSheet.GetText(i, RankCol) = String.Empty Then
                     If InStr(err, "There are missing Rank Values in rows", CompareMethod.Binary) > 0 Then
                         err = err & ", " & CStr(i + 1)

@@ -73,22 +73,22 @@ Public Class RequestedDataCollection
                         ByVal LSL As Single, ByVal USL As Single, _
                         ByVal Mass As Single, ByVal CofMass As Single, ByVal KillPoints As String, _
                         ByVal TmConst As String) ' This Function will add data that was required by the probe
-        Dim tres As New Data
-        tres.Description = Description
-        tres.Models = Model
-        tres.Active = Active
-        tres.Velocity = Velocity
-        tres.Slider = Slider
-        tres.LSL = LSL
-        tres.USL = USL
-        tres.Mass = Mass
-        tres.CofMass = CofMass
-        tres.KillPoints = KillPoints
-        tres.TmConst = TmConst
+        Dim Record As New Data
+        Record.Description = Description
+        Record.Models = Model
+        Record.Active = Active
+        Record.Velocity = Velocity
+        Record.Slider = Slider
+        Record.LSL = LSL
+        Record.USL = USL
+        Record.Mass = Mass
+        Record.CofMass = CofMass
+        Record.KillPoints = KillPoints
+        Record.TmConst = TmConst
 
         ' Resolves to the Add(Data) overload.
-        Me.Add(tres)
-        Return tres
+        Me.Add(Record)
+        Return Record
 
     End Function
 
