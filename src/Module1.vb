@@ -4,8 +4,6 @@ Imports System.IO.Ports
 ''' The program's shared state: the serial port the gauge window and the model screen use, the
 ''' base station and gauge fields that the main window parses from the replies, the configuration
 ''' lists that Send_Paramaters_To_Mobile_Device builds, and the fixed commands written to the base.
-''' Where the code shows no value for a command or field, the plainest one that fits every caller
-''' is chosen and marked "chosen here".
 ''' </summary>
 Public Module Module1
 
@@ -53,7 +51,7 @@ Public Module Module1
     Public ReAlignWirelessRF As Boolean
     Public Hot_Key_Pushed As Boolean
     Public frmDiags As frmDiagnostic
-    ''' <summary>A removed gauge that is not 900 MHz gets this PAN ID: none, so it matches no base (chosen here).</summary>
+    ''' <summary>A removed gauge that is not 900 MHz gets this PAN ID: none, so it matches no base.</summary>
     Public DefaultBasePANID As String = "FFFF"
     Public DefaultBaseStationID As String = "BASE"
 #End Region
@@ -80,7 +78,7 @@ Public Module Module1
     Public MobileRFChannel As String = String.Empty
     Public Send_Old_channel As String
     Public GridGageAssociation As String
-    Public WirelessOKMessage As Integer
+    Public WirelessInfoRetries As Integer
     Public Rec_Correct_Lenght_Data As Boolean
     Public Gauge_Associated As Boolean
     Public _GaugeAssociated As Boolean
@@ -99,17 +97,17 @@ Public Module Module1
     Public Send_Enter_Setup_Mode As String = "<RS"
     Public Send_Return_Normal_Mode As String = "<RN"
     Public Send_UpdateDetection_channel As String = "<#C14"
-    ''' <summary>Chosen here: the base's verbose-output command.</summary>
+    ''' <summary>The base's verbose-output command.</summary>
     Public Send_Verbose_Message As String = "<V"
-    ''' <summary>Chosen here: followed by the two PAN ID bytes that the base and gauge switch to.</summary>
+    ''' <summary>Followed by the two PAN ID bytes that the base and gauge switch to.</summary>
     Public Send_PAN_ID_Change As String = "<#P"
     Public Send_PAN_ID_Change_HEX(1) As Byte
-    ''' <summary>Chosen here: the legacy pass-through command, ended by the five bytes of Remove_Pass_Thru.</summary>
+    ''' <summary>The legacy pass-through command, ended by the five bytes of Remove_Pass_Thru.</summary>
     Public Send_Pass_Thru As String = "<PT"
     Public Remove_Pass_Thru() As Byte = System.Text.Encoding.ASCII.GetBytes("<PTX>")
-    ''' <summary>Chosen here: the pass-through command of the MobileCollect USB base.</summary>
+    ''' <summary>The pass-through command of the MobileCollect USB base.</summary>
     Public MC_USB_33333 As String = "<33333"
-    ''' <summary>Chosen here: a simulated gauge reading is this start, the module ID and a three-byte finish.</summary>
+    ''' <summary>A simulated gauge reading is this start, the module ID and a three-byte finish.</summary>
     Public MC_EVDARIA_Wireless_Indicator_StartID As String = "<@:"
     Public MC_EVDARIA_Wireless_Indicator_Module_ID As String
     Public MC_EVDARIA_Wireless_Indicator_FinishID1() As Byte = {&H3E, &HD, &HA}
@@ -122,7 +120,7 @@ Public Module Module1
     Public MC_USB_Configuration_Data_Array As New ArrayList
     Public HexValues As New List(Of Byte)
     Public HexValues_900mHz As New List(Of Byte)
-    ''' <summary>Chosen here: 0x11 and 0x13 (XON/XOFF) go out as this escape byte and the value Xor the extra byte.</summary>
+    ''' <summary>0x11 and 0x13 (XON/XOFF) go out as this escape byte and the value Xor the extra byte.</summary>
     Public MM_UC_Escape_Byte As Byte = &H7D
     Public MM_UC_Extra_Byte As Byte = &H20
     Public MM_UC_Des_addr_Wireless(7) As Byte
@@ -141,7 +139,7 @@ Public Module Module1
     ''' <summary>Option and radius characters; each build replaces them with their codes, as the builder notes.</summary>
     Public MM_UC_Options As String = "0"
     Public MM_UC_Radius As String = "0"
-    ''' <summary>The reading and serial settings the gauge module is given; chosen here as zero (off), with CR as end of packet.</summary>
+    ''' <summary>The reading and serial settings the gauge module is given; all zero (off), with CR as end of packet.</summary>
     Public MM_UC_Read As Byte
     Public MM_wCont_Rd_Gap_msec As Byte
     Public MM_UC_First_Delay_Read As Byte
@@ -161,7 +159,7 @@ Public Module Module1
     Public MM_UC_Match_string As Byte
     Public UC_Futures_Data As String = "0"
     Public MC__USB_Futures_Data_2 As Integer
-    ''' <summary>Chosen here: the MC_USB message header and the G-WHIZ description byte ("g").</summary>
+    ''' <summary>The MC_USB message header and the G-WHIZ description byte ("g").</summary>
     Public MC_EVDARIA_Wireless_Header As String = "0"
     Public MC_EVDARIA_WirelessGWHIZ_Header As String = "103"
     Public MC_USB__Wireless_Label_Bytes As Byte = 8

@@ -37,22 +37,22 @@ Partial Public Class frmSearch
                     Wireless_MC_USB_Base_Serial = baseserial
 
                     'This is the model number of the base stastion
-                    Dim basemodelheader As String = FindBaseStationArrayInformation(3)
-                    basemodelheader = basemodelheader.Substring(basemodelheader.LastIndexOf("..") + 2).Trim
-                    lblBaseModel.Text = basemodelheader
-                    Wireless_BaseModel = basemodelheader
+                    Dim basemodel As String = FindBaseStationArrayInformation(3)
+                    basemodel = basemodel.Substring(basemodel.LastIndexOf("..") + 2).Trim
+                    lblBaseModel.Text = basemodel
+                    Wireless_BaseModel = basemodel
 
                     'This is the firmware ver
-                    Dim basemodelver As String = FindBaseStationArrayInformation(4)
-                    basemodelver = basemodelver.Substring(basemodelver.LastIndexOf("..") + 2).Trim
-                    lblBaseFirmwareVer.Text = basemodelver
-                    BaseStation_Version = basemodelver
+                    Dim basefirmwarever As String = FindBaseStationArrayInformation(4)
+                    basefirmwarever = basefirmwarever.Substring(basefirmwarever.LastIndexOf("..") + 2).Trim
+                    lblBaseFirmwareVer.Text = basefirmwarever
+                    BaseStation_Version = basefirmwarever
 
                     'Base firmware launch date.
-                    Dim basemodeldate As String = FindBaseStationArrayInformation(5)
-                    basemodeldate = basemodeldate.Substring(basemodeldate.LastIndexOf("..") + 2).Trim
-                    lblBaseFirmwareDate.Text = basemodeldate
-                    BaseStation_Version_Date = basemodeldate
+                    Dim basefirmwaredate As String = FindBaseStationArrayInformation(5)
+                    basefirmwaredate = basefirmwaredate.Substring(basefirmwaredate.LastIndexOf("..") + 2).Trim
+                    lblBaseFirmwareDate.Text = basefirmwaredate
+                    BaseStation_Version_Date = basefirmwaredate
 
                     'Operation Mode of base station
                     Dim Operationmode As String = FindBaseStationArrayInformation(8)
@@ -93,9 +93,8 @@ Partial Public Class frmSearch
                     'These code are used to convert the result to BYTES 
                     Dim data1 As Byte = Base_PAN_ID_HEX_Value1
                     Dim data2 As Byte = Base_PAN_ID_HEX_Value2
-                    Dim hex1 As Byte() = New Byte() {data1, data2}
                     'This sends the Original Base Station PAN ID to the Mobile
-                    Send_PAN_ID_Original_HEX = hex1
+                    Send_PAN_ID_Original_HEX = New Byte() {data1, data2}
 
                     ' After a channel change the base is not asked for its channel. RF_Selected is
                     ' shown and kept instead, and the detection-channel message goes out at once.
@@ -144,23 +143,23 @@ Partial Public Class frmSearch
 
 
                     'This is the model number of the base stastion
-                    Dim basemodelheader As String = FindBaseStationArrayInformation(3)
-                    basemodelheader = basemodelheader.Substring(basemodelheader.LastIndexOf("..") + 2).Trim
-                    lblBaseModel.Text = basemodelheader
-                    Wireless_BaseModel = basemodelheader
+                    Dim basemodel As String = FindBaseStationArrayInformation(3)
+                    basemodel = basemodel.Substring(basemodel.LastIndexOf("..") + 2).Trim
+                    lblBaseModel.Text = basemodel
+                    Wireless_BaseModel = basemodel
 
                     'This is the firmware ver
-                    Dim basemodelver As String = FindBaseStationArrayInformation(4)
-                    basemodelver = basemodelver.Substring(basemodelver.LastIndexOf("..") + 2).Trim
-                    lblBaseFirmwareVer.Text = basemodelver
-                    BaseStation_Version = basemodelver
+                    Dim basefirmwarever As String = FindBaseStationArrayInformation(4)
+                    basefirmwarever = basefirmwarever.Substring(basefirmwarever.LastIndexOf("..") + 2).Trim
+                    lblBaseFirmwareVer.Text = basefirmwarever
+                    BaseStation_Version = basefirmwarever
 
 
                     'Base firmware launch date.
-                    Dim basemodeldate As String = FindBaseStationArrayInformation(5)
-                    basemodeldate = basemodeldate.Substring(basemodeldate.LastIndexOf("..") + 2).Trim
-                    lblBaseFirmwareDate.Text = basemodeldate
-                    BaseStation_Version_Date = basemodeldate
+                    Dim basefirmwaredate As String = FindBaseStationArrayInformation(5)
+                    basefirmwaredate = basefirmwaredate.Substring(basefirmwaredate.LastIndexOf("..") + 2).Trim
+                    lblBaseFirmwareDate.Text = basefirmwaredate
+                    BaseStation_Version_Date = basefirmwaredate
 
                     'Operation Mode of base station
                     Dim Operationmode As String = FindBaseStationArrayInformation(8)
@@ -197,10 +196,9 @@ Partial Public Class frmSearch
                     'These code are used to convert the result to BYTES 
                     Dim data1 As Byte = Base_PAN_ID_HEX_Value1
                     Dim data2 As Byte = Base_PAN_ID_HEX_Value2
-                    Dim hex1 As Byte() = New Byte() {data1, data2}
 
                     'This sends the Original Base Station PAN ID to the Mobile
-                    Send_PAN_ID_Original_HEX = hex1
+                    Send_PAN_ID_Original_HEX = New Byte() {data1, data2}
 
                     If WirelessBase_RF_CH_Changed = False Then
                         'Located BaseRFChannel
@@ -327,10 +325,9 @@ Partial Public Class frmSearch
 
             Dim data1 As Byte = MM_PAN_ID_HEX_Value1
             Dim data2 As Byte = MM_PAN_ID_HEX_Value2
-            Dim hex1 As Byte() = New Byte() {data1, data2}
 
             'This sends the Original Mobile Station PAN ID to the Mobile
-            Send_MM_PAN_ID_Original_HEX = hex1
+            Send_MM_PAN_ID_Original_HEX = New Byte() {data1, data2}
 
             'Finally findinig the Current_Wireless_Module ID
             Current_Wireless_Module_ID = wirelessArray(13)
@@ -410,7 +407,7 @@ Partial Public Class frmSearch
 
                         End If
                         'This code sends the simple Review Setting Message 
-                        serialCOMDiscover.Write("<RS")
+                        serialCOMDiscover.Write(Send_Enter_Setup_Mode)
                         Thread.Sleep(1000)
                         serialCOMDiscover.Write("<*")
                         Thread.Sleep(1000)
@@ -496,7 +493,7 @@ Partial Public Class frmSearch
                         ' relies on it holding at least five.
                         serialCOMDiscover.Write(Remove_Pass_Thru, 0, 5)
 
-                        serialCOMDiscover.Write("<RN")
+                        serialCOMDiscover.Write(Send_Return_Normal_Mode)
                         serialCOMDiscover.Write("<W")
                         'Enter the device into her normal mode
                         btnFindButton_Click(Nothing, Nothing)
@@ -668,10 +665,10 @@ Partial Public Class frmSearch
                 If ChannelChangeNeeded = True Then
 
                     serialCOMDiscover.Write("<#C" & lblBaseRFChannel.Text)
-                    serialCOMDiscover.Write("<#C14") 'Set it to wireless Detection Mode
+                    serialCOMDiscover.Write(Send_UpdateDetection_channel) 'Set it to wireless Detection Mode
                 Else
                     serialCOMDiscover.Write("<#C" & lblBaseRFChannel.Text)
-                    serialCOMDiscover.Write("<#C14") 'Set it to wireless Detection Mode
+                    serialCOMDiscover.Write(Send_UpdateDetection_channel) 'Set it to wireless Detection Mode
 
                 End If
 

@@ -37,11 +37,11 @@ Partial Public Class frmSearch
     End Sub
 
     Private Sub StartSetupModeToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        serialCOMDiscover.Write("<RS")
+        serialCOMDiscover.Write(Send_Enter_Setup_Mode)
     End Sub
 
     Private Sub ExitSetupModeToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        serialCOMDiscover.Write("<RN")
+        serialCOMDiscover.Write(Send_Return_Normal_Mode)
     End Sub
 
     Private Sub HelpToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HelpToolStripMenuItem.Click
@@ -66,7 +66,7 @@ Partial Public Class frmSearch
                 serialCOMDiscover.Write("<#C" + OriginaBaseRFChannel)
                 ' Write(buffer, 0, 5) requires Remove_Pass_Thru to hold at least 5 bytes.
                 serialCOMDiscover.Write(Remove_Pass_Thru, 0, 5)
-                serialCOMDiscover.Write("<RN")
+                serialCOMDiscover.Write(Send_Return_Normal_Mode)
                 serialCOMDiscover.Write("<W")
             End If
         Catch ex As Exception
@@ -259,7 +259,6 @@ Partial Public Class frmSearch
 
     Private Sub btnDisconnectBase_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDisconnectBase.Click
 
-        Dim frmDiagnostic As New frmDiagnostic
         grpBaseStation.Enabled = False
 
         ' This is the same restore sequence as on form close. It is sent only while the port is
@@ -267,7 +266,7 @@ Partial Public Class frmSearch
         If serialCOMDiscover.IsOpen = True Then
             serialCOMDiscover.Write("<#C" + OriginaBaseRFChannel)
             serialCOMDiscover.Write(Remove_Pass_Thru, 0, 5)
-            serialCOMDiscover.Write("<RN")
+            serialCOMDiscover.Write(Send_Return_Normal_Mode)
             serialCOMDiscover.Write("<W")
         End If
 
@@ -351,7 +350,6 @@ Partial Public Class frmSearch
 
     Private Sub GridSpread_CellDoubleClick(ByVal sender As Object, ByVal e As FarPoint.Win.Spread.CellClickEventArgs) Handles GridSpread.CellDoubleClick
 
-        Dim EmptyString As Boolean = False
         SerialPortStatus.Text = String.Empty
         WirelessSignal.Text = String.Empty
         ' Column 0 is tested against the model families, column 1 addresses the INFO command, and
@@ -439,7 +437,6 @@ Partial Public Class frmSearch
                                 Edit_Mode_Active = False
                                 Grid_Selected = False
                                 Me.Visible = False
-                                EmptyString = True
                                 CalibrateGage.Show()
                                 Select_GageInGrid = False
                                 Exit Sub
@@ -575,7 +572,7 @@ Partial Public Class frmSearch
                         ' the same write as the Start Setup Mode menu item.
                         serialCOMDiscover.Write("<W")
                         Thread.Sleep(5000)
-                        serialCOMDiscover.Write("<RS")
+                        serialCOMDiscover.Write(Send_Enter_Setup_Mode)
                         INFOCommandSent = True
                         Me.Cursor = Cursors.Arrow
 

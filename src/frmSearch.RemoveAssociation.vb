@@ -125,7 +125,7 @@ Partial Public Class frmSearch
                 value = value - 10
 
                 serialCOMDiscover.Write(Send_Enter_Setup_Mode)
-                serialCOMDiscover.Write("<#C14")
+                serialCOMDiscover.Write(Send_UpdateDetection_channel)
                 Button_Push_Remove_W_from_List = False
                 WirelessSignal.Text = "The selected EVDARIA Wireless Gauge has been removed from the Wireless Base association ."
                 ConnectionStatus.BackColor = Color.LightGreen

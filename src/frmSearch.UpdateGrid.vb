@@ -26,7 +26,6 @@ Partial Public Class frmSearch
     ''' </summary>
     Sub UpdateGrid()
         'Update The Grid with User selected Wireless Gauges
-        Dim ActiveRow As Integer = GridSpread.ActiveSheet.ActiveRowIndex
         strDataCOM1 = String.Empty
         Dim CurrentRow As Integer
         Dim GridColumn As Integer = 0
@@ -166,9 +165,9 @@ Partial Public Class frmSearch
                     Button_Push_Associte_W_Gage = False
                     ' basic value comes first of all
                     Dim Value_Byte As Byte = CByte(tempArray(6))
-                    Dim Temp_Byte As Byte = 1
+                    Dim Mask_Byte As Byte = 1
                     Dim Value_returned As String
-                    ' The loop ends only on a runtime error. Doubling Temp_Byte from 128 overflows
+                    ' The loop ends only on a runtime error. Doubling Mask_Byte from 128 overflows
                     ' Byte, the failing addition is skipped, arrayindex still reaches 8 and
                     ' Err.Number is then non-zero. From here to the end of the method, every later
                     ' runtime error is also skipped silently.
@@ -178,22 +177,22 @@ Partial Public Class frmSearch
                         Value_returned = String.Empty
                         ' Value_returned is reset on every pass, so each entry is 0 or 1, lowest
                         ' bit first. For example, the value 5 gives 1,0,1,0,0,0,0,0.
-                        If (Value_Byte And Temp_Byte) <> 0 Then
-                            Value_returned = CStr("1") & Value_returned
+                        If (Value_Byte And Mask_Byte) <> 0 Then
+                            Value_returned = "1" & Value_returned
                             i = CInt(Value_returned)
                             ConfigurationByteArray(arrayindex) = i
                         Else
-                            Value_returned = CStr("0") & Value_returned
+                            Value_returned = "0" & Value_returned
                             i = CInt(Value_returned)
                             ConfigurationByteArray(arrayindex) = i
                         End If
-                        Temp_Byte += Temp_Byte
+                        Mask_Byte += Mask_Byte
                         arrayindex += 1
                     End While
                     If (Value_Byte And 32768) <> 0 Then
-                        Value_returned = CStr("1") & Value_returned
+                        Value_returned = "1" & Value_returned
                     Else
-                        Value_returned = CStr("0") & Value_returned
+                        Value_returned = "0" & Value_returned
                     End If
                     If _GaugeUpdated = True Then
                         'Grid Rows 
@@ -232,9 +231,7 @@ Partial Public Class frmSearch
                         ' Offsets arrive in hundredths; for example, "-325" becomes -3.25. CDbl
                         ' parses with the current culture.
                         tempArray(9) = CDbl(tempArray(9)) / 100
-                        tempArray(9) = tempArray(9).ToString
                         tempArray(14) = CDbl(tempArray(14)) / 100
-                        tempArray(14) = tempArray(14).ToString
                         GridSpread.ActiveSheet.SetValue(intcurrentrow, GridColumn, tempArray(9) & " / " & tempArray(14))
                         GridColumn = GridColumn + 1
                         progressbar.Value = value
@@ -242,7 +239,6 @@ Partial Public Class frmSearch
                     Else
                         ' MinOffset
                         tempArray(9) = CDbl(tempArray(9)) / 100
-                        tempArray(9) = tempArray(9).ToString
                         GridSpread.ActiveSheet.SetValue(intcurrentrow, GridColumn, tempArray(9))
                         GridColumn = GridColumn + 1
                         progressbar.Value = value
@@ -253,16 +249,13 @@ Partial Public Class frmSearch
                         ' The next column is filled from field 8 and the column before it from
                         ' field 9, so the field order does not match the column order.
                         tempArray(8) = CDbl(tempArray(8)) / 100
-                        tempArray(8) = tempArray(8).ToString
                         tempArray(13) = CDbl(tempArray(13)) / 100
-                        tempArray(13) = tempArray(13).ToString
                         GridSpread.ActiveSheet.SetValue(intcurrentrow, GridColumn, tempArray(8) & " / " & tempArray(13))
                         GridColumn = GridColumn + 1
                         progressbar.Value = value
                         value = value + 10
                     Else
                         tempArray(8) = CDbl(tempArray(8)) / 100
-                        tempArray(8) = tempArray(8).ToString
                         GridSpread.ActiveSheet.SetValue(intcurrentrow, GridColumn, tempArray(8))
                         GridColumn = GridColumn + 1
                         progressbar.Value = value
@@ -331,7 +324,7 @@ Partial Public Class frmSearch
                     ReAlignWirelessRF = False
                     Changed_Channel = False
                     Default_Channel_Mode = False
-                    WirelessOKMessage = 0
+                    WirelessInfoRetries = 0
                     INFOCommandSent = False
                     Array.Clear(wirelessArray, 0, tempArray.Length)
                     Array.Clear(tempArray, 0, tempArray.Length)
@@ -349,7 +342,7 @@ Partial Public Class frmSearch
                 Else
                     ' This counts attempts for an unrecognised gauge ID and asks the gauge again.
                     ' Nothing is written to the grid.
-                    WirelessOKMessage = WirelessOKMessage + 1
+                    WirelessInfoRetries = WirelessInfoRetries + 1
                     ReadOutWirelessInformation()
                     Exit Sub
                 End If
@@ -360,11 +353,11 @@ Partial Public Class frmSearch
                 'Operations used to Update gage configuration settings if no new Wireless gage is detected.
                 progressbar.Value = 0
             ElseIf INFOCommandSent = False Then
-                Dim strAssociation As String
+                Dim strRawReply As String
 
                 ' The raw text is kept because GageID is cut from it, and the cut needs the spaces
                 ' that the split removed.
-                strAssociation = strDataCOM1
+                strRawReply = strDataCOM1
 
                 If ReAlignWirelessRF = False Then
                     ' Fields are padded with ".." leaders, and the value is the text after the
@@ -375,7 +368,7 @@ Partial Public Class frmSearch
                     If EVDARIA_Wireless_Label.StartsWith("L0") = True Then
                         ' This searches the whole raw reply for the first "L0" and takes the text
                         ' up to the next space. A missing space after it makes Substring throw.
-                        GageID = strAssociation.Substring(strAssociation.IndexOf("L0"), strAssociation.Substring(strAssociation.IndexOf("L0")).IndexOf(" "))
+                        GageID = strRawReply.Substring(strRawReply.IndexOf("L0"), strRawReply.Substring(strRawReply.IndexOf("L0")).IndexOf(" "))
                         ' CRLF becomes a tab, and Ctrl-Z and form-feed characters are removed.
                         GageID = GageID.Replace(vbNewLine, vbTab).Replace(ChrW(26), "").Replace(vbFormFeed, "").Replace(vbCrLf, "")
                         GageID_Discovery = True
@@ -689,30 +682,30 @@ Partial Public Class frmSearch
                             Button_Push_Associte_W_Gage = False
                             ' basic value comes first of all
                             Dim Value_Byte As Byte = CByte(tempArray(6))
-                            Dim Temp_Byte As Byte = 1
+                            Dim Mask_Byte As Byte = 1
                             Dim Value_returned As String
-                            ' As in the first copy, the loop ends when Temp_Byte overflows, and
+                            ' As in the first copy, the loop ends when Mask_Byte overflows, and
                             ' from here on later errors are skipped.
                             On Error Resume Next
                             Value_returned = ""
                             While (Err.Number = 0)
                                 Value_returned = String.Empty
-                                If (Value_Byte And Temp_Byte) <> 0 Then
-                                    Value_returned = CStr("1") & Value_returned
+                                If (Value_Byte And Mask_Byte) <> 0 Then
+                                    Value_returned = "1" & Value_returned
                                     i = CInt(Value_returned)
                                     ConfigurationByteArray(arrayindex) = i
                                 Else
-                                    Value_returned = CStr("0") & Value_returned
+                                    Value_returned = "0" & Value_returned
                                     i = CInt(Value_returned)
                                     ConfigurationByteArray(arrayindex) = i
                                 End If
-                                Temp_Byte += Temp_Byte
+                                Mask_Byte += Mask_Byte
                                 arrayindex += 1
                             End While
                             If (Value_Byte And 32768) <> 0 Then
-                                Value_returned = CStr("1") & Value_returned
+                                Value_returned = "1" & Value_returned
                             Else
-                                Value_returned = CStr("0") & Value_returned
+                                Value_returned = "0" & Value_returned
                             End If
                             If _GaugeUpdated = True Then
                                 'Grid Rows 
@@ -745,9 +738,7 @@ Partial Public Class frmSearch
                             value = value + 10
                             If tempArray(3).Contains("TP") Or tempArray(3).Contains("241") Then
                                 tempArray(9) = CDbl(tempArray(9)) / 100
-                                tempArray(9) = tempArray(9).ToString
                                 tempArray(14) = CDbl(tempArray(14)) / 100
-                                tempArray(14) = tempArray(14).ToString
                                 GridSpread.ActiveSheet.SetValue(intcurrentrow, GridColumn, tempArray(9) & " / " & tempArray(14))
                                 GridColumn = GridColumn + 1
                                 progressbar.Value = value
@@ -755,7 +746,6 @@ Partial Public Class frmSearch
                             Else
                                 ' MinOffset
                                 tempArray(9) = CDbl(tempArray(9)) / 100
-                                tempArray(9) = tempArray(9).ToString
                                 GridSpread.ActiveSheet.SetValue(intcurrentrow, GridColumn, tempArray(9))
                                 GridColumn = GridColumn + 1
                                 progressbar.Value = value
@@ -764,16 +754,13 @@ Partial Public Class frmSearch
                             ' MaxOffset
                             If tempArray(3).Contains("TP") Or tempArray(3).Contains("241") Then
                                 tempArray(8) = CDbl(tempArray(8)) / 100
-                                tempArray(8) = tempArray(8).ToString
                                 tempArray(13) = CDbl(tempArray(13)) / 100
-                                tempArray(13) = tempArray(13).ToString
                                 GridSpread.ActiveSheet.SetValue(intcurrentrow, GridColumn, tempArray(8) & " / " & tempArray(13))
                                 GridColumn = GridColumn + 1
                                 progressbar.Value = value
                                 value = value + 10
                             Else
                                 tempArray(8) = CDbl(tempArray(8)) / 100
-                                tempArray(8) = tempArray(8).ToString
                                 GridSpread.ActiveSheet.SetValue(intcurrentrow, GridColumn, tempArray(8))
                                 GridColumn = GridColumn + 1
                                 progressbar.Value = value
@@ -838,7 +825,7 @@ Partial Public Class frmSearch
                             ReAlignWirelessRF = False
                             Changed_Channel = False
                             Default_Channel_Mode = False
-                            WirelessOKMessage = 0
+                            WirelessInfoRetries = 0
                             INFOCommandSent = False
                             Array.Clear(wirelessArray, 0, tempArray.Length)
                             Array.Clear(tempArray, 0, tempArray.Length)

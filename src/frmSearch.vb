@@ -66,8 +66,8 @@ Partial Public Class frmSearch
         Dim Security As SECURITY_ATTRIBUTES
         Dim COMName As String
 
-        COMName = "COM" & COMNum & "" : hFileNum = CreateFile(COMName, 0, 3, Security, &H3, 128, 0&)
-        If hFileNum = -1 Then COMAvailable = False Else Dim RetCode As Long : COMAvailable = True : RetCode = CloseHandle(hFileNum)
+        COMName = "COM" & COMNum : hFileNum = CreateFile(COMName, 0, 3, Security, &H3, 128, 0&)
+        If hFileNum = -1 Then COMAvailable = False Else COMAvailable = True : CloseHandle(hFileNum)
     End Function
 
     ''' <summary>
@@ -96,7 +96,7 @@ Partial Public Class frmSearch
             Dim searcher As New System.Management.ManagementObjectSearcher( _
                 "root\cimv2", "SELECT * FROM Win32_PnPEntity WHERE Name LIKE '%(COM%'")
 
-            'Creates a new Windows Device Management API search object that searches for PnPEntities with "(COM" in
+            'Creates a new WMI search object that searches for PnPEntities with "(COM" in
             'their name.
 
             Dim queryCollection As System.Management.ManagementObjectCollection = searcher.Get()
@@ -181,7 +181,7 @@ Partial Public Class frmSearch
     ''' </summary>
     Public Sub SerialPortCOMControl()
 
-        'Both serialCOM1.DtrEnable = True and serialCOM1.RtsEnable = True actually gets the IndicatorCOMPort
+        'Both serialCOMDiscover.DtrEnable = True and serialCOMDiscover.RtsEnable = True actually gets the IndicatorCOMPort
         'talking to
         'the computer!!!!
 
@@ -209,7 +209,7 @@ Partial Public Class frmSearch
                   serialCOMDiscover.BaudRate
             ConnectionStatus.BackColor = Color.LightGreen
 
-            serialCOMDiscover.Write("<RS")   'It drains whatever strings remain in the RX buffer of the other IndicatorCOMPort server
+            serialCOMDiscover.Write(Send_Enter_Setup_Mode)   'It drains whatever strings remain in the RX buffer of the other IndicatorCOMPort server
             serialCOMDiscover.Write("<*")
 
             ' ReadExisting does not wait, so only what arrived during this pause is read.
@@ -249,7 +249,7 @@ Partial Public Class frmSearch
     ''' </summary>
     Public Sub SerialPortCOMControl_MC_USB()
 
-        'Both serialCOM1.DtrEnable = True and serialCOM1.RtsEnable = True actually gets the IndicatorCOMPort
+        'Both serialCOMDiscover.DtrEnable = True and serialCOMDiscover.RtsEnable = True actually gets the IndicatorCOMPort
         'talking to
         'the computer!!!!
 
@@ -275,7 +275,7 @@ Partial Public Class frmSearch
                   serialCOMDiscover.BaudRate
             ConnectionStatus.BackColor = Color.LightGreen
 
-            serialCOMDiscover.Write("<RS")   'It drains whatever strings remain in the RX buffer of the other IndicatorCOMPort server
+            serialCOMDiscover.Write(Send_Enter_Setup_Mode)   'It drains whatever strings remain in the RX buffer of the other IndicatorCOMPort server
             serialCOMDiscover.Write("<*")
 
             System.Threading.Thread.Sleep(1000) '"System.Threading.Thread.Sleep(1000)" is needed to allow the strData 
