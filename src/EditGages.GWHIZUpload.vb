@@ -389,7 +389,7 @@ Partial Public Class EditGages
                     If ProgWriteFailCount = 10 Then
                         serialCOMDiscover.Write("<W")
                         Sleep(5000)
-                        serialCOMDiscover.Write("<RS")
+                        serialCOMDiscover.Write(Send_Enter_Setup_Mode)
                         MessageBox.Show("Program Update Failed- Check Base Status or Message Packet Failure.", "Upload to Mobile Device Error", _
                                         MessageBoxButtons.OK, MessageBoxIcon.Error)
                         Me.ProgressBarGWHIZUPload.Value = 0

@@ -515,7 +515,7 @@ Partial Public Class EditGages
                 SerialPortCOMControl()
                 ' SerialPortCOMControl ignores a failed open; with the port still closed nothing is
                 ' written, and the restarted timer's next tick lands here again.
-                If serialCOMDiscover.IsOpen Then serialCOMDiscover.Write("<RS") 'respond with receive
+                If serialCOMDiscover.IsOpen Then serialCOMDiscover.Write(Send_Enter_Setup_Mode) 'respond with receive
                 trmReadings.Enabled = True
             End If
             If box = MsgBoxResult.Cancel Then
