@@ -72,8 +72,7 @@ Partial Public Class EditGages
                 GridCol += 1
 
                 ModelString = Replace(gridGages.ActiveSheet.GetText(GridRow, GridCol), "", "")
-                If ModelString.Length > 8 Then
-                ElseIf ModelString.Length < 8 Then
+                If ModelString.Length < 8 Then
                     ModelString = ModelString.PadRight(8, " ")
                 End If
 
@@ -456,8 +455,7 @@ Partial Public Class EditGages
                 GridCol += 1
 
                 ModelString = Replace(gridGages.ActiveSheet.GetText(GridRow, GridCol), "", "")
-                If ModelString.Length > 8 Then
-                ElseIf ModelString.Length < 8 Then
+                If ModelString.Length < 8 Then
                     ' Names shorter than eight characters are padded with trailing spaces.
                     ModelString = ModelString.PadRight(8, " ")
                 End If
